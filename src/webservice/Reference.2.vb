@@ -1,0 +1,166 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace webservice
+    
+    ''' <summary>
+    ''' Data contract for the Status values used by this service. The serializer writes enum values
+    ''' by member name, not by number, so the names below must match the service's spelling exactly.
+    ''' A reply that carries a name not defined here cannot be read.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Runtime.Serialization", "4.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute(Name:="Status", [Namespace]:="http://tempuri.org/")>  _
+    Public Enum Status
+        
+        ''' <summary>
+        ''' Indefinido is 0, so an unassigned or default Status reads as Indefinido rather than as
+        ''' running or stopped.
+        ''' </summary>
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Indefinido = 0
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        EmExecucao = 1
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Parado = 2
+        
+        ''' <summary>
+        ''' This value is distinct from Parado, so a test for Parado alone does not match an
+        ''' instance stopped for maintenance.
+        ''' </summary>
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        ParadoParaManutencao = 3
+    End Enum
+    
+    ''' <summary>
+    ''' ConfigurationName "webservice.dralalio1Soap" selects this contract in the client configuration.
+    ''' The webservice2 contract has the same operations but is configured separately by its own
+    ''' name.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ServiceModel.ServiceContractAttribute(ConfigurationName:="webservice.dralalio1Soap")>  _
+    Public Interface dralalio1Soap
+        
+        ''' <summary>
+        ''' Sync and Async forms share one Action and count as one operation on the server.
+        ''' ReplyAction "*" leaves the reply's action header unchecked.
+        ''' </summary>
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaVersaoExecutavel", ReplyAction:="*")>  _
+        Function PegaVersaoExecutavel(ByVal request As PegaVersaoExecutavelRequest) As PegaVersaoExecutavelResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaVersaoExecutavel", ReplyAction:="*")>  _
+        Function PegaVersaoExecutavelAsync(ByVal request As PegaVersaoExecutavelRequest) As System.Threading.Tasks.Task(Of PegaVersaoExecutavelResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PrecisaAtualizar", ReplyAction:="*")>  _
+        Function PrecisaAtualizar(ByVal request As PrecisaAtualizarRequest) As PrecisaAtualizarResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PrecisaAtualizar", ReplyAction:="*")>  _
+        Function PrecisaAtualizarAsync(ByVal request As PrecisaAtualizarRequest) As System.Threading.Tasks.Task(Of PrecisaAtualizarResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaNomeAtalho", ReplyAction:="*")>  _
+        Function PegaNomeAtalho(ByVal request As PegaNomeAtalhoRequest) As PegaNomeAtalhoResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaNomeAtalho", ReplyAction:="*")>  _
+        Function PegaNomeAtalhoAsync(ByVal request As PegaNomeAtalhoRequest) As System.Threading.Tasks.Task(Of PegaNomeAtalhoResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaCodigoCliente", ReplyAction:="*")>  _
+        Function PegaCodigoCliente(ByVal request As PegaCodigoClienteRequest) As PegaCodigoClienteResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaCodigoCliente", ReplyAction:="*")>  _
+        Function PegaCodigoClienteAsync(ByVal request As PegaCodigoClienteRequest) As System.Threading.Tasks.Task(Of PegaCodigoClienteResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaSessaoRDP", ReplyAction:="*")>  _
+        Function PegaSessaoRDP(ByVal request As PegaSessaoRDPRequest) As PegaSessaoRDPResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaSessaoRDP", ReplyAction:="*")>  _
+        Function PegaSessaoRDPAsync(ByVal request As PegaSessaoRDPRequest) As System.Threading.Tasks.Task(Of PegaSessaoRDPResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaSessaoRDP2", ReplyAction:="*")>  _
+        Function PegaSessaoRDP2(ByVal request As PegaSessaoRDP2Request) As PegaSessaoRDP2Response
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/PegaSessaoRDP2", ReplyAction:="*")>  _
+        Function PegaSessaoRDP2Async(ByVal request As PegaSessaoRDP2Request) As System.Threading.Tasks.Task(Of PegaSessaoRDP2Response)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaDadosAcesso", ReplyAction:="*")>  _
+        Function AtualizaDadosAcesso(ByVal request As AtualizaDadosAcessoRequest) As AtualizaDadosAcessoResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaDadosAcesso", ReplyAction:="*")>  _
+        Function AtualizaDadosAcessoAsync(ByVal request As AtualizaDadosAcessoRequest) As System.Threading.Tasks.Task(Of AtualizaDadosAcessoResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaDadosServidor", ReplyAction:="*")>  _
+        Function AtualizaDadosServidor(ByVal request As AtualizaDadosServidorRequest) As AtualizaDadosServidorResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaDadosServidor", ReplyAction:="*")>  _
+        Function AtualizaDadosServidorAsync(ByVal request As AtualizaDadosServidorRequest) As System.Threading.Tasks.Task(Of AtualizaDadosServidorResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IncluiAlerta", ReplyAction:="*")>  _
+        Function IncluiAlerta(ByVal request As IncluiAlertaRequest) As IncluiAlertaResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IncluiAlerta", ReplyAction:="*")>  _
+        Function IncluiAlertaAsync(ByVal request As IncluiAlertaRequest) As System.Threading.Tasks.Task(Of IncluiAlertaResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaRecursosServidor", ReplyAction:="*")>  _
+        Function AtualizaRecursosServidor(ByVal request As AtualizaRecursosServidorRequest) As AtualizaRecursosServidorResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaRecursosServidor", ReplyAction:="*")>  _
+        Function AtualizaRecursosServidorAsync(ByVal request As AtualizaRecursosServidorRequest) As System.Threading.Tasks.Task(Of AtualizaRecursosServidorResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaGesEmExecucao", ReplyAction:="*")>  _
+        Function AtualizaGesEmExecucao(ByVal request As AtualizaGesEmExecucaoRequest) As AtualizaGesEmExecucaoResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaGesEmExecucao", ReplyAction:="*")>  _
+        Function AtualizaGesEmExecucaoAsync(ByVal request As AtualizaGesEmExecucaoRequest) As System.Threading.Tasks.Task(Of AtualizaGesEmExecucaoResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaVersoesGe", ReplyAction:="*")>  _
+        Function AtualizaVersoesGe(ByVal request As AtualizaVersoesGeRequest) As AtualizaVersoesGeResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/AtualizaVersoesGe", ReplyAction:="*")>  _
+        Function AtualizaVersoesGeAsync(ByVal request As AtualizaVersoesGeRequest) As System.Threading.Tasks.Task(Of AtualizaVersoesGeResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/ConfiguraParadaParaManutencao", ReplyAction:="*")>  _
+        Function ConfiguraParadaParaManutencao(ByVal request As ConfiguraParadaParaManutencaoRequest) As ConfiguraParadaParaManutencaoResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/ConfiguraParadaParaManutencao", ReplyAction:="*")>  _
+        Function ConfiguraParadaParaManutencaoAsync(ByVal request As ConfiguraParadaParaManutencaoRequest) As System.Threading.Tasks.Task(Of ConfiguraParadaParaManutencaoResponse)
+        
+        ''' <summary>
+        ''' StatusSistema and DataParada take a plain Integer instead of a request object. The
+        ''' parameter name CodigoCliente therefore becomes the element name in the message, so
+        ''' renaming it changes what the server receives.
+        ''' </summary>
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/StatusSistema", ReplyAction:="*")>  _
+        Function StatusSistema(ByVal CodigoCliente As Integer) As Status
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/StatusSistema", ReplyAction:="*")>  _
+        Function StatusSistemaAsync(ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of Status)
+        
+        ''' <summary>
+        ''' Date is a value type, so this result can never be Nothing.
+        ''' </summary>
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/DataParada", ReplyAction:="*")>  _
+        Function DataParada(ByVal CodigoCliente As Integer) As Date
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/DataParada", ReplyAction:="*")>  _
+        Function DataParadaAsync(ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of Date)
+        
+        ''' <summary>
+        ''' Like most operations here, this one wraps its arguments and result in request and
+        ''' response types, so any change to the message belongs in those types.
+        ''' </summary>
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/SistemaCliente", ReplyAction:="*")>  _
+        Function SistemaCliente(ByVal request As SistemaClienteRequest) As SistemaClienteResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/SistemaCliente", ReplyAction:="*")>  _
+        Function SistemaClienteAsync(ByVal request As SistemaClienteRequest) As System.Threading.Tasks.Task(Of SistemaClienteResponse)
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/RegistraLoginLogout", ReplyAction:="*")>  _
+        Function RegistraLoginLogout(ByVal request As RegistraLoginLogoutRequest) As RegistraLoginLogoutResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/RegistraLoginLogout", ReplyAction:="*")>  _
+        Function RegistraLoginLogoutAsync(ByVal request As RegistraLoginLogoutRequest) As System.Threading.Tasks.Task(Of RegistraLoginLogoutResponse)
+        
+    End Interface
+    
+End Namespace

@@ -1,0 +1,497 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace webservice2
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.Runtime.Serialization", "4.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute(Name:="DadosSessao", [Namespace]:="http://tempuri.org/"),  _
+     System.SerializableAttribute()>  _
+    Partial Public Class DadosSessao
+        Inherits Object
+        Implements System.Runtime.Serialization.IExtensibleDataObject, System.ComponentModel.INotifyPropertyChanged
+        
+        ''' <summary>
+        ''' DadosSessao carries one remote session's details to and from the service. Binary
+        ''' serialization skips this field, so members the contract does not declare survive a round
+        ''' trip only through the data contract serializer.
+        ''' </summary>
+        <System.NonSerializedAttribute()>  _
+        Private extensionDataField As System.Runtime.Serialization.ExtensionDataObject
+        
+        ''' <summary>
+        ''' OptionalField lets binary deserialization accept a stream that lacks this field. The two
+        ''' Integer fields have no OptionalField, so they must be present.
+        ''' </summary>
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private NomeServidorDadosField As String
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private NomeServidorTSField As String
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private IPField As String
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private URLField As String
+        
+        Private SessionIdField As Integer
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private NomeUsuarioField As String
+        
+        Private PortaComunicacaoField As Integer
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private DesktopFolderField As String
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private DocumentsFolderField As String
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private DownloadsFolderField As String
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private InstrucaoSQLField As String
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private MensagemField As String
+        
+        ''' <summary>
+        ''' Holds members the service sends that this contract does not declare, so that sending the
+        ''' object back returns them unchanged. Browsable(false) keeps it out of property grids.
+        ''' </summary>
+        <Global.System.ComponentModel.BrowsableAttribute(false)>  _
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+            Get
+                Return Me.extensionDataField
+            End Get
+            Set
+                Me.extensionDataField = value
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' Members with no Order are serialized first, in alphabetical order. So NomeServidorDados
+        ''' and NomeServidorTS come before the members with Order 2 and up. Changing any Order
+        ''' changes the element sequence the service expects.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false)>  _
+        Public Property NomeServidorDados() As String
+            Get
+                Return Me.NomeServidorDadosField
+            End Get
+            Set
+                ' ReferenceEquals compares instances, not text. A different string with the same
+                ' characters is still stored and raises PropertyChanged. Assigning Nothing over
+                ' Nothing raises nothing.
+                If (Object.ReferenceEquals(Me.NomeServidorDadosField, value) <> true) Then
+                    Me.NomeServidorDadosField = value
+                    Me.RaisePropertyChanged("NomeServidorDados")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false)>  _
+        Public Property NomeServidorTS() As String
+            Get
+                Return Me.NomeServidorTSField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.NomeServidorTSField, value) <> true) Then
+                    Me.NomeServidorTSField = value
+                    Me.RaisePropertyChanged("NomeServidorTS")
+                End If
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' With EmitDefaultValue false, a Nothing value is left out of the message instead of being
+        ''' sent as an empty element.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=2)>  _
+        Public Property IP() As String
+            Get
+                Return Me.IPField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.IPField, value) <> true) Then
+                    Me.IPField = value
+                    Me.RaisePropertyChanged("IP")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=3)>  _
+        Public Property URL() As String
+            Get
+                Return Me.URLField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.URLField, value) <> true) Then
+                    Me.URLField = value
+                    Me.RaisePropertyChanged("URL")
+                End If
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' IsRequired means reading a message without SessionId throws. Zero is still written,
+        ''' because the default is not suppressed.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true, Order:=4)>  _
+        Public Property SessionId() As Integer
+            Get
+                Return Me.SessionIdField
+            End Get
+            Set
+                ' Value types compare by value, so assigning the current number raises no event.
+                If (Me.SessionIdField.Equals(value) <> true) Then
+                    Me.SessionIdField = value
+                    Me.RaisePropertyChanged("SessionId")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=5)>  _
+        Public Property NomeUsuario() As String
+            Get
+                Return Me.NomeUsuarioField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.NomeUsuarioField, value) <> true) Then
+                    Me.NomeUsuarioField = value
+                    Me.RaisePropertyChanged("NomeUsuario")
+                End If
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' Required like SessionId. An unset port goes out as zero.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true, Order:=6)>  _
+        Public Property PortaComunicacao() As Integer
+            Get
+                Return Me.PortaComunicacaoField
+            End Get
+            Set
+                If (Me.PortaComunicacaoField.Equals(value) <> true) Then
+                    Me.PortaComunicacaoField = value
+                    Me.RaisePropertyChanged("PortaComunicacao")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=7)>  _
+        Public Property DesktopFolder() As String
+            Get
+                Return Me.DesktopFolderField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.DesktopFolderField, value) <> true) Then
+                    Me.DesktopFolderField = value
+                    Me.RaisePropertyChanged("DesktopFolder")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=8)>  _
+        Public Property DocumentsFolder() As String
+            Get
+                Return Me.DocumentsFolderField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.DocumentsFolderField, value) <> true) Then
+                    Me.DocumentsFolderField = value
+                    Me.RaisePropertyChanged("DocumentsFolder")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=9)>  _
+        Public Property DownloadsFolder() As String
+            Get
+                Return Me.DownloadsFolderField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.DownloadsFolderField, value) <> true) Then
+                    Me.DownloadsFolderField = value
+                    Me.RaisePropertyChanged("DownloadsFolder")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=10)>  _
+        Public Property InstrucaoSQL() As String
+            Get
+                Return Me.InstrucaoSQLField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.InstrucaoSQLField, value) <> true) Then
+                    Me.InstrucaoSQLField = value
+                    Me.RaisePropertyChanged("InstrucaoSQL")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=11)>  _
+        Public Property Mensagem() As String
+            Get
+                Return Me.MensagemField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.MensagemField, value) <> true) Then
+                    Me.MensagemField = value
+                    Me.RaisePropertyChanged("Mensagem")
+                End If
+            End Set
+        End Property
+        
+        Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+        
+        ''' <summary>
+        ''' RaiseEvent does nothing when there are no subscribers. Handlers run synchronously on the
+        ''' setter's thread, after the field is already updated. An exception in a handler leaves
+        ''' the new value stored and propagates out of the setter. The data contract serializer
+        ''' assigns through these setters too, so the event also fires while a message is read.
+        ''' </summary>
+        Protected Sub RaisePropertyChanged(ByVal propertyName As String)
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.Runtime.Serialization", "4.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute(Name:="resultAlerta", [Namespace]:="http://tempuri.org/"),  _
+     System.SerializableAttribute()>  _
+    Partial Public Class resultAlerta
+        Inherits Object
+        Implements System.Runtime.Serialization.IExtensibleDataObject, System.ComponentModel.INotifyPropertyChanged
+        
+        ''' <summary>
+        ''' resultAlerta is an alert result from the service, with its e-mail flags. As in
+        ''' DadosSessao, unknown members are kept only in ExtensionData and never in binary
+        ''' serialization.
+        ''' </summary>
+        <System.NonSerializedAttribute()>  _
+        Private extensionDataField As System.Runtime.Serialization.ExtensionDataObject
+        
+        ''' <summary>
+        ''' The Integer and Boolean fields have no OptionalField, so binary deserialization requires
+        ''' them. Only messageField may be absent.
+        ''' </summary>
+        Private codeField As Integer
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private messageField As String
+        
+        Private EnviaEmailField As Boolean
+        
+        Private EmailCriticoField As Boolean
+        
+        Private CodigoAlertaField As Integer
+        
+        <Global.System.ComponentModel.BrowsableAttribute(false)>  _
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+            Get
+                Return Me.extensionDataField
+            End Get
+            Set
+                Me.extensionDataField = value
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' code and message have no Order, so they are serialized first, alphabetically.
+        ''' EnviaEmail, EmailCritico and CodigoAlerta follow in Order 2 to 4.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true)>  _
+        Public Property code() As Integer
+            Get
+                Return Me.codeField
+            End Get
+            Set
+                If (Me.codeField.Equals(value) <> true) Then
+                    Me.codeField = value
+                    Me.RaisePropertyChanged("code")
+                End If
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' A Nothing message is omitted from the wire. Unlike code, it may be absent when reading.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false)>  _
+        Public Property message() As String
+            Get
+                Return Me.messageField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.messageField, value) <> true) Then
+                    Me.messageField = value
+                    Me.RaisePropertyChanged("message")
+                End If
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' Because it is required, False is always written and must be present when reading. A
+        ''' missing flag fails deserialization rather than defaulting to False.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true, Order:=2)>  _
+        Public Property EnviaEmail() As Boolean
+            Get
+                Return Me.EnviaEmailField
+            End Get
+            Set
+                If (Me.EnviaEmailField.Equals(value) <> true) Then
+                    Me.EnviaEmailField = value
+                    Me.RaisePropertyChanged("EnviaEmail")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true, Order:=3)>  _
+        Public Property EmailCritico() As Boolean
+            Get
+                Return Me.EmailCriticoField
+            End Get
+            Set
+                If (Me.EmailCriticoField.Equals(value) <> true) Then
+                    Me.EmailCriticoField = value
+                    Me.RaisePropertyChanged("EmailCritico")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true, Order:=4)>  _
+        Public Property CodigoAlerta() As Integer
+            Get
+                Return Me.CodigoAlertaField
+            End Get
+            Set
+                If (Me.CodigoAlertaField.Equals(value) <> true) Then
+                    Me.CodigoAlertaField = value
+                    Me.RaisePropertyChanged("CodigoAlerta")
+                End If
+            End Set
+        End Property
+        
+        Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+        
+        Protected Sub RaisePropertyChanged(ByVal propertyName As String)
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.Runtime.Serialization", "4.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute(Name:="clsSistemaCliente", [Namespace]:="http://tempuri.org/"),  _
+     System.SerializableAttribute()>  _
+    Partial Public Class clsSistemaCliente
+        Inherits Object
+        Implements System.Runtime.Serialization.IExtensibleDataObject, System.ComponentModel.INotifyPropertyChanged
+        
+        ''' <summary>
+        ''' clsSistemaCliente reports a customer system's running state and when it stopped. Unknown
+        ''' members are preserved only through ExtensionData.
+        ''' </summary>
+        <System.NonSerializedAttribute()>  _
+        Private extensionDataField As System.Runtime.Serialization.ExtensionDataObject
+        
+        Private CodigoClienteField As Long
+        
+        Private DataParadaField As Date
+        
+        Private SistemaEmExecucaoField As Boolean
+        
+        <System.Runtime.Serialization.OptionalFieldAttribute()>  _
+        Private teste2Field As String
+        
+        <Global.System.ComponentModel.BrowsableAttribute(false)>  _
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+            Get
+                Return Me.extensionDataField
+            End Get
+            Set
+                Me.extensionDataField = value
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' None of these members has an Order, so all four are serialized alphabetically by ordinal
+        ''' comparison. teste2 sorts last because lowercase letters follow uppercase.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true)>  _
+        Public Property CodigoCliente() As Long
+            Get
+                Return Me.CodigoClienteField
+            End Get
+            Set
+                If (Me.CodigoClienteField.Equals(value) <> true) Then
+                    Me.CodigoClienteField = value
+                    Me.RaisePropertyChanged("CodigoCliente")
+                End If
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' Date.Equals compares ticks only and ignores Kind. Assigning the same instant with a
+        ''' different Kind neither stores the value nor raises PropertyChanged, so the old Kind
+        ''' stays. An unset value is Date.MinValue and is still sent, because the member is
+        ''' required.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true)>  _
+        Public Property DataParada() As Date
+            Get
+                Return Me.DataParadaField
+            End Get
+            Set
+                If (Me.DataParadaField.Equals(value) <> true) Then
+                    Me.DataParadaField = value
+                    Me.RaisePropertyChanged("DataParada")
+                End If
+            End Set
+        End Property
+        
+        <System.Runtime.Serialization.DataMemberAttribute(IsRequired:=true)>  _
+        Public Property SistemaEmExecucao() As Boolean
+            Get
+                Return Me.SistemaEmExecucaoField
+            End Get
+            Set
+                ' A required Boolean, so False is always sent. A message without it cannot be
+                ' read.
+                If (Me.SistemaEmExecucaoField.Equals(value) <> true) Then
+                    Me.SistemaEmExecucaoField = value
+                    Me.RaisePropertyChanged("SistemaEmExecucao")
+                End If
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' The only optional member here. Nothing is omitted when writing and tolerated when
+        ''' reading.
+        ''' </summary>
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false)>  _
+        Public Property teste2() As String
+            Get
+                Return Me.teste2Field
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.teste2Field, value) <> true) Then
+                    Me.teste2Field = value
+                    Me.RaisePropertyChanged("teste2")
+                End If
+            End Set
+        End Property
+        
+        Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+        
+        Protected Sub RaisePropertyChanged(ByVal propertyName As String)
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
+        End Sub
+    End Class
+    
+End Namespace
