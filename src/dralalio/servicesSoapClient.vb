@@ -11,8 +11,8 @@ Namespace dralalio
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
     Public Class servicesSoapClient
-        Inherits System.ServiceModel.ClientBase(Of DralaLio.dralalio.servicesSoap)
-        Implements DralaLio.dralalio.servicesSoap
+        Inherits System.ServiceModel.ClientBase(Of Global.DralaLio.dralalio.servicesSoap)
+        Implements Global.DralaLio.dralalio.servicesSoap
         
         ''' <summary>
         ''' Takes the endpoint from the application configuration. Construction throws unless
@@ -61,7 +61,7 @@ Namespace dralalio
         ''' CommunicationException or TimeoutException.
         ''' </summary>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_UsuarioExiste(ByVal request As DralaLio.dralalio.UsuarioExisteRequest) As DralaLio.dralalio.UsuarioExisteResponse Implements DralaLio.dralalio.servicesSoap.UsuarioExiste
+        Function dralalio_servicesSoap_UsuarioExiste(ByVal request As Global.DralaLio.dralalio.UsuarioExisteRequest) As Global.DralaLio.dralalio.UsuarioExisteResponse Implements Global.DralaLio.dralalio.servicesSoap.UsuarioExiste
             ' Channel belongs to ClientBase. The first call through it opens the connection if the
             ' client was not opened explicitly.
             Return MyBase.Channel.UsuarioExiste(request)
@@ -75,19 +75,19 @@ Namespace dralalio
         Public Function UsuarioExiste(ByVal chave As String) As Boolean
             ' Body must be assigned before chave, because chave is a field of the body. Reversing
             ' the two lines would dereference whatever Body held before.
-            Dim inValue As DralaLio.dralalio.UsuarioExisteRequest = New DralaLio.dralalio.UsuarioExisteRequest()
-            inValue.Body = New DralaLio.dralalio.UsuarioExisteRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.UsuarioExisteRequest = New Global.DralaLio.dralalio.UsuarioExisteRequest()
+            inValue.Body = New Global.DralaLio.dralalio.UsuarioExisteRequestBody()
             inValue.Body.chave = chave
             ' Casting to the interface routes the call through the Implements member above rather
             ' than straight to the channel.
-            Dim retVal As DralaLio.dralalio.UsuarioExisteResponse = CType(Me,DralaLio.dralalio.servicesSoap).UsuarioExiste(inValue)
+            Dim retVal As Global.DralaLio.dralalio.UsuarioExisteResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).UsuarioExiste(inValue)
             ' Unwraps the single result field. A response that arrives without a body would throw
             ' a NullReferenceException here.
             Return retVal.Body.UsuarioExisteResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_UsuarioExisteAsync(ByVal request As DralaLio.dralalio.UsuarioExisteRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.UsuarioExisteResponse) Implements DralaLio.dralalio.servicesSoap.UsuarioExisteAsync
+        Function dralalio_servicesSoap_UsuarioExisteAsync(ByVal request As Global.DralaLio.dralalio.UsuarioExisteRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.UsuarioExisteResponse) Implements Global.DralaLio.dralalio.servicesSoap.UsuarioExisteAsync
             Return MyBase.Channel.UsuarioExisteAsync(request)
         End Function
         
@@ -96,15 +96,15 @@ Namespace dralalio
         ''' Body.UsuarioExisteResult after awaiting. Service faults surface when the task is awaited
         ''' or its Result is read.
         ''' </summary>
-        Public Function UsuarioExisteAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.UsuarioExisteResponse)
-            Dim inValue As DralaLio.dralalio.UsuarioExisteRequest = New DralaLio.dralalio.UsuarioExisteRequest()
-            inValue.Body = New DralaLio.dralalio.UsuarioExisteRequestBody()
+        Public Function UsuarioExisteAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.UsuarioExisteResponse)
+            Dim inValue As Global.DralaLio.dralalio.UsuarioExisteRequest = New Global.DralaLio.dralalio.UsuarioExisteRequest()
+            inValue.Body = New Global.DralaLio.dralalio.UsuarioExisteRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).UsuarioExisteAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).UsuarioExisteAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_CriaUsuario(ByVal request As DralaLio.dralalio.CriaUsuarioRequest) As DralaLio.dralalio.CriaUsuarioResponse Implements DralaLio.dralalio.servicesSoap.CriaUsuario
+        Function dralalio_servicesSoap_CriaUsuario(ByVal request As Global.DralaLio.dralalio.CriaUsuarioRequest) As Global.DralaLio.dralalio.CriaUsuarioResponse Implements Global.DralaLio.dralalio.servicesSoap.CriaUsuario
             Return MyBase.Channel.CriaUsuario(request)
         End Function
         
@@ -114,30 +114,30 @@ Namespace dralalio
         ''' that already exists.
         ''' </summary>
         Public Function CriaUsuario(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.CriaUsuarioRequest = New DralaLio.dralalio.CriaUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.CriaUsuarioRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.CriaUsuarioRequest = New Global.DralaLio.dralalio.CriaUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.CriaUsuarioRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.CriaUsuarioResponse = CType(Me,DralaLio.dralalio.servicesSoap).CriaUsuario(inValue)
+            Dim retVal As Global.DralaLio.dralalio.CriaUsuarioResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).CriaUsuario(inValue)
             Return retVal.Body.CriaUsuarioResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_CriaUsuarioAsync(ByVal request As DralaLio.dralalio.CriaUsuarioRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.CriaUsuarioResponse) Implements DralaLio.dralalio.servicesSoap.CriaUsuarioAsync
+        Function dralalio_servicesSoap_CriaUsuarioAsync(ByVal request As Global.DralaLio.dralalio.CriaUsuarioRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.CriaUsuarioResponse) Implements Global.DralaLio.dralalio.servicesSoap.CriaUsuarioAsync
             Return MyBase.Channel.CriaUsuarioAsync(request)
         End Function
         
         ''' <summary>
         ''' Returns the response task itself; the Boolean is in Body.CriaUsuarioResult.
         ''' </summary>
-        Public Function CriaUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.CriaUsuarioResponse)
-            Dim inValue As DralaLio.dralalio.CriaUsuarioRequest = New DralaLio.dralalio.CriaUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.CriaUsuarioRequestBody()
+        Public Function CriaUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.CriaUsuarioResponse)
+            Dim inValue As Global.DralaLio.dralalio.CriaUsuarioRequest = New Global.DralaLio.dralalio.CriaUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.CriaUsuarioRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).CriaUsuarioAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).CriaUsuarioAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_GrupoExiste(ByVal request As DralaLio.dralalio.GrupoExisteRequest) As DralaLio.dralalio.GrupoExisteResponse Implements DralaLio.dralalio.servicesSoap.GrupoExiste
+        Function dralalio_servicesSoap_GrupoExiste(ByVal request As Global.DralaLio.dralalio.GrupoExisteRequest) As Global.DralaLio.dralalio.GrupoExisteResponse Implements Global.DralaLio.dralalio.servicesSoap.GrupoExiste
             Return MyBase.Channel.GrupoExiste(request)
         End Function
         
@@ -146,27 +146,27 @@ Namespace dralalio
         ''' a round trip.
         ''' </summary>
         Public Function GrupoExiste(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.GrupoExisteRequest = New DralaLio.dralalio.GrupoExisteRequest()
-            inValue.Body = New DralaLio.dralalio.GrupoExisteRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.GrupoExisteRequest = New Global.DralaLio.dralalio.GrupoExisteRequest()
+            inValue.Body = New Global.DralaLio.dralalio.GrupoExisteRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.GrupoExisteResponse = CType(Me,DralaLio.dralalio.servicesSoap).GrupoExiste(inValue)
+            Dim retVal As Global.DralaLio.dralalio.GrupoExisteResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).GrupoExiste(inValue)
             Return retVal.Body.GrupoExisteResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_GrupoExisteAsync(ByVal request As DralaLio.dralalio.GrupoExisteRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.GrupoExisteResponse) Implements DralaLio.dralalio.servicesSoap.GrupoExisteAsync
+        Function dralalio_servicesSoap_GrupoExisteAsync(ByVal request As Global.DralaLio.dralalio.GrupoExisteRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.GrupoExisteResponse) Implements Global.DralaLio.dralalio.servicesSoap.GrupoExisteAsync
             Return MyBase.Channel.GrupoExisteAsync(request)
         End Function
         
-        Public Function GrupoExisteAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.GrupoExisteResponse)
-            Dim inValue As DralaLio.dralalio.GrupoExisteRequest = New DralaLio.dralalio.GrupoExisteRequest()
-            inValue.Body = New DralaLio.dralalio.GrupoExisteRequestBody()
+        Public Function GrupoExisteAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.GrupoExisteResponse)
+            Dim inValue As Global.DralaLio.dralalio.GrupoExisteRequest = New Global.DralaLio.dralalio.GrupoExisteRequest()
+            inValue.Body = New Global.DralaLio.dralalio.GrupoExisteRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).GrupoExisteAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).GrupoExisteAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_CriaGrupo(ByVal request As DralaLio.dralalio.CriaGrupoRequest) As DralaLio.dralalio.CriaGrupoResponse Implements DralaLio.dralalio.servicesSoap.CriaGrupo
+        Function dralalio_servicesSoap_CriaGrupo(ByVal request As Global.DralaLio.dralalio.CriaGrupoRequest) As Global.DralaLio.dralalio.CriaGrupoResponse Implements Global.DralaLio.dralalio.servicesSoap.CriaGrupo
             Return MyBase.Channel.CriaGrupo(request)
         End Function
         
@@ -175,27 +175,27 @@ Namespace dralalio
         ''' now exists.
         ''' </summary>
         Public Function CriaGrupo(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.CriaGrupoRequest = New DralaLio.dralalio.CriaGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.CriaGrupoRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.CriaGrupoRequest = New Global.DralaLio.dralalio.CriaGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.CriaGrupoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.CriaGrupoResponse = CType(Me,DralaLio.dralalio.servicesSoap).CriaGrupo(inValue)
+            Dim retVal As Global.DralaLio.dralalio.CriaGrupoResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).CriaGrupo(inValue)
             Return retVal.Body.CriaGrupoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_CriaGrupoAsync(ByVal request As DralaLio.dralalio.CriaGrupoRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.CriaGrupoResponse) Implements DralaLio.dralalio.servicesSoap.CriaGrupoAsync
+        Function dralalio_servicesSoap_CriaGrupoAsync(ByVal request As Global.DralaLio.dralalio.CriaGrupoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.CriaGrupoResponse) Implements Global.DralaLio.dralalio.servicesSoap.CriaGrupoAsync
             Return MyBase.Channel.CriaGrupoAsync(request)
         End Function
         
-        Public Function CriaGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.CriaGrupoResponse)
-            Dim inValue As DralaLio.dralalio.CriaGrupoRequest = New DralaLio.dralalio.CriaGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.CriaGrupoRequestBody()
+        Public Function CriaGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.CriaGrupoResponse)
+            Dim inValue As Global.DralaLio.dralalio.CriaGrupoRequest = New Global.DralaLio.dralalio.CriaGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.CriaGrupoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).CriaGrupoAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).CriaGrupoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaGrupo(ByVal request As DralaLio.dralalio.ApagaGrupoRequest) As DralaLio.dralalio.ApagaGrupoResponse Implements DralaLio.dralalio.servicesSoap.ApagaGrupo
+        Function dralalio_servicesSoap_ApagaGrupo(ByVal request As Global.DralaLio.dralalio.ApagaGrupoRequest) As Global.DralaLio.dralalio.ApagaGrupoResponse Implements Global.DralaLio.dralalio.servicesSoap.ApagaGrupo
             Return MyBase.Channel.ApagaGrupo(request)
         End Function
         
@@ -204,30 +204,30 @@ Namespace dralalio
         ''' false even though the first attempt succeeded.
         ''' </summary>
         Public Function ApagaGrupo(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.ApagaGrupoRequest = New DralaLio.dralalio.ApagaGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaGrupoRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.ApagaGrupoRequest = New Global.DralaLio.dralalio.ApagaGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaGrupoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.ApagaGrupoResponse = CType(Me,DralaLio.dralalio.servicesSoap).ApagaGrupo(inValue)
+            Dim retVal As Global.DralaLio.dralalio.ApagaGrupoResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaGrupo(inValue)
             Return retVal.Body.ApagaGrupoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaGrupoAsync(ByVal request As DralaLio.dralalio.ApagaGrupoRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaGrupoResponse) Implements DralaLio.dralalio.servicesSoap.ApagaGrupoAsync
+        Function dralalio_servicesSoap_ApagaGrupoAsync(ByVal request As Global.DralaLio.dralalio.ApagaGrupoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaGrupoResponse) Implements Global.DralaLio.dralalio.servicesSoap.ApagaGrupoAsync
             Return MyBase.Channel.ApagaGrupoAsync(request)
         End Function
         
         ''' <summary>
         ''' The caller must unwrap Body.ApagaGrupoResult from the completed task.
         ''' </summary>
-        Public Function ApagaGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaGrupoResponse)
-            Dim inValue As DralaLio.dralalio.ApagaGrupoRequest = New DralaLio.dralalio.ApagaGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaGrupoRequestBody()
+        Public Function ApagaGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaGrupoResponse)
+            Dim inValue As Global.DralaLio.dralalio.ApagaGrupoRequest = New Global.DralaLio.dralalio.ApagaGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaGrupoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).ApagaGrupoAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaGrupoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_IncluiUsuarioNoGrupo(ByVal request As DralaLio.dralalio.IncluiUsuarioNoGrupoRequest) As DralaLio.dralalio.IncluiUsuarioNoGrupoResponse Implements DralaLio.dralalio.servicesSoap.IncluiUsuarioNoGrupo
+        Function dralalio_servicesSoap_IncluiUsuarioNoGrupo(ByVal request As Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequest) As Global.DralaLio.dralalio.IncluiUsuarioNoGrupoResponse Implements Global.DralaLio.dralalio.servicesSoap.IncluiUsuarioNoGrupo
             Return MyBase.Channel.IncluiUsuarioNoGrupo(request)
         End Function
         
@@ -236,27 +236,27 @@ Namespace dralalio
         ''' such check would need separate calls to UsuarioExiste or GrupoExiste.
         ''' </summary>
         Public Function IncluiUsuarioNoGrupo(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.IncluiUsuarioNoGrupoRequest = New DralaLio.dralalio.IncluiUsuarioNoGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.IncluiUsuarioNoGrupoRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequest = New Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.IncluiUsuarioNoGrupoResponse = CType(Me,DralaLio.dralalio.servicesSoap).IncluiUsuarioNoGrupo(inValue)
+            Dim retVal As Global.DralaLio.dralalio.IncluiUsuarioNoGrupoResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).IncluiUsuarioNoGrupo(inValue)
             Return retVal.Body.IncluiUsuarioNoGrupoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_IncluiUsuarioNoGrupoAsync(ByVal request As DralaLio.dralalio.IncluiUsuarioNoGrupoRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.IncluiUsuarioNoGrupoResponse) Implements DralaLio.dralalio.servicesSoap.IncluiUsuarioNoGrupoAsync
+        Function dralalio_servicesSoap_IncluiUsuarioNoGrupoAsync(ByVal request As Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.IncluiUsuarioNoGrupoResponse) Implements Global.DralaLio.dralalio.servicesSoap.IncluiUsuarioNoGrupoAsync
             Return MyBase.Channel.IncluiUsuarioNoGrupoAsync(request)
         End Function
         
-        Public Function IncluiUsuarioNoGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.IncluiUsuarioNoGrupoResponse)
-            Dim inValue As DralaLio.dralalio.IncluiUsuarioNoGrupoRequest = New DralaLio.dralalio.IncluiUsuarioNoGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.IncluiUsuarioNoGrupoRequestBody()
+        Public Function IncluiUsuarioNoGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.IncluiUsuarioNoGrupoResponse)
+            Dim inValue As Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequest = New Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.IncluiUsuarioNoGrupoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).IncluiUsuarioNoGrupoAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).IncluiUsuarioNoGrupoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ExcluiUsuarioDoGrupo(ByVal request As DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest) As DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse Implements DralaLio.dralalio.servicesSoap.ExcluiUsuarioDoGrupo
+        Function dralalio_servicesSoap_ExcluiUsuarioDoGrupo(ByVal request As Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest) As Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse Implements Global.DralaLio.dralalio.servicesSoap.ExcluiUsuarioDoGrupo
             Return MyBase.Channel.ExcluiUsuarioDoGrupo(request)
         End Function
         
@@ -264,27 +264,27 @@ Namespace dralalio
         ''' Mirrors IncluiUsuarioNoGrupo, with the same Boolean contract.
         ''' </summary>
         Public Function ExcluiUsuarioDoGrupo(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest = New DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.ExcluiUsuarioDoGrupoRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest = New Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse = CType(Me,DralaLio.dralalio.servicesSoap).ExcluiUsuarioDoGrupo(inValue)
+            Dim retVal As Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).ExcluiUsuarioDoGrupo(inValue)
             Return retVal.Body.ExcluiUsuarioDoGrupoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ExcluiUsuarioDoGrupoAsync(ByVal request As DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse) Implements DralaLio.dralalio.servicesSoap.ExcluiUsuarioDoGrupoAsync
+        Function dralalio_servicesSoap_ExcluiUsuarioDoGrupoAsync(ByVal request As Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse) Implements Global.DralaLio.dralalio.servicesSoap.ExcluiUsuarioDoGrupoAsync
             Return MyBase.Channel.ExcluiUsuarioDoGrupoAsync(request)
         End Function
         
-        Public Function ExcluiUsuarioDoGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse)
-            Dim inValue As DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest = New DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.ExcluiUsuarioDoGrupoRequestBody()
+        Public Function ExcluiUsuarioDoGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoResponse)
+            Dim inValue As Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest = New Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ExcluiUsuarioDoGrupoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).ExcluiUsuarioDoGrupoAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).ExcluiUsuarioDoGrupoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_GruposDoUsuario(ByVal request As DralaLio.dralalio.GruposDoUsuarioRequest) As DralaLio.dralalio.GruposDoUsuarioResponse Implements DralaLio.dralalio.servicesSoap.GruposDoUsuario
+        Function dralalio_servicesSoap_GruposDoUsuario(ByVal request As Global.DralaLio.dralalio.GruposDoUsuarioRequest) As Global.DralaLio.dralalio.GruposDoUsuarioResponse Implements Global.DralaLio.dralalio.servicesSoap.GruposDoUsuario
             Return MyBase.Channel.GruposDoUsuario(request)
         End Function
         
@@ -293,31 +293,31 @@ Namespace dralalio
         ''' the reply, so callers must test or cast it before use.
         ''' </summary>
         Public Function GruposDoUsuario(ByVal chave As String) As Object
-            Dim inValue As DralaLio.dralalio.GruposDoUsuarioRequest = New DralaLio.dralalio.GruposDoUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.GruposDoUsuarioRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.GruposDoUsuarioRequest = New Global.DralaLio.dralalio.GruposDoUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.GruposDoUsuarioRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.GruposDoUsuarioResponse = CType(Me,DralaLio.dralalio.servicesSoap).GruposDoUsuario(inValue)
+            Dim retVal As Global.DralaLio.dralalio.GruposDoUsuarioResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).GruposDoUsuario(inValue)
             ' Passed through as received. A Nothing result reaches the caller unchanged.
             Return retVal.Body.GruposDoUsuarioResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_GruposDoUsuarioAsync(ByVal request As DralaLio.dralalio.GruposDoUsuarioRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.GruposDoUsuarioResponse) Implements DralaLio.dralalio.servicesSoap.GruposDoUsuarioAsync
+        Function dralalio_servicesSoap_GruposDoUsuarioAsync(ByVal request As Global.DralaLio.dralalio.GruposDoUsuarioRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.GruposDoUsuarioResponse) Implements Global.DralaLio.dralalio.servicesSoap.GruposDoUsuarioAsync
             Return MyBase.Channel.GruposDoUsuarioAsync(request)
         End Function
         
         ''' <summary>
         ''' The task's Body.GruposDoUsuarioResult carries the same untyped Object as the sync form.
         ''' </summary>
-        Public Function GruposDoUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.GruposDoUsuarioResponse)
-            Dim inValue As DralaLio.dralalio.GruposDoUsuarioRequest = New DralaLio.dralalio.GruposDoUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.GruposDoUsuarioRequestBody()
+        Public Function GruposDoUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.GruposDoUsuarioResponse)
+            Dim inValue As Global.DralaLio.dralalio.GruposDoUsuarioRequest = New Global.DralaLio.dralalio.GruposDoUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.GruposDoUsuarioRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).GruposDoUsuarioAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).GruposDoUsuarioAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_UsuarioEstaNoGrupo(ByVal request As DralaLio.dralalio.UsuarioEstaNoGrupoRequest) As DralaLio.dralalio.UsuarioEstaNoGrupoResponse Implements DralaLio.dralalio.servicesSoap.UsuarioEstaNoGrupo
+        Function dralalio_servicesSoap_UsuarioEstaNoGrupo(ByVal request As Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequest) As Global.DralaLio.dralalio.UsuarioEstaNoGrupoResponse Implements Global.DralaLio.dralalio.servicesSoap.UsuarioEstaNoGrupo
             Return MyBase.Channel.UsuarioEstaNoGrupo(request)
         End Function
         
@@ -325,27 +325,27 @@ Namespace dralalio
         ''' Single membership check per call. Checking many pairs means one round trip each.
         ''' </summary>
         Public Function UsuarioEstaNoGrupo(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.UsuarioEstaNoGrupoRequest = New DralaLio.dralalio.UsuarioEstaNoGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.UsuarioEstaNoGrupoRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequest = New Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.UsuarioEstaNoGrupoResponse = CType(Me,DralaLio.dralalio.servicesSoap).UsuarioEstaNoGrupo(inValue)
+            Dim retVal As Global.DralaLio.dralalio.UsuarioEstaNoGrupoResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).UsuarioEstaNoGrupo(inValue)
             Return retVal.Body.UsuarioEstaNoGrupoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_UsuarioEstaNoGrupoAsync(ByVal request As DralaLio.dralalio.UsuarioEstaNoGrupoRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.UsuarioEstaNoGrupoResponse) Implements DralaLio.dralalio.servicesSoap.UsuarioEstaNoGrupoAsync
+        Function dralalio_servicesSoap_UsuarioEstaNoGrupoAsync(ByVal request As Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.UsuarioEstaNoGrupoResponse) Implements Global.DralaLio.dralalio.servicesSoap.UsuarioEstaNoGrupoAsync
             Return MyBase.Channel.UsuarioEstaNoGrupoAsync(request)
         End Function
         
-        Public Function UsuarioEstaNoGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.UsuarioEstaNoGrupoResponse)
-            Dim inValue As DralaLio.dralalio.UsuarioEstaNoGrupoRequest = New DralaLio.dralalio.UsuarioEstaNoGrupoRequest()
-            inValue.Body = New DralaLio.dralalio.UsuarioEstaNoGrupoRequestBody()
+        Public Function UsuarioEstaNoGrupoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.UsuarioEstaNoGrupoResponse)
+            Dim inValue As Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequest = New Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.UsuarioEstaNoGrupoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).UsuarioEstaNoGrupoAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).UsuarioEstaNoGrupoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_AlteraDadosUsuario(ByVal request As DralaLio.dralalio.AlteraDadosUsuarioRequest) As DralaLio.dralalio.AlteraDadosUsuarioResponse Implements DralaLio.dralalio.servicesSoap.AlteraDadosUsuario
+        Function dralalio_servicesSoap_AlteraDadosUsuario(ByVal request As Global.DralaLio.dralalio.AlteraDadosUsuarioRequest) As Global.DralaLio.dralalio.AlteraDadosUsuarioResponse Implements Global.DralaLio.dralalio.servicesSoap.AlteraDadosUsuario
             Return MyBase.Channel.AlteraDadosUsuario(request)
         End Function
         
@@ -354,27 +354,27 @@ Namespace dralalio
         ''' because the body has no other field.
         ''' </summary>
         Public Function AlteraDadosUsuario(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.AlteraDadosUsuarioRequest = New DralaLio.dralalio.AlteraDadosUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.AlteraDadosUsuarioRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.AlteraDadosUsuarioRequest = New Global.DralaLio.dralalio.AlteraDadosUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.AlteraDadosUsuarioRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.AlteraDadosUsuarioResponse = CType(Me,DralaLio.dralalio.servicesSoap).AlteraDadosUsuario(inValue)
+            Dim retVal As Global.DralaLio.dralalio.AlteraDadosUsuarioResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).AlteraDadosUsuario(inValue)
             Return retVal.Body.AlteraDadosUsuarioResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_AlteraDadosUsuarioAsync(ByVal request As DralaLio.dralalio.AlteraDadosUsuarioRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.AlteraDadosUsuarioResponse) Implements DralaLio.dralalio.servicesSoap.AlteraDadosUsuarioAsync
+        Function dralalio_servicesSoap_AlteraDadosUsuarioAsync(ByVal request As Global.DralaLio.dralalio.AlteraDadosUsuarioRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.AlteraDadosUsuarioResponse) Implements Global.DralaLio.dralalio.servicesSoap.AlteraDadosUsuarioAsync
             Return MyBase.Channel.AlteraDadosUsuarioAsync(request)
         End Function
         
-        Public Function AlteraDadosUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.AlteraDadosUsuarioResponse)
-            Dim inValue As DralaLio.dralalio.AlteraDadosUsuarioRequest = New DralaLio.dralalio.AlteraDadosUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.AlteraDadosUsuarioRequestBody()
+        Public Function AlteraDadosUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.AlteraDadosUsuarioResponse)
+            Dim inValue As Global.DralaLio.dralalio.AlteraDadosUsuarioRequest = New Global.DralaLio.dralalio.AlteraDadosUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.AlteraDadosUsuarioRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).AlteraDadosUsuarioAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).AlteraDadosUsuarioAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_AlteraSenhaUsuario(ByVal request As DralaLio.dralalio.AlteraSenhaUsuarioRequest) As DralaLio.dralalio.AlteraSenhaUsuarioResponse Implements DralaLio.dralalio.servicesSoap.AlteraSenhaUsuario
+        Function dralalio_servicesSoap_AlteraSenhaUsuario(ByVal request As Global.DralaLio.dralalio.AlteraSenhaUsuarioRequest) As Global.DralaLio.dralalio.AlteraSenhaUsuarioResponse Implements Global.DralaLio.dralalio.servicesSoap.AlteraSenhaUsuario
             Return MyBase.Channel.AlteraSenhaUsuario(request)
         End Function
         
@@ -383,27 +383,27 @@ Namespace dralalio
         ''' transit depends on the binding's security settings.
         ''' </summary>
         Public Function AlteraSenhaUsuario(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.AlteraSenhaUsuarioRequest = New DralaLio.dralalio.AlteraSenhaUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.AlteraSenhaUsuarioRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.AlteraSenhaUsuarioRequest = New Global.DralaLio.dralalio.AlteraSenhaUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.AlteraSenhaUsuarioRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.AlteraSenhaUsuarioResponse = CType(Me,DralaLio.dralalio.servicesSoap).AlteraSenhaUsuario(inValue)
+            Dim retVal As Global.DralaLio.dralalio.AlteraSenhaUsuarioResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).AlteraSenhaUsuario(inValue)
             Return retVal.Body.AlteraSenhaUsuarioResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_AlteraSenhaUsuarioAsync(ByVal request As DralaLio.dralalio.AlteraSenhaUsuarioRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.AlteraSenhaUsuarioResponse) Implements DralaLio.dralalio.servicesSoap.AlteraSenhaUsuarioAsync
+        Function dralalio_servicesSoap_AlteraSenhaUsuarioAsync(ByVal request As Global.DralaLio.dralalio.AlteraSenhaUsuarioRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.AlteraSenhaUsuarioResponse) Implements Global.DralaLio.dralalio.servicesSoap.AlteraSenhaUsuarioAsync
             Return MyBase.Channel.AlteraSenhaUsuarioAsync(request)
         End Function
         
-        Public Function AlteraSenhaUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.AlteraSenhaUsuarioResponse)
-            Dim inValue As DralaLio.dralalio.AlteraSenhaUsuarioRequest = New DralaLio.dralalio.AlteraSenhaUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.AlteraSenhaUsuarioRequestBody()
+        Public Function AlteraSenhaUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.AlteraSenhaUsuarioResponse)
+            Dim inValue As Global.DralaLio.dralalio.AlteraSenhaUsuarioRequest = New Global.DralaLio.dralalio.AlteraSenhaUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.AlteraSenhaUsuarioRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).AlteraSenhaUsuarioAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).AlteraSenhaUsuarioAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaUsuario(ByVal request As DralaLio.dralalio.ApagaUsuarioRequest) As DralaLio.dralalio.ApagaUsuarioResponse Implements DralaLio.dralalio.servicesSoap.ApagaUsuario
+        Function dralalio_servicesSoap_ApagaUsuario(ByVal request As Global.DralaLio.dralalio.ApagaUsuarioRequest) As Global.DralaLio.dralalio.ApagaUsuarioResponse Implements Global.DralaLio.dralalio.servicesSoap.ApagaUsuario
             Return MyBase.Channel.ApagaUsuario(request)
         End Function
         
@@ -412,27 +412,27 @@ Namespace dralalio
         ''' UsuarioExiste before retrying.
         ''' </summary>
         Public Function ApagaUsuario(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.ApagaUsuarioRequest = New DralaLio.dralalio.ApagaUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaUsuarioRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.ApagaUsuarioRequest = New Global.DralaLio.dralalio.ApagaUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaUsuarioRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.ApagaUsuarioResponse = CType(Me,DralaLio.dralalio.servicesSoap).ApagaUsuario(inValue)
+            Dim retVal As Global.DralaLio.dralalio.ApagaUsuarioResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaUsuario(inValue)
             Return retVal.Body.ApagaUsuarioResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaUsuarioAsync(ByVal request As DralaLio.dralalio.ApagaUsuarioRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaUsuarioResponse) Implements DralaLio.dralalio.servicesSoap.ApagaUsuarioAsync
+        Function dralalio_servicesSoap_ApagaUsuarioAsync(ByVal request As Global.DralaLio.dralalio.ApagaUsuarioRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaUsuarioResponse) Implements Global.DralaLio.dralalio.servicesSoap.ApagaUsuarioAsync
             Return MyBase.Channel.ApagaUsuarioAsync(request)
         End Function
         
-        Public Function ApagaUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaUsuarioResponse)
-            Dim inValue As DralaLio.dralalio.ApagaUsuarioRequest = New DralaLio.dralalio.ApagaUsuarioRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaUsuarioRequestBody()
+        Public Function ApagaUsuarioAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaUsuarioResponse)
+            Dim inValue As Global.DralaLio.dralalio.ApagaUsuarioRequest = New Global.DralaLio.dralalio.ApagaUsuarioRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaUsuarioRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).ApagaUsuarioAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaUsuarioAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaUsuariosVinculados(ByVal request As DralaLio.dralalio.ApagaUsuariosVinculadosRequest) As DralaLio.dralalio.ApagaUsuariosVinculadosResponse Implements DralaLio.dralalio.servicesSoap.ApagaUsuariosVinculados
+        Function dralalio_servicesSoap_ApagaUsuariosVinculados(ByVal request As Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequest) As Global.DralaLio.dralalio.ApagaUsuariosVinculadosResponse Implements Global.DralaLio.dralalio.servicesSoap.ApagaUsuariosVinculados
             Return MyBase.Channel.ApagaUsuariosVinculados(request)
         End Function
         
@@ -441,31 +441,31 @@ Namespace dralalio
         ''' use.
         ''' </summary>
         Public Function ApagaUsuariosVinculados(ByVal chave As String) As Object
-            Dim inValue As DralaLio.dralalio.ApagaUsuariosVinculadosRequest = New DralaLio.dralalio.ApagaUsuariosVinculadosRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaUsuariosVinculadosRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequest = New Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.ApagaUsuariosVinculadosResponse = CType(Me,DralaLio.dralalio.servicesSoap).ApagaUsuariosVinculados(inValue)
+            Dim retVal As Global.DralaLio.dralalio.ApagaUsuariosVinculadosResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaUsuariosVinculados(inValue)
             ' Passed through as received, with no conversion or Nothing check.
             Return retVal.Body.ApagaUsuariosVinculadosResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaUsuariosVinculadosAsync(ByVal request As DralaLio.dralalio.ApagaUsuariosVinculadosRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaUsuariosVinculadosResponse) Implements DralaLio.dralalio.servicesSoap.ApagaUsuariosVinculadosAsync
+        Function dralalio_servicesSoap_ApagaUsuariosVinculadosAsync(ByVal request As Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaUsuariosVinculadosResponse) Implements Global.DralaLio.dralalio.servicesSoap.ApagaUsuariosVinculadosAsync
             Return MyBase.Channel.ApagaUsuariosVinculadosAsync(request)
         End Function
         
         ''' <summary>
         ''' The task result wraps the same untyped Object in Body.ApagaUsuariosVinculadosResult.
         ''' </summary>
-        Public Function ApagaUsuariosVinculadosAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaUsuariosVinculadosResponse)
-            Dim inValue As DralaLio.dralalio.ApagaUsuariosVinculadosRequest = New DralaLio.dralalio.ApagaUsuariosVinculadosRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaUsuariosVinculadosRequestBody()
+        Public Function ApagaUsuariosVinculadosAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaUsuariosVinculadosResponse)
+            Dim inValue As Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequest = New Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaUsuariosVinculadosRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).ApagaUsuariosVinculadosAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaUsuariosVinculadosAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_CriaEstruturaPastas(ByVal request As DralaLio.dralalio.CriaEstruturaPastasRequest) As DralaLio.dralalio.CriaEstruturaPastasResponse Implements DralaLio.dralalio.servicesSoap.CriaEstruturaPastas
+        Function dralalio_servicesSoap_CriaEstruturaPastas(ByVal request As Global.DralaLio.dralalio.CriaEstruturaPastasRequest) As Global.DralaLio.dralalio.CriaEstruturaPastasResponse Implements Global.DralaLio.dralalio.servicesSoap.CriaEstruturaPastas
             Return MyBase.Channel.CriaEstruturaPastas(request)
         End Function
         
@@ -474,27 +474,27 @@ Namespace dralalio
         ''' nothing else is sent.
         ''' </summary>
         Public Function CriaEstruturaPastas(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.CriaEstruturaPastasRequest = New DralaLio.dralalio.CriaEstruturaPastasRequest()
-            inValue.Body = New DralaLio.dralalio.CriaEstruturaPastasRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.CriaEstruturaPastasRequest = New Global.DralaLio.dralalio.CriaEstruturaPastasRequest()
+            inValue.Body = New Global.DralaLio.dralalio.CriaEstruturaPastasRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.CriaEstruturaPastasResponse = CType(Me,DralaLio.dralalio.servicesSoap).CriaEstruturaPastas(inValue)
+            Dim retVal As Global.DralaLio.dralalio.CriaEstruturaPastasResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).CriaEstruturaPastas(inValue)
             Return retVal.Body.CriaEstruturaPastasResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_CriaEstruturaPastasAsync(ByVal request As DralaLio.dralalio.CriaEstruturaPastasRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.CriaEstruturaPastasResponse) Implements DralaLio.dralalio.servicesSoap.CriaEstruturaPastasAsync
+        Function dralalio_servicesSoap_CriaEstruturaPastasAsync(ByVal request As Global.DralaLio.dralalio.CriaEstruturaPastasRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.CriaEstruturaPastasResponse) Implements Global.DralaLio.dralalio.servicesSoap.CriaEstruturaPastasAsync
             Return MyBase.Channel.CriaEstruturaPastasAsync(request)
         End Function
         
-        Public Function CriaEstruturaPastasAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.CriaEstruturaPastasResponse)
-            Dim inValue As DralaLio.dralalio.CriaEstruturaPastasRequest = New DralaLio.dralalio.CriaEstruturaPastasRequest()
-            inValue.Body = New DralaLio.dralalio.CriaEstruturaPastasRequestBody()
+        Public Function CriaEstruturaPastasAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.CriaEstruturaPastasResponse)
+            Dim inValue As Global.DralaLio.dralalio.CriaEstruturaPastasRequest = New Global.DralaLio.dralalio.CriaEstruturaPastasRequest()
+            inValue.Body = New Global.DralaLio.dralalio.CriaEstruturaPastasRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).CriaEstruturaPastasAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).CriaEstruturaPastasAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaEstruturaPastas(ByVal request As DralaLio.dralalio.ApagaEstruturaPastasRequest) As DralaLio.dralalio.ApagaEstruturaPastasResponse Implements DralaLio.dralalio.servicesSoap.ApagaEstruturaPastas
+        Function dralalio_servicesSoap_ApagaEstruturaPastas(ByVal request As Global.DralaLio.dralalio.ApagaEstruturaPastasRequest) As Global.DralaLio.dralalio.ApagaEstruturaPastasResponse Implements Global.DralaLio.dralalio.servicesSoap.ApagaEstruturaPastas
             Return MyBase.Channel.ApagaEstruturaPastas(request)
         End Function
         
@@ -503,27 +503,27 @@ Namespace dralalio
         ''' false for a tree the first call already removed.
         ''' </summary>
         Public Function ApagaEstruturaPastas(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.ApagaEstruturaPastasRequest = New DralaLio.dralalio.ApagaEstruturaPastasRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaEstruturaPastasRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.ApagaEstruturaPastasRequest = New Global.DralaLio.dralalio.ApagaEstruturaPastasRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaEstruturaPastasRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.ApagaEstruturaPastasResponse = CType(Me,DralaLio.dralalio.servicesSoap).ApagaEstruturaPastas(inValue)
+            Dim retVal As Global.DralaLio.dralalio.ApagaEstruturaPastasResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaEstruturaPastas(inValue)
             Return retVal.Body.ApagaEstruturaPastasResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaEstruturaPastasAsync(ByVal request As DralaLio.dralalio.ApagaEstruturaPastasRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaEstruturaPastasResponse) Implements DralaLio.dralalio.servicesSoap.ApagaEstruturaPastasAsync
+        Function dralalio_servicesSoap_ApagaEstruturaPastasAsync(ByVal request As Global.DralaLio.dralalio.ApagaEstruturaPastasRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaEstruturaPastasResponse) Implements Global.DralaLio.dralalio.servicesSoap.ApagaEstruturaPastasAsync
             Return MyBase.Channel.ApagaEstruturaPastasAsync(request)
         End Function
         
-        Public Function ApagaEstruturaPastasAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaEstruturaPastasResponse)
-            Dim inValue As DralaLio.dralalio.ApagaEstruturaPastasRequest = New DralaLio.dralalio.ApagaEstruturaPastasRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaEstruturaPastasRequestBody()
+        Public Function ApagaEstruturaPastasAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaEstruturaPastasResponse)
+            Dim inValue As Global.DralaLio.dralalio.ApagaEstruturaPastasRequest = New Global.DralaLio.dralalio.ApagaEstruturaPastasRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaEstruturaPastasRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).ApagaEstruturaPastasAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaEstruturaPastasAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaArquivo(ByVal request As DralaLio.dralalio.ApagaArquivoRequest) As DralaLio.dralalio.ApagaArquivoResponse Implements DralaLio.dralalio.servicesSoap.ApagaArquivo
+        Function dralalio_servicesSoap_ApagaArquivo(ByVal request As Global.DralaLio.dralalio.ApagaArquivoRequest) As Global.DralaLio.dralalio.ApagaArquivoResponse Implements Global.DralaLio.dralalio.servicesSoap.ApagaArquivo
             Return MyBase.Channel.ApagaArquivo(request)
         End Function
         
@@ -532,30 +532,30 @@ Namespace dralalio
         ''' leaves the outcome unknown.
         ''' </summary>
         Public Function ApagaArquivo(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.ApagaArquivoRequest = New DralaLio.dralalio.ApagaArquivoRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaArquivoRequestBody()
+            Dim inValue As Global.DralaLio.dralalio.ApagaArquivoRequest = New Global.DralaLio.dralalio.ApagaArquivoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaArquivoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.ApagaArquivoResponse = CType(Me,DralaLio.dralalio.servicesSoap).ApagaArquivo(inValue)
+            Dim retVal As Global.DralaLio.dralalio.ApagaArquivoResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaArquivo(inValue)
             Return retVal.Body.ApagaArquivoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ApagaArquivoAsync(ByVal request As DralaLio.dralalio.ApagaArquivoRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaArquivoResponse) Implements DralaLio.dralalio.servicesSoap.ApagaArquivoAsync
+        Function dralalio_servicesSoap_ApagaArquivoAsync(ByVal request As Global.DralaLio.dralalio.ApagaArquivoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaArquivoResponse) Implements Global.DralaLio.dralalio.servicesSoap.ApagaArquivoAsync
             Return MyBase.Channel.ApagaArquivoAsync(request)
         End Function
         
         ''' <summary>
         ''' The caller must unwrap Body.ApagaArquivoResult from the completed task.
         ''' </summary>
-        Public Function ApagaArquivoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ApagaArquivoResponse)
-            Dim inValue As DralaLio.dralalio.ApagaArquivoRequest = New DralaLio.dralalio.ApagaArquivoRequest()
-            inValue.Body = New DralaLio.dralalio.ApagaArquivoRequestBody()
+        Public Function ApagaArquivoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ApagaArquivoResponse)
+            Dim inValue As Global.DralaLio.dralalio.ApagaArquivoRequest = New Global.DralaLio.dralalio.ApagaArquivoRequest()
+            inValue.Body = New Global.DralaLio.dralalio.ApagaArquivoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).ApagaArquivoAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).ApagaArquivoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_EncerraGE(ByVal request As DralaLio.dralalio.EncerraGERequest) As DralaLio.dralalio.EncerraGEResponse Implements DralaLio.dralalio.servicesSoap.EncerraGE
+        Function dralalio_servicesSoap_EncerraGE(ByVal request As Global.DralaLio.dralalio.EncerraGERequest) As Global.DralaLio.dralalio.EncerraGEResponse Implements Global.DralaLio.dralalio.servicesSoap.EncerraGE
             Return MyBase.Channel.EncerraGE(request)
         End Function
         
@@ -564,27 +564,27 @@ Namespace dralalio
         ''' answer. Calls made after this one may fail if they depend on that application.
         ''' </summary>
         Public Function EncerraGE(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.EncerraGERequest = New DralaLio.dralalio.EncerraGERequest()
-            inValue.Body = New DralaLio.dralalio.EncerraGERequestBody()
+            Dim inValue As Global.DralaLio.dralalio.EncerraGERequest = New Global.DralaLio.dralalio.EncerraGERequest()
+            inValue.Body = New Global.DralaLio.dralalio.EncerraGERequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.EncerraGEResponse = CType(Me,DralaLio.dralalio.servicesSoap).EncerraGE(inValue)
+            Dim retVal As Global.DralaLio.dralalio.EncerraGEResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).EncerraGE(inValue)
             Return retVal.Body.EncerraGEResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_EncerraGEAsync(ByVal request As DralaLio.dralalio.EncerraGERequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.EncerraGEResponse) Implements DralaLio.dralalio.servicesSoap.EncerraGEAsync
+        Function dralalio_servicesSoap_EncerraGEAsync(ByVal request As Global.DralaLio.dralalio.EncerraGERequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.EncerraGEResponse) Implements Global.DralaLio.dralalio.servicesSoap.EncerraGEAsync
             Return MyBase.Channel.EncerraGEAsync(request)
         End Function
         
-        Public Function EncerraGEAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.EncerraGEResponse)
-            Dim inValue As DralaLio.dralalio.EncerraGERequest = New DralaLio.dralalio.EncerraGERequest()
-            inValue.Body = New DralaLio.dralalio.EncerraGERequestBody()
+        Public Function EncerraGEAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.EncerraGEResponse)
+            Dim inValue As Global.DralaLio.dralalio.EncerraGERequest = New Global.DralaLio.dralalio.EncerraGERequest()
+            inValue.Body = New Global.DralaLio.dralalio.EncerraGERequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).EncerraGEAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).EncerraGEAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_PegaStatusGe(ByVal request As DralaLio.dralalio.PegaStatusGeRequest) As DralaLio.dralalio.PegaStatusGeResponse Implements DralaLio.dralalio.servicesSoap.PegaStatusGe
+        Function dralalio_servicesSoap_PegaStatusGe(ByVal request As Global.DralaLio.dralalio.PegaStatusGeRequest) As Global.DralaLio.dralalio.PegaStatusGeResponse Implements Global.DralaLio.dralalio.servicesSoap.PegaStatusGe
             Return MyBase.Channel.PegaStatusGe(request)
         End Function
         
@@ -592,32 +592,32 @@ Namespace dralalio
         ''' The only operation returning a contract type, StatusDralaLio, which holds whatever fields
         ''' the service fills in.
         ''' </summary>
-        Public Function PegaStatusGe(ByVal chave As String) As DralaLio.dralalio.StatusDralaLio
-            Dim inValue As DralaLio.dralalio.PegaStatusGeRequest = New DralaLio.dralalio.PegaStatusGeRequest()
-            inValue.Body = New DralaLio.dralalio.PegaStatusGeRequestBody()
+        Public Function PegaStatusGe(ByVal chave As String) As Global.DralaLio.dralalio.StatusDralaLio
+            Dim inValue As Global.DralaLio.dralalio.PegaStatusGeRequest = New Global.DralaLio.dralalio.PegaStatusGeRequest()
+            inValue.Body = New Global.DralaLio.dralalio.PegaStatusGeRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.PegaStatusGeResponse = CType(Me,DralaLio.dralalio.servicesSoap).PegaStatusGe(inValue)
+            Dim retVal As Global.DralaLio.dralalio.PegaStatusGeResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).PegaStatusGe(inValue)
             ' Returned as received. A Nothing result reaches the caller unchanged.
             Return retVal.Body.PegaStatusGeResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_PegaStatusGeAsync(ByVal request As DralaLio.dralalio.PegaStatusGeRequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.PegaStatusGeResponse) Implements DralaLio.dralalio.servicesSoap.PegaStatusGeAsync
+        Function dralalio_servicesSoap_PegaStatusGeAsync(ByVal request As Global.DralaLio.dralalio.PegaStatusGeRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.PegaStatusGeResponse) Implements Global.DralaLio.dralalio.servicesSoap.PegaStatusGeAsync
             Return MyBase.Channel.PegaStatusGeAsync(request)
         End Function
         
         ''' <summary>
         ''' The status object is in Body.PegaStatusGeResult of the completed task.
         ''' </summary>
-        Public Function PegaStatusGeAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.PegaStatusGeResponse)
-            Dim inValue As DralaLio.dralalio.PegaStatusGeRequest = New DralaLio.dralalio.PegaStatusGeRequest()
-            inValue.Body = New DralaLio.dralalio.PegaStatusGeRequestBody()
+        Public Function PegaStatusGeAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.PegaStatusGeResponse)
+            Dim inValue As Global.DralaLio.dralalio.PegaStatusGeRequest = New Global.DralaLio.dralalio.PegaStatusGeRequest()
+            inValue.Body = New Global.DralaLio.dralalio.PegaStatusGeRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).PegaStatusGeAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).PegaStatusGeAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ExecutandoGE(ByVal request As DralaLio.dralalio.ExecutandoGERequest) As DralaLio.dralalio.ExecutandoGEResponse Implements DralaLio.dralalio.servicesSoap.ExecutandoGE
+        Function dralalio_servicesSoap_ExecutandoGE(ByVal request As Global.DralaLio.dralalio.ExecutandoGERequest) As Global.DralaLio.dralalio.ExecutandoGEResponse Implements Global.DralaLio.dralalio.servicesSoap.ExecutandoGE
             Return MyBase.Channel.ExecutandoGE(request)
         End Function
         
@@ -626,23 +626,23 @@ Namespace dralalio
         ''' does not guarantee that a following call will find the same state.
         ''' </summary>
         Public Function ExecutandoGE(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.dralalio.ExecutandoGERequest = New DralaLio.dralalio.ExecutandoGERequest()
-            inValue.Body = New DralaLio.dralalio.ExecutandoGERequestBody()
+            Dim inValue As Global.DralaLio.dralalio.ExecutandoGERequest = New Global.DralaLio.dralalio.ExecutandoGERequest()
+            inValue.Body = New Global.DralaLio.dralalio.ExecutandoGERequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.dralalio.ExecutandoGEResponse = CType(Me,DralaLio.dralalio.servicesSoap).ExecutandoGE(inValue)
+            Dim retVal As Global.DralaLio.dralalio.ExecutandoGEResponse = CType(Me,Global.DralaLio.dralalio.servicesSoap).ExecutandoGE(inValue)
             Return retVal.Body.ExecutandoGEResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Function dralalio_servicesSoap_ExecutandoGEAsync(ByVal request As DralaLio.dralalio.ExecutandoGERequest) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ExecutandoGEResponse) Implements DralaLio.dralalio.servicesSoap.ExecutandoGEAsync
+        Function dralalio_servicesSoap_ExecutandoGEAsync(ByVal request As Global.DralaLio.dralalio.ExecutandoGERequest) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ExecutandoGEResponse) Implements Global.DralaLio.dralalio.servicesSoap.ExecutandoGEAsync
             Return MyBase.Channel.ExecutandoGEAsync(request)
         End Function
         
-        Public Function ExecutandoGEAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.dralalio.ExecutandoGEResponse)
-            Dim inValue As DralaLio.dralalio.ExecutandoGERequest = New DralaLio.dralalio.ExecutandoGERequest()
-            inValue.Body = New DralaLio.dralalio.ExecutandoGERequestBody()
+        Public Function ExecutandoGEAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.dralalio.ExecutandoGEResponse)
+            Dim inValue As Global.DralaLio.dralalio.ExecutandoGERequest = New Global.DralaLio.dralalio.ExecutandoGERequest()
+            inValue.Body = New Global.DralaLio.dralalio.ExecutandoGERequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.dralalio.servicesSoap).ExecutandoGEAsync(inValue)
+            Return CType(Me,Global.DralaLio.dralalio.servicesSoap).ExecutandoGEAsync(inValue)
         End Function
     End Class
     

@@ -485,4 +485,550 @@ Namespace webservice
         End Sub
     End Class
     
+    ' Contratos de mensagem das operações (corpo SOAP document/literal em http://tempuri.org/).
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaVersaoExecutavelRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaVersaoExecutavel", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaVersaoExecutavelRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaVersaoExecutavelRequestBody
+        
+    End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaVersaoExecutavelResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaVersaoExecutavelResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaVersaoExecutavelResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaVersaoExecutavelResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public PegaVersaoExecutavelResult As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PrecisaAtualizarRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PrecisaAtualizar", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PrecisaAtualizarRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PrecisaAtualizarRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public VersaoCliente As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PrecisaAtualizarResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PrecisaAtualizarResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PrecisaAtualizarResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PrecisaAtualizarResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public PrecisaAtualizarResult As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaNomeAtalhoRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaNomeAtalho", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaNomeAtalhoRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaNomeAtalhoRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public Cnpj As String
+                <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public NomeComputador As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaNomeAtalhoResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaNomeAtalhoResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaNomeAtalhoResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaNomeAtalhoResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public PegaNomeAtalhoResult As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaCodigoClienteRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaCodigoCliente", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaCodigoClienteRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaCodigoClienteRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public Cnpj As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaCodigoClienteResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaCodigoClienteResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaCodigoClienteResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaCodigoClienteResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public PegaCodigoClienteResult As Integer
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaSessaoRDPRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaSessaoRDP", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaSessaoRDPRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaSessaoRDPRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public CodigoCliente As Integer
+                <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public ComputerName As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaSessaoRDPResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaSessaoRDPResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaSessaoRDPResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaSessaoRDPResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public PegaSessaoRDPResult As DadosSessao
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaSessaoRDP2Request
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaSessaoRDP2", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaSessaoRDP2RequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaSessaoRDP2RequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public CodigoCliente As Integer
+                <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public ComputerName As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class PegaSessaoRDP2Response
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="PegaSessaoRDP2Response", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As PegaSessaoRDP2ResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class PegaSessaoRDP2ResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public PegaSessaoRDP2Result As DadosSessao
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaDadosAcessoRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaDadosAcesso", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaDadosAcessoRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaDadosAcessoRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaDadosAcessoResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaDadosAcessoResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaDadosAcessoResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaDadosAcessoResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public AtualizaDadosAcessoResult As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaDadosServidorRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaDadosServidor", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaDadosServidorRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaDadosServidorRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaDadosServidorResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaDadosServidorResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaDadosServidorResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaDadosServidorResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public AtualizaDadosServidorResult As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class IncluiAlertaRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="IncluiAlerta", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As IncluiAlertaRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class IncluiAlertaRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class IncluiAlertaResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="IncluiAlertaResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As IncluiAlertaResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class IncluiAlertaResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public IncluiAlertaResult As resultAlerta
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaRecursosServidorRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaRecursosServidor", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaRecursosServidorRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaRecursosServidorRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaRecursosServidorResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaRecursosServidorResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaRecursosServidorResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaRecursosServidorResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public AtualizaRecursosServidorResult As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaGesEmExecucaoRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaGesEmExecucao", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaGesEmExecucaoRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaGesEmExecucaoRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaGesEmExecucaoResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaGesEmExecucaoResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaGesEmExecucaoResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaGesEmExecucaoResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public AtualizaGesEmExecucaoResult As Boolean
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaVersoesGeRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaVersoesGe", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaVersoesGeRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaVersoesGeRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class AtualizaVersoesGeResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="AtualizaVersoesGeResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As AtualizaVersoesGeResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class AtualizaVersoesGeResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public AtualizaVersoesGeResult As Boolean
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class ConfiguraParadaParaManutencaoRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="ConfiguraParadaParaManutencao", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As ConfiguraParadaParaManutencaoRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class ConfiguraParadaParaManutencaoRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class ConfiguraParadaParaManutencaoResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="ConfiguraParadaParaManutencaoResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As ConfiguraParadaParaManutencaoResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class ConfiguraParadaParaManutencaoResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public ConfiguraParadaParaManutencaoResult As Boolean
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class SistemaClienteRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="SistemaCliente", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SistemaClienteRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class SistemaClienteRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public CodigoCliente As Integer
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class SistemaClienteResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="SistemaClienteResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SistemaClienteResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class SistemaClienteResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public SistemaClienteResult As clsSistemaCliente
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class RegistraLoginLogoutRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="RegistraLoginLogout", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As RegistraLoginLogoutRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class RegistraLoginLogoutRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public chave As String
+            End Class
+    
+    <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class RegistraLoginLogoutResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="RegistraLoginLogoutResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As RegistraLoginLogoutResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class RegistraLoginLogoutResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
+        Public RegistraLoginLogoutResult As Boolean
+            End Class
+    
 End Namespace

@@ -12,8 +12,8 @@ Namespace webservice2
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
     Public Class dralalio1SoapClient
-        Inherits System.ServiceModel.ClientBase(Of DralaLio.webservice2.dralalio1Soap)
-        Implements DralaLio.webservice2.dralalio1Soap
+        Inherits System.ServiceModel.ClientBase(Of Global.DralaLio.webservice2.dralalio1Soap)
+        Implements Global.DralaLio.webservice2.dralalio1Soap
         
         ''' <summary>
         ''' Uses the one endpoint in the configuration file for this contract. Construction throws
@@ -51,35 +51,35 @@ Namespace webservice2
         End Sub
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaVersaoExecutavel(ByVal request As DralaLio.webservice2.PegaVersaoExecutavelRequest) As DralaLio.webservice2.PegaVersaoExecutavelResponse Implements DralaLio.webservice2.dralalio1Soap.PegaVersaoExecutavel
+        Public Function PegaVersaoExecutavel(ByVal request As Global.DralaLio.webservice2.PegaVersaoExecutavelRequest) As Global.DralaLio.webservice2.PegaVersaoExecutavelResponse Implements Global.DralaLio.webservice2.dralalio1Soap.PegaVersaoExecutavel
             Return MyBase.Channel.PegaVersaoExecutavel(request)
         End Function
         
         Public Function PegaVersaoExecutavel() As String
-            Dim inValue As DralaLio.webservice2.PegaVersaoExecutavelRequest = New DralaLio.webservice2.PegaVersaoExecutavelRequest()
+            Dim inValue As Global.DralaLio.webservice2.PegaVersaoExecutavelRequest = New Global.DralaLio.webservice2.PegaVersaoExecutavelRequest()
             ' Body has to be assigned before any of its fields, because a new request starts
             ' without one and setting a field first would throw. A fresh request and body are
             ' built on every call, so nothing carries over between calls.
-            inValue.Body = New DralaLio.webservice2.PegaVersaoExecutavelRequestBody()
+            inValue.Body = New Global.DralaLio.webservice2.PegaVersaoExecutavelRequestBody()
             ' The call goes through the interface cast rather than by name, so it lands on
             ' whichever member carries the Implements clause, including the renamed ones. A member
             ' can therefore be renamed safely only if its Implements clause is kept.
-            Dim retVal As DralaLio.webservice2.PegaVersaoExecutavelResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).PegaVersaoExecutavel(inValue)
+            Dim retVal As Global.DralaLio.webservice2.PegaVersaoExecutavelResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaVersaoExecutavel(inValue)
             Return retVal.Body.PegaVersaoExecutavelResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaVersaoExecutavelAsync(ByVal request As DralaLio.webservice2.PegaVersaoExecutavelRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaVersaoExecutavelResponse) Implements DralaLio.webservice2.dralalio1Soap.PegaVersaoExecutavelAsync
+        Public Function PegaVersaoExecutavelAsync(ByVal request As Global.DralaLio.webservice2.PegaVersaoExecutavelRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaVersaoExecutavelResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.PegaVersaoExecutavelAsync
             Return MyBase.Channel.PegaVersaoExecutavelAsync(request)
         End Function
         
-        Public Function PegaVersaoExecutavelAsync() As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaVersaoExecutavelResponse)
-            Dim inValue As DralaLio.webservice2.PegaVersaoExecutavelRequest = New DralaLio.webservice2.PegaVersaoExecutavelRequest()
-            inValue.Body = New DralaLio.webservice2.PegaVersaoExecutavelRequestBody()
+        Public Function PegaVersaoExecutavelAsync() As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaVersaoExecutavelResponse)
+            Dim inValue As Global.DralaLio.webservice2.PegaVersaoExecutavelRequest = New Global.DralaLio.webservice2.PegaVersaoExecutavelRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PegaVersaoExecutavelRequestBody()
             ' Async wrappers return the whole response task, not the unwrapped value that the
             ' synchronous overloads return. Callers must read Body and its result field after
             ' awaiting. Errors surface when the task is awaited, not here.
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).PegaVersaoExecutavelAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaVersaoExecutavelAsync(inValue)
         End Function
         
         ''' <summary>
@@ -87,7 +87,7 @@ Namespace webservice2
         ''' through dralalio1Soap the operation is still called PrecisaAtualizar.
         ''' </summary>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_PrecisaAtualizar(ByVal request As DralaLio.webservice2.PrecisaAtualizarRequest) As DralaLio.webservice2.PrecisaAtualizarResponse Implements DralaLio.webservice2.dralalio1Soap.PrecisaAtualizar
+        Public Function webservice2_dralalio1Soap_PrecisaAtualizar(ByVal request As Global.DralaLio.webservice2.PrecisaAtualizarRequest) As Global.DralaLio.webservice2.PrecisaAtualizarResponse Implements Global.DralaLio.webservice2.dralalio1Soap.PrecisaAtualizar
             Return MyBase.Channel.PrecisaAtualizar(request)
         End Function
         
@@ -96,27 +96,27 @@ Namespace webservice2
         ''' to read it is left entirely to the caller.
         ''' </summary>
         Public Function PrecisaAtualizar(ByVal VersaoCliente As String) As String
-            Dim inValue As DralaLio.webservice2.PrecisaAtualizarRequest = New DralaLio.webservice2.PrecisaAtualizarRequest()
-            inValue.Body = New DralaLio.webservice2.PrecisaAtualizarRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.PrecisaAtualizarRequest = New Global.DralaLio.webservice2.PrecisaAtualizarRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PrecisaAtualizarRequestBody()
             inValue.Body.VersaoCliente = VersaoCliente
-            Dim retVal As DralaLio.webservice2.PrecisaAtualizarResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).PrecisaAtualizar(inValue)
+            Dim retVal As Global.DralaLio.webservice2.PrecisaAtualizarResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PrecisaAtualizar(inValue)
             Return retVal.Body.PrecisaAtualizarResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_PrecisaAtualizarAsync(ByVal request As DralaLio.webservice2.PrecisaAtualizarRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PrecisaAtualizarResponse) Implements DralaLio.webservice2.dralalio1Soap.PrecisaAtualizarAsync
+        Public Function webservice2_dralalio1Soap_PrecisaAtualizarAsync(ByVal request As Global.DralaLio.webservice2.PrecisaAtualizarRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PrecisaAtualizarResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.PrecisaAtualizarAsync
             Return MyBase.Channel.PrecisaAtualizarAsync(request)
         End Function
         
-        Public Function PrecisaAtualizarAsync(ByVal VersaoCliente As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PrecisaAtualizarResponse)
-            Dim inValue As DralaLio.webservice2.PrecisaAtualizarRequest = New DralaLio.webservice2.PrecisaAtualizarRequest()
-            inValue.Body = New DralaLio.webservice2.PrecisaAtualizarRequestBody()
+        Public Function PrecisaAtualizarAsync(ByVal VersaoCliente As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PrecisaAtualizarResponse)
+            Dim inValue As Global.DralaLio.webservice2.PrecisaAtualizarRequest = New Global.DralaLio.webservice2.PrecisaAtualizarRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PrecisaAtualizarRequestBody()
             inValue.Body.VersaoCliente = VersaoCliente
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).PrecisaAtualizarAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PrecisaAtualizarAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaNomeAtalho(ByVal request As DralaLio.webservice2.PegaNomeAtalhoRequest) As DralaLio.webservice2.PegaNomeAtalhoResponse Implements DralaLio.webservice2.dralalio1Soap.PegaNomeAtalho
+        Public Function PegaNomeAtalho(ByVal request As Global.DralaLio.webservice2.PegaNomeAtalhoRequest) As Global.DralaLio.webservice2.PegaNomeAtalhoResponse Implements Global.DralaLio.webservice2.dralalio1Soap.PegaNomeAtalho
             Return MyBase.Channel.PegaNomeAtalho(request)
         End Function
         
@@ -125,29 +125,29 @@ Namespace webservice2
         ''' happens on this side.
         ''' </summary>
         Public Function PegaNomeAtalho(ByVal Cnpj As String, ByVal NomeComputador As String) As String
-            Dim inValue As DralaLio.webservice2.PegaNomeAtalhoRequest = New DralaLio.webservice2.PegaNomeAtalhoRequest()
-            inValue.Body = New DralaLio.webservice2.PegaNomeAtalhoRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.PegaNomeAtalhoRequest = New Global.DralaLio.webservice2.PegaNomeAtalhoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PegaNomeAtalhoRequestBody()
             inValue.Body.Cnpj = Cnpj
             inValue.Body.NomeComputador = NomeComputador
-            Dim retVal As DralaLio.webservice2.PegaNomeAtalhoResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).PegaNomeAtalho(inValue)
+            Dim retVal As Global.DralaLio.webservice2.PegaNomeAtalhoResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaNomeAtalho(inValue)
             Return retVal.Body.PegaNomeAtalhoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaNomeAtalhoAsync(ByVal request As DralaLio.webservice2.PegaNomeAtalhoRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaNomeAtalhoResponse) Implements DralaLio.webservice2.dralalio1Soap.PegaNomeAtalhoAsync
+        Public Function PegaNomeAtalhoAsync(ByVal request As Global.DralaLio.webservice2.PegaNomeAtalhoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaNomeAtalhoResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.PegaNomeAtalhoAsync
             Return MyBase.Channel.PegaNomeAtalhoAsync(request)
         End Function
         
-        Public Function PegaNomeAtalhoAsync(ByVal Cnpj As String, ByVal NomeComputador As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaNomeAtalhoResponse)
-            Dim inValue As DralaLio.webservice2.PegaNomeAtalhoRequest = New DralaLio.webservice2.PegaNomeAtalhoRequest()
-            inValue.Body = New DralaLio.webservice2.PegaNomeAtalhoRequestBody()
+        Public Function PegaNomeAtalhoAsync(ByVal Cnpj As String, ByVal NomeComputador As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaNomeAtalhoResponse)
+            Dim inValue As Global.DralaLio.webservice2.PegaNomeAtalhoRequest = New Global.DralaLio.webservice2.PegaNomeAtalhoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PegaNomeAtalhoRequestBody()
             inValue.Body.Cnpj = Cnpj
             inValue.Body.NomeComputador = NomeComputador
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).PegaNomeAtalhoAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaNomeAtalhoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_PegaCodigoCliente(ByVal request As DralaLio.webservice2.PegaCodigoClienteRequest) As DralaLio.webservice2.PegaCodigoClienteResponse Implements DralaLio.webservice2.dralalio1Soap.PegaCodigoCliente
+        Public Function webservice2_dralalio1Soap_PegaCodigoCliente(ByVal request As Global.DralaLio.webservice2.PegaCodigoClienteRequest) As Global.DralaLio.webservice2.PegaCodigoClienteResponse Implements Global.DralaLio.webservice2.dralalio1Soap.PegaCodigoCliente
             Return MyBase.Channel.PegaCodigoCliente(request)
         End Function
         
@@ -156,27 +156,27 @@ Namespace webservice2
         ''' with no match arrives as whatever number the service chooses to return.
         ''' </summary>
         Public Function PegaCodigoCliente(ByVal Cnpj As String) As Integer
-            Dim inValue As DralaLio.webservice2.PegaCodigoClienteRequest = New DralaLio.webservice2.PegaCodigoClienteRequest()
-            inValue.Body = New DralaLio.webservice2.PegaCodigoClienteRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.PegaCodigoClienteRequest = New Global.DralaLio.webservice2.PegaCodigoClienteRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PegaCodigoClienteRequestBody()
             inValue.Body.Cnpj = Cnpj
-            Dim retVal As DralaLio.webservice2.PegaCodigoClienteResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).PegaCodigoCliente(inValue)
+            Dim retVal As Global.DralaLio.webservice2.PegaCodigoClienteResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaCodigoCliente(inValue)
             Return retVal.Body.PegaCodigoClienteResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_PegaCodigoClienteAsync(ByVal request As DralaLio.webservice2.PegaCodigoClienteRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaCodigoClienteResponse) Implements DralaLio.webservice2.dralalio1Soap.PegaCodigoClienteAsync
+        Public Function webservice2_dralalio1Soap_PegaCodigoClienteAsync(ByVal request As Global.DralaLio.webservice2.PegaCodigoClienteRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaCodigoClienteResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.PegaCodigoClienteAsync
             Return MyBase.Channel.PegaCodigoClienteAsync(request)
         End Function
         
-        Public Function PegaCodigoClienteAsync(ByVal Cnpj As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaCodigoClienteResponse)
-            Dim inValue As DralaLio.webservice2.PegaCodigoClienteRequest = New DralaLio.webservice2.PegaCodigoClienteRequest()
-            inValue.Body = New DralaLio.webservice2.PegaCodigoClienteRequestBody()
+        Public Function PegaCodigoClienteAsync(ByVal Cnpj As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaCodigoClienteResponse)
+            Dim inValue As Global.DralaLio.webservice2.PegaCodigoClienteRequest = New Global.DralaLio.webservice2.PegaCodigoClienteRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PegaCodigoClienteRequestBody()
             inValue.Body.Cnpj = Cnpj
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).PegaCodigoClienteAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaCodigoClienteAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaSessaoRDP(ByVal request As DralaLio.webservice2.PegaSessaoRDPRequest) As DralaLio.webservice2.PegaSessaoRDPResponse Implements DralaLio.webservice2.dralalio1Soap.PegaSessaoRDP
+        Public Function PegaSessaoRDP(ByVal request As Global.DralaLio.webservice2.PegaSessaoRDPRequest) As Global.DralaLio.webservice2.PegaSessaoRDPResponse Implements Global.DralaLio.webservice2.dralalio1Soap.PegaSessaoRDP
             Return MyBase.Channel.PegaSessaoRDP(request)
         End Function
         
@@ -185,59 +185,59 @@ Namespace webservice2
         ''' DadosSessao type. Calling the other one changes which server operation runs, and the
         ''' client side stays the same.
         ''' </summary>
-        Public Function PegaSessaoRDP(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As DralaLio.webservice2.DadosSessao
-            Dim inValue As DralaLio.webservice2.PegaSessaoRDPRequest = New DralaLio.webservice2.PegaSessaoRDPRequest()
-            inValue.Body = New DralaLio.webservice2.PegaSessaoRDPRequestBody()
+        Public Function PegaSessaoRDP(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As Global.DralaLio.webservice2.DadosSessao
+            Dim inValue As Global.DralaLio.webservice2.PegaSessaoRDPRequest = New Global.DralaLio.webservice2.PegaSessaoRDPRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PegaSessaoRDPRequestBody()
             inValue.Body.CodigoCliente = CodigoCliente
             inValue.Body.ComputerName = ComputerName
-            Dim retVal As DralaLio.webservice2.PegaSessaoRDPResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).PegaSessaoRDP(inValue)
+            Dim retVal As Global.DralaLio.webservice2.PegaSessaoRDPResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaSessaoRDP(inValue)
             ' The DadosSessao reference is returned unchanged, so callers should allow for Nothing
             ' before reading its fields.
             Return retVal.Body.PegaSessaoRDPResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaSessaoRDPAsync(ByVal request As DralaLio.webservice2.PegaSessaoRDPRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaSessaoRDPResponse) Implements DralaLio.webservice2.dralalio1Soap.PegaSessaoRDPAsync
+        Public Function PegaSessaoRDPAsync(ByVal request As Global.DralaLio.webservice2.PegaSessaoRDPRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaSessaoRDPResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.PegaSessaoRDPAsync
             Return MyBase.Channel.PegaSessaoRDPAsync(request)
         End Function
         
-        Public Function PegaSessaoRDPAsync(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaSessaoRDPResponse)
-            Dim inValue As DralaLio.webservice2.PegaSessaoRDPRequest = New DralaLio.webservice2.PegaSessaoRDPRequest()
-            inValue.Body = New DralaLio.webservice2.PegaSessaoRDPRequestBody()
+        Public Function PegaSessaoRDPAsync(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaSessaoRDPResponse)
+            Dim inValue As Global.DralaLio.webservice2.PegaSessaoRDPRequest = New Global.DralaLio.webservice2.PegaSessaoRDPRequest()
+            inValue.Body = New Global.DralaLio.webservice2.PegaSessaoRDPRequestBody()
             inValue.Body.CodigoCliente = CodigoCliente
             inValue.Body.ComputerName = ComputerName
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).PegaSessaoRDPAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaSessaoRDPAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaSessaoRDP2(ByVal request As DralaLio.webservice2.PegaSessaoRDP2Request) As DralaLio.webservice2.PegaSessaoRDP2Response Implements DralaLio.webservice2.dralalio1Soap.PegaSessaoRDP2
+        Public Function PegaSessaoRDP2(ByVal request As Global.DralaLio.webservice2.PegaSessaoRDP2Request) As Global.DralaLio.webservice2.PegaSessaoRDP2Response Implements Global.DralaLio.webservice2.dralalio1Soap.PegaSessaoRDP2
             Return MyBase.Channel.PegaSessaoRDP2(request)
         End Function
         
-        Public Function PegaSessaoRDP2(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As DralaLio.webservice2.DadosSessao
-            Dim inValue As DralaLio.webservice2.PegaSessaoRDP2Request = New DralaLio.webservice2.PegaSessaoRDP2Request()
-            inValue.Body = New DralaLio.webservice2.PegaSessaoRDP2RequestBody()
+        Public Function PegaSessaoRDP2(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As Global.DralaLio.webservice2.DadosSessao
+            Dim inValue As Global.DralaLio.webservice2.PegaSessaoRDP2Request = New Global.DralaLio.webservice2.PegaSessaoRDP2Request()
+            inValue.Body = New Global.DralaLio.webservice2.PegaSessaoRDP2RequestBody()
             inValue.Body.CodigoCliente = CodigoCliente
             inValue.Body.ComputerName = ComputerName
-            Dim retVal As DralaLio.webservice2.PegaSessaoRDP2Response = CType(Me,DralaLio.webservice2.dralalio1Soap).PegaSessaoRDP2(inValue)
+            Dim retVal As Global.DralaLio.webservice2.PegaSessaoRDP2Response = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaSessaoRDP2(inValue)
             Return retVal.Body.PegaSessaoRDP2Result
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function PegaSessaoRDP2Async(ByVal request As DralaLio.webservice2.PegaSessaoRDP2Request) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaSessaoRDP2Response) Implements DralaLio.webservice2.dralalio1Soap.PegaSessaoRDP2Async
+        Public Function PegaSessaoRDP2Async(ByVal request As Global.DralaLio.webservice2.PegaSessaoRDP2Request) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaSessaoRDP2Response) Implements Global.DralaLio.webservice2.dralalio1Soap.PegaSessaoRDP2Async
             Return MyBase.Channel.PegaSessaoRDP2Async(request)
         End Function
         
-        Public Function PegaSessaoRDP2Async(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.PegaSessaoRDP2Response)
-            Dim inValue As DralaLio.webservice2.PegaSessaoRDP2Request = New DralaLio.webservice2.PegaSessaoRDP2Request()
-            inValue.Body = New DralaLio.webservice2.PegaSessaoRDP2RequestBody()
+        Public Function PegaSessaoRDP2Async(ByVal CodigoCliente As Integer, ByVal ComputerName As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.PegaSessaoRDP2Response)
+            Dim inValue As Global.DralaLio.webservice2.PegaSessaoRDP2Request = New Global.DralaLio.webservice2.PegaSessaoRDP2Request()
+            inValue.Body = New Global.DralaLio.webservice2.PegaSessaoRDP2RequestBody()
             inValue.Body.CodigoCliente = CodigoCliente
             inValue.Body.ComputerName = ComputerName
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).PegaSessaoRDP2Async(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).PegaSessaoRDP2Async(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaDadosAcesso(ByVal request As DralaLio.webservice2.AtualizaDadosAcessoRequest) As DralaLio.webservice2.AtualizaDadosAcessoResponse Implements DralaLio.webservice2.dralalio1Soap.AtualizaDadosAcesso
+        Public Function webservice2_dralalio1Soap_AtualizaDadosAcesso(ByVal request As Global.DralaLio.webservice2.AtualizaDadosAcessoRequest) As Global.DralaLio.webservice2.AtualizaDadosAcessoResponse Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaDadosAcesso
             Return MyBase.Channel.AtualizaDadosAcesso(request)
         End Function
         
@@ -246,52 +246,52 @@ Namespace webservice2
         ''' must be done before this call.
         ''' </summary>
         Public Function AtualizaDadosAcesso(ByVal chave As String) As String
-            Dim inValue As DralaLio.webservice2.AtualizaDadosAcessoRequest = New DralaLio.webservice2.AtualizaDadosAcessoRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaDadosAcessoRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.AtualizaDadosAcessoRequest = New Global.DralaLio.webservice2.AtualizaDadosAcessoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaDadosAcessoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.AtualizaDadosAcessoResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaDadosAcesso(inValue)
+            Dim retVal As Global.DralaLio.webservice2.AtualizaDadosAcessoResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaDadosAcesso(inValue)
             Return retVal.Body.AtualizaDadosAcessoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaDadosAcessoAsync(ByVal request As DralaLio.webservice2.AtualizaDadosAcessoRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaDadosAcessoResponse) Implements DralaLio.webservice2.dralalio1Soap.AtualizaDadosAcessoAsync
+        Public Function webservice2_dralalio1Soap_AtualizaDadosAcessoAsync(ByVal request As Global.DralaLio.webservice2.AtualizaDadosAcessoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaDadosAcessoResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaDadosAcessoAsync
             Return MyBase.Channel.AtualizaDadosAcessoAsync(request)
         End Function
         
-        Public Function AtualizaDadosAcessoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaDadosAcessoResponse)
-            Dim inValue As DralaLio.webservice2.AtualizaDadosAcessoRequest = New DralaLio.webservice2.AtualizaDadosAcessoRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaDadosAcessoRequestBody()
+        Public Function AtualizaDadosAcessoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaDadosAcessoResponse)
+            Dim inValue As Global.DralaLio.webservice2.AtualizaDadosAcessoRequest = New Global.DralaLio.webservice2.AtualizaDadosAcessoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaDadosAcessoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaDadosAcessoAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaDadosAcessoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaDadosServidor(ByVal request As DralaLio.webservice2.AtualizaDadosServidorRequest) As DralaLio.webservice2.AtualizaDadosServidorResponse Implements DralaLio.webservice2.dralalio1Soap.AtualizaDadosServidor
+        Public Function webservice2_dralalio1Soap_AtualizaDadosServidor(ByVal request As Global.DralaLio.webservice2.AtualizaDadosServidorRequest) As Global.DralaLio.webservice2.AtualizaDadosServidorResponse Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaDadosServidor
             Return MyBase.Channel.AtualizaDadosServidor(request)
         End Function
         
         Public Function AtualizaDadosServidor(ByVal chave As String) As String
-            Dim inValue As DralaLio.webservice2.AtualizaDadosServidorRequest = New DralaLio.webservice2.AtualizaDadosServidorRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaDadosServidorRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.AtualizaDadosServidorRequest = New Global.DralaLio.webservice2.AtualizaDadosServidorRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaDadosServidorRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.AtualizaDadosServidorResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaDadosServidor(inValue)
+            Dim retVal As Global.DralaLio.webservice2.AtualizaDadosServidorResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaDadosServidor(inValue)
             Return retVal.Body.AtualizaDadosServidorResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaDadosServidorAsync(ByVal request As DralaLio.webservice2.AtualizaDadosServidorRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaDadosServidorResponse) Implements DralaLio.webservice2.dralalio1Soap.AtualizaDadosServidorAsync
+        Public Function webservice2_dralalio1Soap_AtualizaDadosServidorAsync(ByVal request As Global.DralaLio.webservice2.AtualizaDadosServidorRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaDadosServidorResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaDadosServidorAsync
             Return MyBase.Channel.AtualizaDadosServidorAsync(request)
         End Function
         
-        Public Function AtualizaDadosServidorAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaDadosServidorResponse)
-            Dim inValue As DralaLio.webservice2.AtualizaDadosServidorRequest = New DralaLio.webservice2.AtualizaDadosServidorRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaDadosServidorRequestBody()
+        Public Function AtualizaDadosServidorAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaDadosServidorResponse)
+            Dim inValue As Global.DralaLio.webservice2.AtualizaDadosServidorRequest = New Global.DralaLio.webservice2.AtualizaDadosServidorRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaDadosServidorRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaDadosServidorAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaDadosServidorAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_IncluiAlerta(ByVal request As DralaLio.webservice2.IncluiAlertaRequest) As DralaLio.webservice2.IncluiAlertaResponse Implements DralaLio.webservice2.dralalio1Soap.IncluiAlerta
+        Public Function webservice2_dralalio1Soap_IncluiAlerta(ByVal request As Global.DralaLio.webservice2.IncluiAlertaRequest) As Global.DralaLio.webservice2.IncluiAlertaResponse Implements Global.DralaLio.webservice2.dralalio1Soap.IncluiAlerta
             Return MyBase.Channel.IncluiAlerta(request)
         End Function
         
@@ -299,53 +299,53 @@ Namespace webservice2
         ''' Unlike the other chave calls, this returns a resultAlerta object instead of a string or
         ''' Boolean, so callers must check the object's fields rather than a single value.
         ''' </summary>
-        Public Function IncluiAlerta(ByVal chave As String) As DralaLio.webservice2.resultAlerta
-            Dim inValue As DralaLio.webservice2.IncluiAlertaRequest = New DralaLio.webservice2.IncluiAlertaRequest()
-            inValue.Body = New DralaLio.webservice2.IncluiAlertaRequestBody()
+        Public Function IncluiAlerta(ByVal chave As String) As Global.DralaLio.webservice2.resultAlerta
+            Dim inValue As Global.DralaLio.webservice2.IncluiAlertaRequest = New Global.DralaLio.webservice2.IncluiAlertaRequest()
+            inValue.Body = New Global.DralaLio.webservice2.IncluiAlertaRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.IncluiAlertaResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).IncluiAlerta(inValue)
+            Dim retVal As Global.DralaLio.webservice2.IncluiAlertaResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).IncluiAlerta(inValue)
             Return retVal.Body.IncluiAlertaResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_IncluiAlertaAsync(ByVal request As DralaLio.webservice2.IncluiAlertaRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.IncluiAlertaResponse) Implements DralaLio.webservice2.dralalio1Soap.IncluiAlertaAsync
+        Public Function webservice2_dralalio1Soap_IncluiAlertaAsync(ByVal request As Global.DralaLio.webservice2.IncluiAlertaRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.IncluiAlertaResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.IncluiAlertaAsync
             Return MyBase.Channel.IncluiAlertaAsync(request)
         End Function
         
-        Public Function IncluiAlertaAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.IncluiAlertaResponse)
-            Dim inValue As DralaLio.webservice2.IncluiAlertaRequest = New DralaLio.webservice2.IncluiAlertaRequest()
-            inValue.Body = New DralaLio.webservice2.IncluiAlertaRequestBody()
+        Public Function IncluiAlertaAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.IncluiAlertaResponse)
+            Dim inValue As Global.DralaLio.webservice2.IncluiAlertaRequest = New Global.DralaLio.webservice2.IncluiAlertaRequest()
+            inValue.Body = New Global.DralaLio.webservice2.IncluiAlertaRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).IncluiAlertaAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).IncluiAlertaAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaRecursosServidor(ByVal request As DralaLio.webservice2.AtualizaRecursosServidorRequest) As DralaLio.webservice2.AtualizaRecursosServidorResponse Implements DralaLio.webservice2.dralalio1Soap.AtualizaRecursosServidor
+        Public Function webservice2_dralalio1Soap_AtualizaRecursosServidor(ByVal request As Global.DralaLio.webservice2.AtualizaRecursosServidorRequest) As Global.DralaLio.webservice2.AtualizaRecursosServidorResponse Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaRecursosServidor
             Return MyBase.Channel.AtualizaRecursosServidor(request)
         End Function
         
         Public Function AtualizaRecursosServidor(ByVal chave As String) As String
-            Dim inValue As DralaLio.webservice2.AtualizaRecursosServidorRequest = New DralaLio.webservice2.AtualizaRecursosServidorRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaRecursosServidorRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.AtualizaRecursosServidorRequest = New Global.DralaLio.webservice2.AtualizaRecursosServidorRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaRecursosServidorRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.AtualizaRecursosServidorResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaRecursosServidor(inValue)
+            Dim retVal As Global.DralaLio.webservice2.AtualizaRecursosServidorResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaRecursosServidor(inValue)
             Return retVal.Body.AtualizaRecursosServidorResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaRecursosServidorAsync(ByVal request As DralaLio.webservice2.AtualizaRecursosServidorRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaRecursosServidorResponse) Implements DralaLio.webservice2.dralalio1Soap.AtualizaRecursosServidorAsync
+        Public Function webservice2_dralalio1Soap_AtualizaRecursosServidorAsync(ByVal request As Global.DralaLio.webservice2.AtualizaRecursosServidorRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaRecursosServidorResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaRecursosServidorAsync
             Return MyBase.Channel.AtualizaRecursosServidorAsync(request)
         End Function
         
-        Public Function AtualizaRecursosServidorAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaRecursosServidorResponse)
-            Dim inValue As DralaLio.webservice2.AtualizaRecursosServidorRequest = New DralaLio.webservice2.AtualizaRecursosServidorRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaRecursosServidorRequestBody()
+        Public Function AtualizaRecursosServidorAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaRecursosServidorResponse)
+            Dim inValue As Global.DralaLio.webservice2.AtualizaRecursosServidorRequest = New Global.DralaLio.webservice2.AtualizaRecursosServidorRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaRecursosServidorRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaRecursosServidorAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaRecursosServidorAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaGesEmExecucao(ByVal request As DralaLio.webservice2.AtualizaGesEmExecucaoRequest) As DralaLio.webservice2.AtualizaGesEmExecucaoResponse Implements DralaLio.webservice2.dralalio1Soap.AtualizaGesEmExecucao
+        Public Function webservice2_dralalio1Soap_AtualizaGesEmExecucao(ByVal request As Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequest) As Global.DralaLio.webservice2.AtualizaGesEmExecucaoResponse Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaGesEmExecucao
             Return MyBase.Channel.AtualizaGesEmExecucao(request)
         End Function
         
@@ -354,27 +354,27 @@ Namespace webservice2
         ''' instead, so they never show up as False.
         ''' </summary>
         Public Function AtualizaGesEmExecucao(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.webservice2.AtualizaGesEmExecucaoRequest = New DralaLio.webservice2.AtualizaGesEmExecucaoRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaGesEmExecucaoRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequest = New Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.AtualizaGesEmExecucaoResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaGesEmExecucao(inValue)
+            Dim retVal As Global.DralaLio.webservice2.AtualizaGesEmExecucaoResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaGesEmExecucao(inValue)
             Return retVal.Body.AtualizaGesEmExecucaoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaGesEmExecucaoAsync(ByVal request As DralaLio.webservice2.AtualizaGesEmExecucaoRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaGesEmExecucaoResponse) Implements DralaLio.webservice2.dralalio1Soap.AtualizaGesEmExecucaoAsync
+        Public Function webservice2_dralalio1Soap_AtualizaGesEmExecucaoAsync(ByVal request As Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaGesEmExecucaoResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaGesEmExecucaoAsync
             Return MyBase.Channel.AtualizaGesEmExecucaoAsync(request)
         End Function
         
-        Public Function AtualizaGesEmExecucaoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaGesEmExecucaoResponse)
-            Dim inValue As DralaLio.webservice2.AtualizaGesEmExecucaoRequest = New DralaLio.webservice2.AtualizaGesEmExecucaoRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaGesEmExecucaoRequestBody()
+        Public Function AtualizaGesEmExecucaoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaGesEmExecucaoResponse)
+            Dim inValue As Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequest = New Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaGesEmExecucaoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaGesEmExecucaoAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaGesEmExecucaoAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaVersoesGe(ByVal request As DralaLio.webservice2.AtualizaVersoesGeRequest) As DralaLio.webservice2.AtualizaVersoesGeResponse Implements DralaLio.webservice2.dralalio1Soap.AtualizaVersoesGe
+        Public Function webservice2_dralalio1Soap_AtualizaVersoesGe(ByVal request As Global.DralaLio.webservice2.AtualizaVersoesGeRequest) As Global.DralaLio.webservice2.AtualizaVersoesGeResponse Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaVersoesGe
             Return MyBase.Channel.AtualizaVersoesGe(request)
         End Function
         
@@ -383,27 +383,27 @@ Namespace webservice2
         ''' transport errors throw.
         ''' </summary>
         Public Function AtualizaVersoesGe(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.webservice2.AtualizaVersoesGeRequest = New DralaLio.webservice2.AtualizaVersoesGeRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaVersoesGeRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.AtualizaVersoesGeRequest = New Global.DralaLio.webservice2.AtualizaVersoesGeRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaVersoesGeRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.AtualizaVersoesGeResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaVersoesGe(inValue)
+            Dim retVal As Global.DralaLio.webservice2.AtualizaVersoesGeResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaVersoesGe(inValue)
             Return retVal.Body.AtualizaVersoesGeResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_AtualizaVersoesGeAsync(ByVal request As DralaLio.webservice2.AtualizaVersoesGeRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaVersoesGeResponse) Implements DralaLio.webservice2.dralalio1Soap.AtualizaVersoesGeAsync
+        Public Function webservice2_dralalio1Soap_AtualizaVersoesGeAsync(ByVal request As Global.DralaLio.webservice2.AtualizaVersoesGeRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaVersoesGeResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.AtualizaVersoesGeAsync
             Return MyBase.Channel.AtualizaVersoesGeAsync(request)
         End Function
         
-        Public Function AtualizaVersoesGeAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.AtualizaVersoesGeResponse)
-            Dim inValue As DralaLio.webservice2.AtualizaVersoesGeRequest = New DralaLio.webservice2.AtualizaVersoesGeRequest()
-            inValue.Body = New DralaLio.webservice2.AtualizaVersoesGeRequestBody()
+        Public Function AtualizaVersoesGeAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.AtualizaVersoesGeResponse)
+            Dim inValue As Global.DralaLio.webservice2.AtualizaVersoesGeRequest = New Global.DralaLio.webservice2.AtualizaVersoesGeRequest()
+            inValue.Body = New Global.DralaLio.webservice2.AtualizaVersoesGeRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).AtualizaVersoesGeAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).AtualizaVersoesGeAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_ConfiguraParadaParaManutencao(ByVal request As DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest) As DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse Implements DralaLio.webservice2.dralalio1Soap.ConfiguraParadaParaManutencao
+        Public Function webservice2_dralalio1Soap_ConfiguraParadaParaManutencao(ByVal request As Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest) As Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse Implements Global.DralaLio.webservice2.dralalio1Soap.ConfiguraParadaParaManutencao
             Return MyBase.Channel.ConfiguraParadaParaManutencao(request)
         End Function
         
@@ -412,23 +412,23 @@ Namespace webservice2
         ''' in it by the caller.
         ''' </summary>
         Public Function ConfiguraParadaParaManutencao(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest = New DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest()
-            inValue.Body = New DralaLio.webservice2.ConfiguraParadaParaManutencaoRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest = New Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).ConfiguraParadaParaManutencao(inValue)
+            Dim retVal As Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).ConfiguraParadaParaManutencao(inValue)
             Return retVal.Body.ConfiguraParadaParaManutencaoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_ConfiguraParadaParaManutencaoAsync(ByVal request As DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse) Implements DralaLio.webservice2.dralalio1Soap.ConfiguraParadaParaManutencaoAsync
+        Public Function webservice2_dralalio1Soap_ConfiguraParadaParaManutencaoAsync(ByVal request As Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.ConfiguraParadaParaManutencaoAsync
             Return MyBase.Channel.ConfiguraParadaParaManutencaoAsync(request)
         End Function
         
-        Public Function ConfiguraParadaParaManutencaoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse)
-            Dim inValue As DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest = New DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest()
-            inValue.Body = New DralaLio.webservice2.ConfiguraParadaParaManutencaoRequestBody()
+        Public Function ConfiguraParadaParaManutencaoAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoResponse)
+            Dim inValue As Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest = New Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequest()
+            inValue.Body = New Global.DralaLio.webservice2.ConfiguraParadaParaManutencaoRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).ConfiguraParadaParaManutencaoAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).ConfiguraParadaParaManutencaoAsync(inValue)
         End Function
         
         ''' <summary>
@@ -436,7 +436,7 @@ Namespace webservice2
         ''' is no request or response body to build here: the integer goes directly to the channel
         ''' and the result comes back as is.
         ''' </summary>
-        Public Function [StatusSistema](ByVal CodigoCliente As Integer) As DralaLio.webservice2.Status Implements DralaLio.webservice2.dralalio1Soap.StatusSistema
+        Public Function [StatusSistema](ByVal CodigoCliente As Integer) As Global.DralaLio.webservice2.Status Implements Global.DralaLio.webservice2.dralalio1Soap.StatusSistema
             Return MyBase.Channel.[StatusSistema](CodigoCliente)
         End Function
         
@@ -444,7 +444,7 @@ Namespace webservice2
         ''' This is the only async pair in the class whose task yields the final value directly,
         ''' because the contract for it carries no response wrapper.
         ''' </summary>
-        Public Function [StatusSistemaAsync](ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of DralaLio.webservice2.Status) Implements DralaLio.webservice2.dralalio1Soap.StatusSistemaAsync
+        Public Function [StatusSistemaAsync](ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.Status) Implements Global.DralaLio.webservice2.dralalio1Soap.StatusSistemaAsync
             Return MyBase.Channel.[StatusSistemaAsync](CodigoCliente)
         End Function
         
@@ -452,16 +452,16 @@ Namespace webservice2
         ''' Date is a value type, so this result is never Nothing. Whatever the service sends when
         ''' no stop is planned reaches the caller as an ordinary Date value.
         ''' </summary>
-        Public Function [DataParada](ByVal CodigoCliente As Integer) As Date Implements DralaLio.webservice2.dralalio1Soap.DataParada
+        Public Function [DataParada](ByVal CodigoCliente As Integer) As Date Implements Global.DralaLio.webservice2.dralalio1Soap.DataParada
             Return MyBase.Channel.[DataParada](CodigoCliente)
         End Function
         
-        Public Function [DataParadaAsync](ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of Date) Implements DralaLio.webservice2.dralalio1Soap.DataParadaAsync
+        Public Function [DataParadaAsync](ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of Date) Implements Global.DralaLio.webservice2.dralalio1Soap.DataParadaAsync
             Return MyBase.Channel.[DataParadaAsync](CodigoCliente)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_SistemaCliente(ByVal request As DralaLio.webservice2.SistemaClienteRequest) As DralaLio.webservice2.SistemaClienteResponse Implements DralaLio.webservice2.dralalio1Soap.SistemaCliente
+        Public Function webservice2_dralalio1Soap_SistemaCliente(ByVal request As Global.DralaLio.webservice2.SistemaClienteRequest) As Global.DralaLio.webservice2.SistemaClienteResponse Implements Global.DralaLio.webservice2.dralalio1Soap.SistemaCliente
             Return MyBase.Channel.SistemaCliente(request)
         End Function
         
@@ -469,28 +469,28 @@ Namespace webservice2
         ''' The clsSistemaCliente reference is returned unchanged and may be Nothing if the response
         ''' carries no value.
         ''' </summary>
-        Public Function SistemaCliente(ByVal CodigoCliente As Integer) As DralaLio.webservice2.clsSistemaCliente
-            Dim inValue As DralaLio.webservice2.SistemaClienteRequest = New DralaLio.webservice2.SistemaClienteRequest()
-            inValue.Body = New DralaLio.webservice2.SistemaClienteRequestBody()
+        Public Function SistemaCliente(ByVal CodigoCliente As Integer) As Global.DralaLio.webservice2.clsSistemaCliente
+            Dim inValue As Global.DralaLio.webservice2.SistemaClienteRequest = New Global.DralaLio.webservice2.SistemaClienteRequest()
+            inValue.Body = New Global.DralaLio.webservice2.SistemaClienteRequestBody()
             inValue.Body.CodigoCliente = CodigoCliente
-            Dim retVal As DralaLio.webservice2.SistemaClienteResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).SistemaCliente(inValue)
+            Dim retVal As Global.DralaLio.webservice2.SistemaClienteResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).SistemaCliente(inValue)
             Return retVal.Body.SistemaClienteResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_SistemaClienteAsync(ByVal request As DralaLio.webservice2.SistemaClienteRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.SistemaClienteResponse) Implements DralaLio.webservice2.dralalio1Soap.SistemaClienteAsync
+        Public Function webservice2_dralalio1Soap_SistemaClienteAsync(ByVal request As Global.DralaLio.webservice2.SistemaClienteRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.SistemaClienteResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.SistemaClienteAsync
             Return MyBase.Channel.SistemaClienteAsync(request)
         End Function
         
-        Public Function SistemaClienteAsync(ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of DralaLio.webservice2.SistemaClienteResponse)
-            Dim inValue As DralaLio.webservice2.SistemaClienteRequest = New DralaLio.webservice2.SistemaClienteRequest()
-            inValue.Body = New DralaLio.webservice2.SistemaClienteRequestBody()
+        Public Function SistemaClienteAsync(ByVal CodigoCliente As Integer) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.SistemaClienteResponse)
+            Dim inValue As Global.DralaLio.webservice2.SistemaClienteRequest = New Global.DralaLio.webservice2.SistemaClienteRequest()
+            inValue.Body = New Global.DralaLio.webservice2.SistemaClienteRequestBody()
             inValue.Body.CodigoCliente = CodigoCliente
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).SistemaClienteAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).SistemaClienteAsync(inValue)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_RegistraLoginLogout(ByVal request As DralaLio.webservice2.RegistraLoginLogoutRequest) As DralaLio.webservice2.RegistraLoginLogoutResponse Implements DralaLio.webservice2.dralalio1Soap.RegistraLoginLogout
+        Public Function webservice2_dralalio1Soap_RegistraLoginLogout(ByVal request As Global.DralaLio.webservice2.RegistraLoginLogoutRequest) As Global.DralaLio.webservice2.RegistraLoginLogoutResponse Implements Global.DralaLio.webservice2.dralalio1Soap.RegistraLoginLogout
             Return MyBase.Channel.RegistraLoginLogout(request)
         End Function
         
@@ -499,23 +499,23 @@ Namespace webservice2
         ''' inside chave, because there is no separate parameter.
         ''' </summary>
         Public Function RegistraLoginLogout(ByVal chave As String) As Boolean
-            Dim inValue As DralaLio.webservice2.RegistraLoginLogoutRequest = New DralaLio.webservice2.RegistraLoginLogoutRequest()
-            inValue.Body = New DralaLio.webservice2.RegistraLoginLogoutRequestBody()
+            Dim inValue As Global.DralaLio.webservice2.RegistraLoginLogoutRequest = New Global.DralaLio.webservice2.RegistraLoginLogoutRequest()
+            inValue.Body = New Global.DralaLio.webservice2.RegistraLoginLogoutRequestBody()
             inValue.Body.chave = chave
-            Dim retVal As DralaLio.webservice2.RegistraLoginLogoutResponse = CType(Me,DralaLio.webservice2.dralalio1Soap).RegistraLoginLogout(inValue)
+            Dim retVal As Global.DralaLio.webservice2.RegistraLoginLogoutResponse = CType(Me,Global.DralaLio.webservice2.dralalio1Soap).RegistraLoginLogout(inValue)
             Return retVal.Body.RegistraLoginLogoutResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function webservice2_dralalio1Soap_RegistraLoginLogoutAsync(ByVal request As DralaLio.webservice2.RegistraLoginLogoutRequest) As System.Threading.Tasks.Task(Of DralaLio.webservice2.RegistraLoginLogoutResponse) Implements DralaLio.webservice2.dralalio1Soap.RegistraLoginLogoutAsync
+        Public Function webservice2_dralalio1Soap_RegistraLoginLogoutAsync(ByVal request As Global.DralaLio.webservice2.RegistraLoginLogoutRequest) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.RegistraLoginLogoutResponse) Implements Global.DralaLio.webservice2.dralalio1Soap.RegistraLoginLogoutAsync
             Return MyBase.Channel.RegistraLoginLogoutAsync(request)
         End Function
         
-        Public Function RegistraLoginLogoutAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of DralaLio.webservice2.RegistraLoginLogoutResponse)
-            Dim inValue As DralaLio.webservice2.RegistraLoginLogoutRequest = New DralaLio.webservice2.RegistraLoginLogoutRequest()
-            inValue.Body = New DralaLio.webservice2.RegistraLoginLogoutRequestBody()
+        Public Function RegistraLoginLogoutAsync(ByVal chave As String) As System.Threading.Tasks.Task(Of Global.DralaLio.webservice2.RegistraLoginLogoutResponse)
+            Dim inValue As Global.DralaLio.webservice2.RegistraLoginLogoutRequest = New Global.DralaLio.webservice2.RegistraLoginLogoutRequest()
+            inValue.Body = New Global.DralaLio.webservice2.RegistraLoginLogoutRequestBody()
             inValue.Body.chave = chave
-            Return CType(Me,DralaLio.webservice2.dralalio1Soap).RegistraLoginLogoutAsync(inValue)
+            Return CType(Me,Global.DralaLio.webservice2.dralalio1Soap).RegistraLoginLogoutAsync(inValue)
         End Function
     End Class
 End Namespace
