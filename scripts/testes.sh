@@ -5,9 +5,19 @@ RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$RAIZ"
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
 dotnet build tests/DralaLio.Tests -nologo -v q -clp:ErrorsOnly
-RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# Os formulários precisam de uma tela: sem DISPLAY, um Xvfb só para os testes
+if [ -z "$DISPLAY" ]; then
+  Xvfb :97 -screen 0 1280x800x24 >/dev/null 2>&1 &
+  XVFB=$!
+  trap 'kill $XVFB' EXIT
+  export DISPLAY=:97
+  sleep 1
+fi
+# O executor fica ao lado dos testes: o programa grava log e notificações na pasta do executável
+SAIDA=tests/DralaLio.Tests/bin/Debug/net48
+cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* $SAIDA/
 set +e
-mono "$RUNNER" tests/DralaLio.Tests/bin/Debug/net48/DralaLio.Tests.dll -noappdomain -xml /tmp/dralalio-testes.xml
+mono $SAIDA/xunit.console.exe $SAIDA/DralaLio.Tests.dll -noappdomain -xml /tmp/dralalio-testes.xml
 RC=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET

@@ -11,7 +11,6 @@ Partial Public Class frmNovo
 
     Private WithEvents Ge As clsGE
     Private WithEvents ParadaParaManutencao As clsParadaParaManutencao
-    Private WithEvents Download As clsDownload
     Public WithEvents Log As clsLog
 
     Private ReadOnly Property PrecisaReposicionarBotoesFerramentas As Boolean

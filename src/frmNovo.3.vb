@@ -10,12 +10,12 @@ Partial Public Class frmNovo
 
 #Region "Variáveis auxiliares"
 
-    Private Download As clsDownload = New clsDownload
+    Private WithEvents Download As clsDownload = New clsDownload
     Private PrecisaReiniciarAplicacao As Boolean = False
     Private parametros As List(Of String) = New List(Of String)
     Private PastaArquivosDralaLio As String = Path.GetDirectoryName(Application.ExecutablePath)
-    Private LocalExe As LocalExecutavel = LocalExecutavel.MaquinaLocalCliente
-    Private MetodoAcesso As MetodosAcesso = MetodosAcesso.Browser
+    Friend LocalExe As LocalExecutavel = LocalExecutavel.MaquinaLocalCliente
+    Friend MetodoAcesso As MetodosAcesso = MetodosAcesso.Browser
     Private BotoesAdministrativosVisiveis As Boolean = False
     Private DeixaFechar As Boolean = False
 
@@ -46,8 +46,6 @@ Partial Public Class frmNovo
     Private ConectaMensageiro As Boolean = True
     Private ReconectaIndefinidamente As Boolean = False
     Private MonitorandoArquivos As Boolean = False, AtualizacaoAutomaticaAtivada As Boolean = True
-
-    Public ReadOnly Property ShowFocusCues As Boolean = False
 
     Public Sub New()
 
@@ -273,7 +271,7 @@ Partial Public Class frmNovo
             If Me.WindowState = FormWindowState.Minimized Then Me.WindowState = FormWindowState.Normal
             MyBase.Show()
             Me.Focus()
-            If FocaApp Then FocaJanela(Me.Handle)
+            If FocaApp Then clsProgramas.FocaJanela(Me.Handle)
             If PanelFoco IsNot Nothing Then ExibePanel(PanelFoco)
             If pnlNotificacoes.Visible AndAlso pnlNotificacoes.Controls.Count > 0 Then
                 Dim notificacao As frmNotificacoes = DirectCast(pnlNotificacoes.Controls.Item(0), frmNotificacoes)

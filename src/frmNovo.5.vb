@@ -15,13 +15,6 @@ Partial Public Class frmNovo
 
 #Region "Códido referente ao logo"
 
-    Private Enum Qualidades
-        Sem_Avaliação
-        Boa
-        Razoável
-        Lenta
-        Muito_lenta
-    End Enum
 
 
     ''' <summary>
@@ -398,7 +391,7 @@ Partial Public Class frmNovo
                     ' test, so a reply carrying only a Mensagem is retried.
                     If DadosCliente IsNot Nothing AndAlso DadosCliente.NomeServidorTS IsNot Nothing Then
                         'Enviando para o BD as informações da sessão
-                        Dim ThreadEnviaHistorico As New Thread(Sub() AtualizaDadosAcesso(DadosCliente))
+                        Dim ThreadEnviaHistorico As New Thread(Sub() AtualizaDadosAcesso(DadosCliente.SessionId, DadosCliente.NomeUsuario))
                         ThreadEnviaHistorico.Name = "AtualizaDadosAcesso"
                         ThreadEnviaHistorico.Start()
                         If DadosCliente.NomeUsuario.Length = 0 Then
@@ -572,6 +565,25 @@ Partial Public Class frmNovo
                       dr("Arquivo") = Arquivo
                       dtGridArquivos()
                   End Sub)
+    End Sub
+
+    ' Arquivos recebidos pelo mensageiro
+    Private dtPastas As DataTable = NovaTabelaArquivosRecebidos()
+
+    Private Shared Function NovaTabelaArquivosRecebidos() As DataTable
+        Dim dt As New DataTable("ArquivosRecebidos")
+        dt.Columns.Add("DataRecebimento", GetType(Date))
+        dt.Columns.Add("Arquivo", GetType(String))
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' Exibe o último arquivo recebido no painel de notificações, com os links para abrir o
+    ''' arquivo e a pasta.
+    ''' </summary>
+    Private Sub dtGridArquivos()
+        Dim dr As DataRow = dtPastas.Rows(dtPastas.Rows.Count - 1)
+        ExibeNotificacao(uclNotificacao.TipoNotificacao.ArquivoRecebido, "Arquivo recebido: " & Path.GetFileName(dr("Arquivo")), Format(dr("DataRecebimento"), "dd/MM/yyyy HH:mm:ss"), dr("Arquivo"))
     End Sub
     Private Sub TransferenciaCancelada(sender As MensageiroClient, Arquivo As String)
         removeIcon()

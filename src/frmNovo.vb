@@ -39,7 +39,7 @@ Partial Public Class frmNovo
     Friend WithEvents pnlRodape As Panel
     Friend WithEvents btnExpandirDadosConexao As PictureBox
     Friend WithEvents pctStatus As PictureBox
-    Friend WithEvents tmrNotifyIconClick As Timer
+    Friend WithEvents tmrNotifyIconClick As System.Windows.Forms.Timer
     Friend WithEvents mnuNotifyIcon As ContextMenuStrip
     Friend WithEvents mnuSair As ToolStripMenuItem
     Friend WithEvents GroupBox1 As GroupBox
@@ -92,24 +92,13 @@ Partial Public Class frmNovo
     Private MantemPastaAtual As Boolean
     Private AlteraCnpj As Boolean
     Private CancelaDownload As Boolean
-    Private UrlArquivoConfig As String
-    Private UrlArquivoICSharpCode As String
-    Private UrlArquivoMySqlData As String
-    Private UrlArquivoAutoUpdate As String
-    Private UrlArquivoSetup As String
-    Private UrlAlternativaArquivoConfig As String
-    Private UrlAlternativaArquivoICSharpCode As String
-    Private UrlAlternativaArquivoMySqlData As String
-    Private UrlAlternativaArquivoAutoUpdate As String
-    Private UrlAlternativaArquivoSetup As String
     Private ctThreadMonitoraQualidadeConexao As Thread
     ''' <summary>
     ''' DataTable is only safe for concurrent reads, so writes from a worker thread must not overlap
     ''' with reads from the UI thread without a lock.
     ''' </summary>
     Private dtPing As DataTable
-    Private AtualizacaoAutomaticaAtivada As Boolean
-    Private shadowControls As List(Of Control)
+    Private shadowControls As New List(Of Control)
     Private shadowBmp As Bitmap
 
 End Class

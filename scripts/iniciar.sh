@@ -1,0 +1,18 @@
+#!/bin/bash
+# Compila e inicia o DralaLio sob Mono. Aceita os parâmetros do programa (/servidorts,
+# /noupdate, /testeconexao, ...). Sem DISPLAY, abre um Xvfb (:98) com bandeja (trayer).
+set -e
+RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
+bash "$RAIZ/scripts/ambiente.sh"
+cd "$RAIZ"
+dotnet build src -nologo -v q -clp:ErrorsOnly
+export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
+if [ -z "$DISPLAY" ]; then
+  export DISPLAY=:98
+  if ! xdpyinfo >/dev/null 2>&1; then
+    Xvfb $DISPLAY -screen 0 1280x800x24 >/dev/null 2>&1 &
+    sleep 1
+    trayer --edge bottom --align left --widthtype pixel --width 200 >/dev/null 2>&1 &
+  fi
+fi
+exec mono src/bin/Debug/net48/DralaLio.exe "$@"

@@ -1,0 +1,70 @@
+Imports System.Threading
+Imports System.Windows.Forms
+
+' Formulários sob Mono e Xvfb: a janela principal como o My.Application a cria e a tabela de
+' notificações do painel.
+Public Class FormulariosTests
+
+    ' Formulários são criados numa thread STA, como a principal do programa
+    Friend Shared Sub NaThreadDaInterface(acao As Action)
+        Dim erro As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Try
+                                    acao()
+                                Catch ex As Exception
+                                    erro = ex
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
+    End Sub
+
+    <Fact>
+    Public Sub JanelaPrincipalCriadaComPaineisERecursos()
+        NaThreadDaInterface(AddressOf JanelaPrincipal)
+    End Sub
+
+    Private Sub JanelaPrincipal()
+        Using f As New frmNovo()
+            Assert.Equal(2, f.ImageList1.Images.Count)
+            Assert.NotNull(f.NotifyIcon1.Icon)
+            Assert.NotNull(f.Icon)
+            Assert.NotNull(f.pnlNotificacoes)
+            Assert.False(f.pnlDadosConexao.Visible)
+            Assert.Equal(frmNovo.LocalExecutavel.MaquinaLocalCliente, f.LocalExe)
+        End Using
+        Assert.NotNull(Global.DralaLio.My.Resources.downloads)
+        Assert.NotNull(Global.DralaLio.My.Resources.icone_conectado)
+    End Sub
+
+    <Fact>
+    Public Sub NotificacoesGravadasRecarregadasEExcluidas()
+        NaThreadDaInterface(AddressOf Notificacoes)
+    End Sub
+
+    Private Sub Notificacoes()
+        Dim arquivo = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "notificacoes.xml")
+        File.Delete(arquivo)
+        Using painel As New frmNotificacoes()
+            painel.AdicionaNotificacao(uclNotificacao.TipoNotificacao.Mensagem, "Mensageiro", "Boleto disponível")
+            painel.AdicionaNotificacao(uclNotificacao.TipoNotificacao.ArquivoRecebido, "Arquivo recebido: a.pdf", "", "/tmp/a.pdf")
+            painel.AdicionaNotificacao(uclNotificacao.TipoNotificacao.ConectandoMensageiro, "Estabelecendo conexão...", "")
+        End Using
+
+        ' Na próxima abertura voltam as duas permanentes, não a temporária
+        Using painel As New frmNotificacoes()
+            Dim cards = painel.pnlNotificacoes.Controls.OfType(Of uclNotificacao).ToList
+            Assert.Equal(2, cards.Count)
+            Assert.DoesNotContain(cards, Function(c) c.Tipo = uclNotificacao.TipoNotificacao.ConectandoMensageiro)
+            ' O fechar exclui de vez
+            painel.ExcluiNotificacao(cards.First(Function(c) c.Tipo = uclNotificacao.TipoNotificacao.Mensagem), True)
+        End Using
+        Using painel As New frmNotificacoes()
+            Dim cards = painel.pnlNotificacoes.Controls.OfType(Of uclNotificacao).ToList
+            Assert.Equal({"Arquivo recebido: a.pdf"}, cards.Select(Function(c) c.Titulo))
+        End Using
+    End Sub
+
+End Class
