@@ -5,7 +5,7 @@
 set -e
 RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 
-PACOTES="mono-complete mariadb-server xvfb xdotool x11-utils trayer locales"
+PACOTES="mono-complete mariadb-server xvfb xdotool x11-utils trayer locales gcc libx11-dev libxres-dev"
 FALTAM=""
 for p in $PACOTES; do dpkg -s "$p" >/dev/null 2>&1 || FALTAM="$FALTAM $p"; done
 if [ -n "$FALTAM" ]; then
@@ -44,3 +44,6 @@ GRANT ALL ON lanrinex.* TO 'usuario_app'@'127.0.0.1';
 GRANT ALL ON lanrinex.* TO 'usuario_app'@'%';
 SQL
 mysql -uroot lanrinex < "$RAIZ/src/sql/schema.sql"
+
+# user32 do Windows: biblioteca nativa de stubs/user32 (Xlib)
+gcc -shared -fPIC -O2 -o "$RAIZ/stubs/user32/libuser32.so" "$RAIZ/stubs/user32/user32.c" -lX11 -lXRes

@@ -6,7 +6,7 @@ RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 bash "$RAIZ/scripts/ambiente.sh"
 cd "$RAIZ"
 dotnet build src -nologo -v q -clp:ErrorsOnly
-export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
+export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$RAIZ/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:98
   if ! xdpyinfo >/dev/null 2>&1; then

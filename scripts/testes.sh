@@ -3,7 +3,7 @@
 set -e
 RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$RAIZ"
-export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
+export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$RAIZ/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 dotnet build tests/DralaLio.Tests -nologo -v q -clp:ErrorsOnly
 # Os formulários precisam de uma tela: sem DISPLAY, um Xvfb só para os testes
 if [ -z "$DISPLAY" ]; then
