@@ -20,7 +20,10 @@ if ! locale -a 2>/dev/null | grep -qi "pt_BR.utf8"; then
 fi
 
 # Nomes dos servidores do produto apontando para esta máquina
-for h in db1.example; do
+for h in db1.example servidor-app.example www.servidor-app.example backup.servidor-app.example \
+         gewebdados1.servidor-app.example fornecedor.example www.fornecedor.example backup.fornecedor.example \
+         downloads.example backup.downloads.example termos.exemplo.example backup.termos.exemplo.example \
+         ts1.servidor-app.example ts2.servidor-app.example; do
   grep -q "[[:space:]]$h\$" /etc/hosts || echo "127.0.0.1 $h" >> /etc/hosts
 done
 

@@ -1,11 +1,13 @@
 #!/bin/bash
-# Compila e inicia o DralaLio sob Mono. Aceita os parâmetros do programa (/servidorts,
+# Compila e inicia o DralaLio sob Mono, com os stand-ins de stubs/ (scripts/servidores.sh). Aceita os parâmetros do programa (/servidorts,
 # /noupdate, /testeconexao, ...). Sem DISPLAY, abre um Xvfb (:98) com bandeja (trayer).
 set -e
 RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 bash "$RAIZ/scripts/ambiente.sh"
 cd "$RAIZ"
 dotnet build src -nologo -v q -clp:ErrorsOnly
+bash "$RAIZ/scripts/servidores.sh"
+export PATH="$RAIZ/stubs/bin:$PATH"
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$RAIZ/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:98

@@ -5,6 +5,9 @@ RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$RAIZ"
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$RAIZ/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 dotnet build tests/DralaLio.Tests -nologo -v q -clp:ErrorsOnly
+# Stand-ins de stubs/ (servidor do fornecedor, mstsc.exe) para os testes que os usam
+bash scripts/servidores.sh > /dev/null
+export PATH="$RAIZ/stubs/bin:$PATH"
 # Os formulários precisam de uma tela: sem DISPLAY, um Xvfb só para os testes
 if [ -z "$DISPLAY" ]; then
   Xvfb :97 -screen 0 1280x800x24 >/dev/null 2>&1 &
