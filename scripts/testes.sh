@@ -20,11 +20,14 @@ fi
 SAIDA=tests/DralaLio.Tests/bin/Debug/net48
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* $SAIDA/
 set +e
+rm -f /tmp/dralalio-testes.xml
 mono $SAIDA/xunit.console.exe $SAIDA/DralaLio.Tests.dll -noappdomain -xml /tmp/dralalio-testes.xml
-RC=$?
+# O resultado vem do relatório: o Mono às vezes aborta ao finalizar a parte gráfica (libgdiplus)
+# depois que todos os testes já terminaram.
 python3 - <<'PY'
-import xml.etree.ElementTree as ET
+import sys, xml.etree.ElementTree as ET
 a = ET.parse('/tmp/dralalio-testes.xml').getroot().find('assembly')
-print(f"{int(a.get('passed'))} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed, {a.get('skipped')} skipped")
+falhas = int(a.get('failed')) + int(a.get('errors', 0))
+print(f"{int(a.get('passed'))} passed, {falhas} failed, {a.get('skipped')} skipped")
+sys.exit(1 if falhas or int(a.get('total')) == 0 else 0)
 PY
-exit $RC

@@ -77,14 +77,27 @@ Public Module Programas
         End If
     End Sub
 
+    ''' <summary>
+    ''' Na sessão remota a janela "DralaLio (Remoto)" vem antes e o GE abre dentro dela pouco
+    ''' depois; fechar o GE termina o programa.
+    ''' </summary>
     Private Sub Janelas(remoto As Boolean, cliente As String)
         Dim ge As New Form With {.Text = "G.Works Enterprise - " & cliente, .Size = New Size(640, 400), .StartPosition = FormStartPosition.CenterScreen}
         ge.Controls.Add(New Label With {.Text = "G.Works Enterprise (stand-in)" & vbCrLf & cliente, .Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter})
+        AddHandler ge.FormClosed, Sub() Application.Exit()
         If remoto Then
             Dim sessao As New Form With {.Text = "DralaLio (Remoto)", .Size = New Size(300, 120), .StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0)}
-            AddHandler ge.Shown, Sub() sessao.Show()
+            Dim abreGe As New Timer With {.Interval = 3000}
+            AddHandler abreGe.Tick, Sub()
+                                        abreGe.Stop()
+                                        ge.Show()
+                                    End Sub
+            AddHandler sessao.Shown, Sub() abreGe.Start()
+            sessao.Show()
+        Else
+            ge.Show()
         End If
-        Application.Run(ge)
+        Application.Run()
     End Sub
 
 End Module

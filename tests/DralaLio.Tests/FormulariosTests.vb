@@ -1,29 +1,12 @@
-Imports System.Threading
 Imports System.Windows.Forms
 
 ' Formulários sob Mono e Xvfb: a janela principal como o My.Application a cria e a tabela de
 ' notificações do painel.
 Public Class FormulariosTests
 
-    ' Formulários são criados numa thread STA, como a principal do programa
-    Friend Shared Sub NaThreadDaInterface(acao As Action)
-        Dim erro As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Try
-                                    acao()
-                                Catch ex As Exception
-                                    erro = ex
-                                End Try
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        t.Join()
-        If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
-    End Sub
-
     <Fact>
     Public Sub JanelaPrincipalCriadaComPaineisERecursos()
-        NaThreadDaInterface(AddressOf JanelaPrincipal)
+        TelaDeTeste.Executa(AddressOf JanelaPrincipal)
     End Sub
 
     Private Sub JanelaPrincipal()
@@ -41,7 +24,7 @@ Public Class FormulariosTests
 
     <Fact>
     Public Sub NotificacoesGravadasRecarregadasEExcluidas()
-        NaThreadDaInterface(AddressOf Notificacoes)
+        TelaDeTeste.Executa(AddressOf Notificacoes)
     End Sub
 
     Private Sub Notificacoes()

@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports System.Windows.Forms
 
 ' clsProgramas e clsProcessosProgramas sobre o user32 de stubs/user32, com uma janela real.
@@ -7,15 +6,10 @@ Public Class ProgramasTests
     <Fact>
     Public Sub TituloBuscaEFocoDasJanelasDoProcesso()
         Dim f As Form = Nothing
-        Dim pronta As New ManualResetEvent(False)
-        Dim t As New Thread(Sub()
-                                f = New Form With {.Text = "G.Works Enterprise - Teste", .Size = New System.Drawing.Size(300, 200)}
-                                AddHandler f.Shown, Sub() pronta.Set()
-                                Application.Run(f)
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(pronta.WaitOne(20000))
+        TelaDeTeste.Executa(Sub()
+                              f = New Form With {.Text = "G.Works Enterprise - Teste", .Size = New System.Drawing.Size(300, 200)}
+                              f.Show()
+                          End Sub)
         Try
             Dim janelas = clsProgramas.GetRootWindowsOfProcess(Process.GetCurrentProcess().Id)
             Assert.Contains("G.Works Enterprise - Teste", janelas.Select(Function(h) clsProgramas.PegaTituloJanela(h)))
@@ -32,8 +26,7 @@ Public Class ProgramasTests
             Assert.False(clsProgramas.FocaPrograma("GE 3.0", clsProgramas.MetodoFoco.GetFirstWindowHandle))
             Assert.Equal(Process.GetCurrentProcess().ProcessName, clsProcessosProgramas.PegaNomeProcessoAtivo())
         Finally
-            f.Invoke(Sub() f.Close())
-            t.Join(20000)
+            TelaDeTeste.Executa(Sub() f.Close())
         End Try
     End Sub
 

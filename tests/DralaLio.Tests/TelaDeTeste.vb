@@ -1,0 +1,36 @@
+Imports System.Threading
+Imports System.Windows.Forms
+
+' Uma só thread de interface (STA, com laço de mensagens) para todos os testes com formulários,
+' como a thread principal do programa: o Windows Forms do Mono não tolera várias.
+Friend Module TelaDeTeste
+
+    Private Marshal As Control
+    Private Pronta As New ManualResetEvent(False)
+
+    Friend Sub Executa(acao As Action)
+        SyncLock Pronta
+            If Marshal Is Nothing Then
+                Dim t As New Thread(Sub()
+                                        Marshal = New Control()
+                                        Marshal.CreateControl()
+                                        Pronta.Set()
+                                        Application.Run()
+                                    End Sub) With {.IsBackground = True}
+                t.SetApartmentState(ApartmentState.STA)
+                t.Start()
+                Pronta.WaitOne()
+            End If
+        End SyncLock
+        Dim erro As Exception = Nothing
+        Marshal.Invoke(Sub()
+                           Try
+                               acao()
+                           Catch ex As Exception
+                               erro = ex
+                           End Try
+                       End Sub)
+        If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
+    End Sub
+
+End Module
