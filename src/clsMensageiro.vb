@@ -102,8 +102,10 @@ Public Class clsMensageiro
     ''' Laço de recepção, executado em thread própria até a conexão terminar.
     ''' </summary>
     Friend Sub Escuta()
+        Dim Socket As TcpClient = clientSocket
+        Dim Perdida As Boolean = True
         Try
-            Dim Fluxo As NetworkStream = clientSocket.GetStream()
+            Dim Fluxo As NetworkStream = Socket.GetStream()
             Do
                 Dim Cabecalho = LeBytes(Fluxo, 5)
                 If Cabecalho Is Nothing Then Exit Do
@@ -113,6 +115,7 @@ Public Class clsMensageiro
                 If Cabecalho(0) = TipoBytes Then
                     RecebeBytes(Dados)
                 ElseIf Not RecebeTexto(Text.Encoding.UTF8.GetString(Dados)) Then
+                    Perdida = False
                     Exit Do
                 End If
             Loop
@@ -120,7 +123,14 @@ Public Class clsMensageiro
         End Try
 
         CancelaArquivo()
-        ConexaoPerdida(TryCast(Me, MensageiroClient), False)
+        ' Conexão perdida (sem "disconnecting"): o socket passa a constar como desconectado
+        If Perdida Then
+            Try
+                Socket.Client.Disconnect(False)
+            Catch ex As Exception
+            End Try
+        End If
+        If Socket Is clientSocket Then ConexaoPerdida(TryCast(Me, MensageiroClient), False)
     End Sub
 
     ''' <summary>

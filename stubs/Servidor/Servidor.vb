@@ -96,6 +96,7 @@ Module Servidor
 
     Private Sub Responde(ctx As HttpListenerContext, tipo As String, dados As Byte())
         ctx.Response.ContentType = tipo
+        ctx.Response.KeepAlive = False
         ctx.Response.ContentLength64 = dados.Length
         ctx.Response.OutputStream.Write(dados, 0, dados.Length)
         ctx.Response.Close()

@@ -107,6 +107,19 @@ Public Class MensageiroTests
     End Sub
 
     <Fact>
+    Public Sub QuedaDoServidorAvisaConexaoPerdida()
+        Dim servidor As MensageiroClient = Nothing
+        Dim cliente = Conecta(servidor)
+        Dim perdida As New ManualResetEvent(False)
+        AddHandler cliente.OnLostConnection, Sub(s) perdida.Set()
+        servidor.clientSocket.Close()
+
+        Assert.True(perdida.WaitOne(Espera))
+        ' Sem conexão, o cliente pode conectar de novo (o programa reconecta enquanto o GE roda)
+        Assert.False(cliente.Conectado)
+    End Sub
+
+    <Fact>
     Public Sub DesconectaAvisaAsDuasPontas()
         Dim servidor As MensageiroClient = Nothing
         Dim cliente = Conecta(servidor)
