@@ -1369,6 +1369,7 @@ Partial Class frmNovo
         Me.MaximumSize = New System.Drawing.Size(400, 2000)
         Me.MinimumSize = New System.Drawing.Size(400, 380)
         Me.Name = "frmNovo"
+        Me.ShowInTaskbar = False
         Me.mnuNotifyIcon.ResumeLayout(False)
         Me.pnlCabecalho.ResumeLayout(False)
         CType(Me.pctPrincipal, System.ComponentModel.ISupportInitialize).EndInit()

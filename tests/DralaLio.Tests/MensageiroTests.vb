@@ -82,6 +82,23 @@ Public Class MensageiroTests
     End Sub
 
     <Fact>
+    Public Sub ServidorEnviaArquivoParaOCliente()
+        Dim servidor As MensageiroClient = Nothing
+        Dim cliente = Conecta(servidor)
+        Dim origem = NovaPasta(), destino = NovaPasta()
+        cliente.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Desktop, destino, New List(Of String) From {"*"}))
+        Dim chegou As New ManualResetEvent(False)
+        AddHandler cliente.ArquivoRecebido, Sub(s, a, p, sp) chegou.Set()
+        Thread.Sleep(500)
+        Dim arquivo = Path.Combine(origem, "relatorio.txt")
+        File.WriteAllText(arquivo, "relatorio")
+        servidor.EnviaArquivo(arquivo, "Desktop")
+        Assert.True(chegou.WaitOne(Espera))
+        Assert.Equal("relatorio", File.ReadAllText(Path.Combine(destino, "relatorio.txt")))
+        cliente.Desconecta()
+    End Sub
+
+    <Fact>
     Public Sub ConexaoFechadaNoMeioDoArquivoNaoDeixaArquivoParcial()
         Dim servidor As MensageiroClient = Nothing
         Dim cliente = Conecta(servidor)
