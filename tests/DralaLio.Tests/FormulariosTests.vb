@@ -6,18 +6,13 @@ Public Class FormulariosTests
 
     <Fact>
     Public Sub JanelaPrincipalCriadaComPaineisERecursos()
-        TelaDeTeste.Executa(AddressOf JanelaPrincipal)
-    End Sub
-
-    Private Sub JanelaPrincipal()
-        Using f As New frmNovo()
-            Assert.Equal(2, f.ImageList1.Images.Count)
-            Assert.NotNull(f.NotifyIcon1.Icon)
-            Assert.NotNull(f.Icon)
-            Assert.NotNull(f.pnlNotificacoes)
-            Assert.False(f.pnlDadosConexao.Visible)
-            Assert.Equal(frmNovo.LocalExecutavel.MaquinaLocalCliente, f.LocalExe)
-        End Using
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Assert.Equal(2, f.ImageList1.Images.Count)
+        Assert.NotNull(f.NotifyIcon1.Icon)
+        Assert.NotNull(f.Icon)
+        Assert.NotNull(f.pnlNotificacoes)
+        Assert.False(f.pnlDadosConexao.Visible)
+        Assert.Equal(frmNovo.LocalExecutavel.MaquinaLocalCliente, f.LocalExe)
         Assert.NotNull(Global.DralaLio.My.Resources.downloads)
         Assert.NotNull(Global.DralaLio.My.Resources.icone_conectado)
     End Sub

@@ -8,6 +8,17 @@ Friend Module TelaDeTeste
     Private Marshal As Control
     Private Pronta As New ManualResetEvent(False)
 
+    Private _JanelaPrincipal As frmNovo
+
+    ' A janela principal, criada uma vez como o My.Application a cria: uma segunda instância no
+    ' mesmo processo encontraria o mutex da primeira e encerraria o processo.
+    Friend Function JanelaPrincipal() As frmNovo
+        Executa(Sub()
+                    If _JanelaPrincipal Is Nothing Then _JanelaPrincipal = New frmNovo()
+                End Sub)
+        Return _JanelaPrincipal
+    End Function
+
     Friend Sub Executa(acao As Action)
         SyncLock Pronta
             If Marshal Is Nothing Then

@@ -1,0 +1,100 @@
+Imports System.Reflection
+Imports System.Threading
+Imports Microsoft.Win32
+
+' Jobs do cliente local (L1–L6, L15) pelo código do programa, sobre os stand-ins.
+Public Class LocalClienteTests
+
+    Private Shared Function Chama(f As Object, metodo As String, ParamArray args() As Object) As Object
+        Return f.GetType.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
+    End Function
+
+    <Fact>
+    Public Sub CnpjValidoInvalidoEZerado()
+        Assert.True(ValidaCNPJ("11.222.333/0001-81"))
+        Assert.True(ValidaCNPJ("11222333000181"))
+        Assert.False(ValidaCNPJ("11.222.333/0001-82"))
+        Assert.False(ValidaCNPJ("00.000.000/0000-00"))
+        Assert.False(ValidaCNPJ("1122233300018"))
+    End Sub
+
+    <Fact>
+    Public Sub TermosSoContinuamComACaixaMarcada()
+        TelaDeTeste.Executa(Sub()
+                                Using termos As New frmTermoUso()
+                                    termos.Show()
+                                    Assert.False(termos.btnContinuar.Enabled)
+                                    termos.chkAceite.Checked = True
+                                    Assert.True(termos.btnContinuar.Enabled)
+                                    termos.btnContinuar.PerformClick()
+                                    Assert.True(termos.TermosAceitos)
+                                End Using
+                                Using termos As New frmTermoUso()
+                                    termos.Show()
+                                    termos.btnCancelar.PerformClick()
+                                    Assert.False(termos.TermosAceitos)
+                                End Using
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PluginAusenteEBaixadoEInstalado()
+        Registry.ClassesRoot.DeleteSubKeyTree(".connect", False)
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        TelaDeTeste.Executa(Sub()
+                                Assert.False(CBool(Chama(f, "PluginInstalado")))
+                                Assert.True(CBool(Chama(f, "InstalaPlugin")))
+                                Assert.True(CBool(Chama(f, "PluginInstalado")))
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GeNaoLocalizadoNoTempo()
+        Dim naoLocalizado As New ManualResetEvent(False)
+        Dim ge As New clsGE(False, 2)
+        AddHandler ge.GeNaoLocalizado, Sub(lista, t) naoLocalizado.Set()
+        ge.IniciaMonitoramentoGE()
+        Try
+            Assert.True(naoLocalizado.WaitOne(30000))
+            Assert.False(ge.EmExecucao)
+        Finally
+            ge.EncerraMonitoramentoGE()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IniciadoDaAreaDeTrabalhoMudaParaAppDataEDeixaAtalho()
+        ' Um usuário novo (HOME próprio) que baixou o DralaLio.exe na área de trabalho
+        Dim casa = Path.Combine(Path.GetTempPath, "dl-home-" & Guid.NewGuid.ToString("N"))
+        Dim desktop = Path.Combine(casa, "Desktop")
+        Directory.CreateDirectory(desktop)
+        Dim origem = Path.GetDirectoryName(GetType(frmNovo).Assembly.Location)
+        File.Copy(Path.Combine(origem, "DralaLio.exe"), Path.Combine(desktop, "DralaLio.exe"))
+        Dim si As New ProcessStartInfo("mono", """" & Path.Combine(desktop, "DralaLio.exe") & """ /noupdate") With {.UseShellExecute = False}
+        si.EnvironmentVariables("HOME") = casa
+        si.EnvironmentVariables.Remove("XDG_CONFIG_HOME")
+        si.EnvironmentVariables.Remove("XDG_DATA_HOME")
+        Dim p = Process.Start(si)
+        Try
+            Assert.True(p.WaitForExit(120000))
+            Dim appData = Path.Combine(casa, ".config", "DralaLio")
+            Assert.True(File.Exists(Path.Combine(desktop, "DralaLio.lnk")))
+            Assert.Contains(Path.Combine(appData, "DralaLio.exe"), File.ReadAllText(Path.Combine(desktop, "DralaLio.lnk")))
+            For i = 1 To 100
+                If File.Exists(Path.Combine(appData, "DralaLio.exe")) Then Exit For
+                Thread.Sleep(200)
+            Next
+            Assert.True(File.Exists(Path.Combine(appData, "DralaLio.exe")))
+        Finally
+            ' Encerra a instância que o atualizador iniciou na nova pasta
+            Thread.Sleep(2000)
+            For Each outro In Process.GetProcesses()
+                Try
+                    If File.ReadAllText("/proc/" & outro.Id & "/cmdline").Contains(casa) Then outro.Kill()
+                Catch
+                End Try
+            Next
+        End Try
+    End Sub
+
+End Class
