@@ -8,6 +8,7 @@ cd "$RAIZ"
 dotnet build src -nologo -v q -clp:ErrorsOnly
 bash "$RAIZ/scripts/servidores.sh"
 export PATH="$RAIZ/stubs/bin:$PATH"
+export DRALALIO_SMTP_SERVIDOR=localhost DRALALIO_SMTP_PORTA=25 DRALALIO_SMTP_SSL=False
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$RAIZ/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:98

@@ -3,6 +3,7 @@
 set -e
 RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$RAIZ"
+export DRALALIO_SMTP_SERVIDOR=localhost DRALALIO_SMTP_PORTA=25 DRALALIO_SMTP_SSL=False
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$RAIZ/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 dotnet build tests/DralaLio.Tests -nologo -v q -clp:ErrorsOnly
 # Stand-ins de stubs/ (servidor do fornecedor, mstsc.exe) para os testes que os usam

@@ -7,9 +7,11 @@ Public Class clsEmail
   Dim ma As New Mapi
   Private Shared Usuario As String = "dev@mail.example"
   Private Shared Senha As String = "SMTP_PASSWORD_PLACEHOLDER"
-  Private Shared Servidor As String = "smtp.office365.com"
-  Private Shared Porta As Integer = 587
-  Private Shared UsarSSL As Boolean = True
+  ' O servidor SMTP pode ser trocado pelo ambiente (DRALALIO_SMTP_SERVIDOR, _PORTA e _SSL);
+  ' sem essas variáveis valem os valores do produto.
+  Private Shared Servidor As String = If(Environment.GetEnvironmentVariable("DRALALIO_SMTP_SERVIDOR"), "smtp.office365.com")
+  Private Shared Porta As Integer = CInt(If(Environment.GetEnvironmentVariable("DRALALIO_SMTP_PORTA"), "587"))
+  Private Shared UsarSSL As Boolean = CBool(If(Environment.GetEnvironmentVariable("DRALALIO_SMTP_SSL"), "True"))
 
   Public Sub New(ByVal _Usuario As String, _Senha As String, ByVal _Servidor As String, ByVal _Porta As String, ByVal _UsarSSL As Boolean)
     Usuario = _Usuario

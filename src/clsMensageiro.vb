@@ -130,7 +130,8 @@ Public Class clsMensageiro
             Catch ex As Exception
             End Try
         End If
-        If Socket Is clientSocket Then ConexaoPerdida(TryCast(Me, MensageiroClient), False)
+        ' Um socket fechado por esta ponta (Desconecta) não é conexão perdida
+        If Socket Is clientSocket AndAlso Socket.Client IsNot Nothing Then ConexaoPerdida(TryCast(Me, MensageiroClient), False)
     End Sub
 
     ''' <summary>

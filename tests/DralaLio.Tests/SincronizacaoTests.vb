@@ -1,0 +1,74 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+
+' Jobs do mensageiro e da qualidade da conexão (L7–L14) pelo código da janela principal.
+Public Class SincronizacaoTests
+
+    Private Shared Sub Campo(f As Object, nome As String, valor As Object)
+        f.GetType.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, valor)
+    End Sub
+
+    <Fact>
+    Public Sub RetDaPastaCnabVaiAoServidorEViraEnviado()
+        Dim ouvinte As New TcpListener(IPAddress.Loopback, 0)
+        ouvinte.Start()
+        Dim cliente As New MensageiroClient("127.0.0.1", CType(ouvinte.LocalEndpoint, IPEndPoint).Port)
+        cliente.DadosConexao.VersaoClient = "2.2.0.0"
+        Assert.True(cliente.Conecta())
+        Dim servidor As New MensageiroClient()
+        servidor.iniciarCliente(ouvinte.AcceptTcpClient(), 1)
+        ouvinte.Stop()
+        Dim origem = Path.Combine(Path.GetTempPath, "dl-cnab-" & Guid.NewGuid.ToString("N")), destino = origem & "-servidor"
+        Directory.CreateDirectory(origem)
+        servidor.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Bancos, destino, New List(Of String) From {"*"}))
+        Dim recebidos As New List(Of String)
+        AddHandler servidor.ArquivoRecebido, Sub(s, a, p, sp) recebidos.Add(Path.GetFileName(a))
+        File.WriteAllText(Path.Combine(origem, "CB150101.RET"), "retorno 1")
+        File.WriteAllText(Path.Combine(origem, "CB150102.RET"), "retorno 2")
+        File.WriteAllText(Path.Combine(origem, "nota.xml"), "<nfe/>")
+
+        ' Como o programa faz para a pasta CNAB das configurações (só .RET)
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        TelaDeTeste.Executa(Sub() f.MonitoraArquivos(New PastaMonitorada(PastaMonitorada.TiposPasta.Bancos, origem, New List(Of String) From {".RET"}), cliente))
+        For i = 1 To 100
+            If recebidos.Count = 2 AndAlso Directory.GetFiles(origem, "*.enviado").Length = 2 Then Exit For
+            Thread.Sleep(200)
+        Next
+        Assert.Equal({"CB150101.RET", "CB150102.RET"}, recebidos.OrderBy(Function(a) a))
+        Assert.Equal("retorno 2", File.ReadAllText(Path.Combine(destino, "CB150102.RET")))
+        Assert.True(File.Exists(Path.Combine(origem, "CB150101.RET.enviado")))
+        Assert.False(File.Exists(Path.Combine(origem, "CB150101.RET")))
+        Assert.True(File.Exists(Path.Combine(origem, "nota.xml")))
+        cliente.Desconecta()
+    End Sub
+
+    <Fact>
+    Public Sub PainelDeQualidadeMostraEstatisticasEAvaliacao()
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Dim pings As New DataTable("ping")
+        pings.Columns.Add("Data", GetType(Date))
+        pings.Columns.Add("Endereco", GetType(String))
+        pings.Columns.Add("Tempo", GetType(Long))
+        pings.Columns.Add("Mensagem", GetType(String))
+        pings.Rows.Add(Now.AddSeconds(-40), "ts1.servidor-app.example", 20, "Success")
+        pings.Rows.Add(Now.AddSeconds(-30), "ts1.servidor-app.example", DBNull.Value, "TimedOut")
+        pings.Rows.Add(Now.AddSeconds(-20), "ts1.servidor-app.example", 40, "Success")
+        pings.Rows.Add(Now.AddSeconds(-10), "ts1.servidor-app.example", 60, "Success")
+        pings.Rows.Add(Now.AddSeconds(-5), "fornecedor.example", 500, "Success")
+        TelaDeTeste.Executa(Sub()
+                                Campo(f, "dtPing", pings)
+                                Campo(f, "UrlTS", "ts1.servidor-app.example")
+                                f.GetType.GetMethod("AtualizaQualidadeConexao", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                                Assert.Equal("4", f.lblPingsEnviados.Text)
+                                Assert.Equal("3", f.lblPingsRecebidos.Text)
+                                Assert.Equal("1", f.lblPingsPerdidos.Text)
+                                Assert.Equal("20", f.lblPingMinimo.Text)
+                                Assert.Equal("60", f.lblPingMaximo.Text)
+                                Assert.Equal("40", f.lblMediaUltimoMinuto.Text)
+                                Assert.Equal("Razoável", f.lblQualidadeConexao.Text)
+                            End Sub)
+    End Sub
+
+End Class
