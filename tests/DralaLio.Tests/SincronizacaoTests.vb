@@ -45,6 +45,42 @@ Public Class SincronizacaoTests
     End Sub
 
     <Fact>
+    Public Sub BotoesAdministrativosEStatusPedemAoServicoDeIntegracao()
+        Dim ouvinte As New TcpListener(IPAddress.Loopback, 0)
+        ouvinte.Start()
+        Dim cliente As New MensageiroClient("127.0.0.1", CType(ouvinte.LocalEndpoint, IPEndPoint).Port)
+        Assert.True(cliente.Conecta())
+        Dim servidor As New MensageiroClient()
+        Dim pedidos As New List(Of String)
+        Dim chegaram As New CountdownEvent(6)
+        AddHandler servidor.MensagemRecebida, Sub(s, h, m)
+                                                  SyncLock pedidos
+                                                      pedidos.Add(m)
+                                                  End SyncLock
+                                                  chegaram.Signal()
+                                              End Sub
+        servidor.iniciarCliente(ouvinte.AcceptTcpClient(), 1)
+        ouvinte.Stop()
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Module1.Mensageiro = cliente
+        Try
+            TelaDeTeste.Executa(Sub()
+                                    ' O que os cliques nos botões e no status do mensageiro executam
+                                    Dim clique = f.GetType.GetMethod("ItemBarraFerramentasClicado", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                    For Each botao In {f.btnExplorer, f.btnCmd, f.btnCertificados, f.btnInetcpl}
+                                        clique.Invoke(f, {botao, EventArgs.Empty})
+                                    Next
+                                    f.GetType.GetMethod("lblStatusMensageiro_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.lblStatusMensageiro, EventArgs.Empty})
+                                End Sub)
+            Assert.True(chegaram.Wait(20000))
+            Assert.Equal({"OpenWindowsExplorer", "OpenCommandPrompt", "OpenCertMgr", "OpenInetcpl", "PegaStatusPastasMonitoradas", "PegaHistoricoMensagens"}, pedidos)
+        Finally
+            Module1.Mensageiro = Nothing
+            cliente.Desconecta()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PainelDeQualidadeMostraEstatisticasEAvaliacao()
         Dim f = TelaDeTeste.JanelaPrincipal()
         Dim pings As New DataTable("ping")
