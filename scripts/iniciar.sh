@@ -18,4 +18,6 @@ if [ -z "$DISPLAY" ]; then
     trayer --edge bottom --align left --widthtype pixel --width 200 >/dev/null 2>&1 &
   fi
 fi
-exec mono src/bin/Debug/net48/DralaLio.exe "$@"
+# Pasta atual: a do executável (as unidades mapeadas pelo "net use" ficam nela)
+cd src/bin/Debug/net48
+exec mono DralaLio.exe "$@"

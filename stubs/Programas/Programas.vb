@@ -12,7 +12,8 @@ Imports Microsoft.Win32
 Public Module Programas
 
     Public Sub Main(args As String())
-        Dim nome = Path.GetFileName(Application.ExecutablePath).ToLower
+        ' Iniciado como "z:\ge\ge.exe", o caminho chega com barras invertidas
+        Dim nome = Path.GetFileName(Application.ExecutablePath.Replace("\"c, "/"c)).ToLower
         If nome.EndsWith(".connect") Then
             Conecta(Path.GetFileNameWithoutExtension(Application.ExecutablePath))
         ElseIf nome.StartsWith("setup") Then
@@ -34,7 +35,9 @@ Public Module Programas
         If Environment.GetEnvironmentVariable("DRALALIO_PAPEL") = papel Then Return False
         Dim runtime = NoPath(papel)
         If runtime Is Nothing Then Return False
-        Dim si As New ProcessStartInfo(runtime, """" & Application.ExecutablePath & """ " & Join(args.Select(Function(a) """" & a & """").ToArray, " ")) With {.UseShellExecute = False}
+        ' Iniciado como "z:\ge\ge.exe" na pasta do GE, o caminho não existe como foi dado
+        Dim eu = If(File.Exists(Application.ExecutablePath), Application.ExecutablePath, Path.Combine(Environment.CurrentDirectory, papel & ".exe"))
+        Dim si As New ProcessStartInfo(runtime, """" & eu & """ " & Join(args.Select(Function(a) """" & a & """").ToArray, " ")) With {.UseShellExecute = False}
         si.EnvironmentVariables("DRALALIO_PAPEL") = papel
         Process.Start(si)
         Return True
