@@ -20,6 +20,8 @@ fi
 # O executor fica ao lado dos testes: o programa grava log e notificações na pasta do executável
 SAIDA=tests/DralaLio.Tests/bin/Debug/net48
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* $SAIDA/
+# e usa a configuração do programa (endpoints dos serviços web), como o DralaLio.exe
+cp src/bin/Debug/net48/DralaLio.exe.config $SAIDA/xunit.console.exe.config
 set +e
 rm -f /tmp/dralalio-testes.xml
 mono $SAIDA/xunit.console.exe $SAIDA/DralaLio.Tests.dll -noappdomain -xml /tmp/dralalio-testes.xml

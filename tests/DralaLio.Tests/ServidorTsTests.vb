@@ -1,0 +1,65 @@
+Imports System.Threading
+Imports MySql.Data.MySqlClient
+
+' Jobs do servidor de terminais (T1–T4) pelo código do programa, sobre o serviço web do
+' stand-in e o MariaDB.
+Public Class ServidorTsTests
+
+    <Fact>
+    Public Sub SenhaDoDiaErradaOuNaoNumericaERecusada()
+        Assert.False(frmSelecaoCliente.ValidaSenha("123", 42))
+        Assert.False(frmSelecaoCliente.ValidaSenha("abc", 42))
+        Assert.False(frmSelecaoCliente.ValidaSenha(Nothing, 42))
+    End Sub
+
+    Private Shared Sub DataParada(valor As Object)
+        Dim cmd As New MySqlCommand("update DralaLioPastas set DataParada = @d where Pasta = '00088'")
+        cmd.Parameters.AddWithValue("@d", valor)
+        BancoDados.ExecutaInstrucaoSQL(cmd)
+    End Sub
+
+    <Fact>
+    Public Sub ParadaParaManutencaoIniciaEncerraEAgenda()
+        BancoDados.ExecutaInstrucaoSQL("delete from DralaLioPastas where Pasta = '00088'")
+        BancoDados.ExecutaInstrucaoSQL("insert into DralaLioPastas (Servidor, Pasta, DataParada) values ('ts2.servidor-app.example', '00088', now() - interval 1 hour)")
+        Dim iniciada As New ManualResetEvent(False), encerrada As New ManualResetEvent(False), agendada As New ManualResetEvent(False)
+        Dim parada As New clsParadaParaManutencao(88)
+        AddHandler parada.ParadaParaManutencaoIniciada, Sub(d) iniciada.Set()
+        AddHandler parada.ParadaParaManutencaoEncerrada, Sub() encerrada.Set()
+        AddHandler parada.ParadaParaManutencaoAgendada, Sub(d) agendada.Set()
+        Try
+            Assert.True(iniciada.WaitOne(60000))
+            Assert.True(parada.ParadoParaManutencao)
+            ' Data apagada: o sistema volta
+            DataParada(DBNull.Value)
+            Assert.True(encerrada.WaitOne(60000))
+            Assert.False(parada.ParadoParaManutencao)
+            ' Data futura: parada agendada
+            DataParada(Now.AddDays(1))
+            Assert.True(agendada.WaitOne(60000))
+            Assert.False(parada.ParadoParaManutencao)
+        Finally
+            parada.EncerraMonitoramentoParadaParaManutencao()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TesteDeConexaoCarimbaOServidor()
+        Dim servidor = Environment.MachineName
+        Dim cmd As New MySqlCommand("replace into DralaLioServidores (Servidor, UltimoTesteAcesso) values (@s, null)")
+        cmd.Parameters.AddWithValue("@s", servidor)
+        BancoDados.ExecutaInstrucaoSQL(cmd)
+        Dim exe = Path.Combine(Path.GetDirectoryName(GetType(frmNovo).Assembly.Location), "DralaLio.exe")
+        Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """ /servidorts /testeconexao") With {.UseShellExecute = False})
+        Dim carimbo As Object = DBNull.Value
+        For i = 1 To 120
+            carimbo = BancoDados.AbreTabela("DralaLioServidores", "select * from DralaLioServidores where Servidor = '" & servidor & "'").Rows(0)("UltimoTesteAcesso")
+            If Not IsDBNull(carimbo) Then Exit For
+            Thread.Sleep(500)
+        Next
+        Assert.False(IsDBNull(carimbo))
+        Assert.InRange(CDate(carimbo), Now.AddMinutes(-5), Now.AddMinutes(1))
+        Assert.True(p.WaitForExit(120000))
+    End Sub
+
+End Class
