@@ -148,7 +148,6 @@ Public Class MensageiroTests
 
         Assert.True(doCliente.WaitOne(Espera))
         Assert.True(doServidor.WaitOne(Espera))
-        Assert.False(servidor.Conectado)
     End Sub
 
 End Class

@@ -19,12 +19,26 @@ Friend Module TelaDeTeste
         Return _JanelaPrincipal
     End Function
 
+    Friend Mensagens As New List(Of String)
+
+    Private Sub FechaCaixasDeMensagem(sender As Object, e As EventArgs)
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name.Contains("MessageBox")).ToList
+            Mensagens.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)).Trim)
+            f.Close()
+        Next
+    End Sub
+
     Friend Sub Executa(acao As Action)
         SyncLock Pronta
             If Marshal Is Nothing Then
                 Dim t As New Thread(Sub()
                                         Marshal = New Control()
                                         Marshal.CreateControl()
+                                        ' Um teste nunca espera por uma caixa de mensagem: ela é
+                                        ' fechada e o texto fica em Mensagens
+                                        Dim vigia As New System.Windows.Forms.Timer With {.Interval = 300}
+                                        AddHandler vigia.Tick, AddressOf FechaCaixasDeMensagem
+                                        vigia.Start()
                                         Pronta.Set()
                                         Application.Run()
                                     End Sub) With {.IsBackground = True}

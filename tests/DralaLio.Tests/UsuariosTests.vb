@@ -1,0 +1,114 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MySql.Data.MySqlClient
+
+' Jobs da tela "Usuários" (U1–U3) pelo código do frmCadastroUsuarios, sobre o MariaDB, o serviço
+' de usuários do stand-in e o receptor SMTP.
+Public Class UsuariosTests
+
+    Private Shared ReadOnly Dados As String = If(Environment.GetEnvironmentVariable("DRALALIO_DADOS"), "/var/tmp/dralalio-servidor")
+
+    Private Shared Sub Clica(f As frmCadastroUsuarios, metodo As String, botao As Object)
+        f.GetType.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {botao, EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub PreparaClientes()
+        BancoDados.ExecutaInstrucaoSQL("delete from usuario where CodigoCliente = 77")
+        BancoDados.ExecutaInstrucaoSQL("delete from Log where Usuario = 9801")
+        Dim cmd As New MySqlCommand("insert into usuario (Codigo, CodigoGrupo, Login, Senha, CPFCNPJ, RazaoSocial, NomeFantasia, Email, CodigoCliente) values " &
+                                    "(9801, 11, '04252011000110', @s1, '04252011000110', 'Cliente 77', 'Cliente 77', 'c77@cliente.example', 77), " &
+                                    "(9802, 11, '00077.rui', 'rui12345', null, 'Rui', 'Rui', 'rui@cliente.example', 77)")
+        cmd.Parameters.AddWithValue("@s1", clsCriptografia.Criptografa("Gestor@77"))
+        BancoDados.ExecutaInstrucaoSQL(cmd)
+    End Sub
+
+    <Fact>
+    Public Sub TipoDoUsuarioPeloGrupoEPeloLogin()
+        Dim dt As New DataTable
+        dt.Columns.Add("CodigoGrupo", GetType(Integer))
+        dt.Columns.Add("AdminDralaLio", GetType(Integer))
+        dt.Columns.Add("Login", GetType(String))
+        dt.Rows.Add(1, 0, "admin")
+        dt.Rows.Add(2, 1, "colab")
+        dt.Rows.Add(11, 0, "04252011000110")
+        dt.Rows.Add(11, 0, "00077.rui")
+        TelaDeTeste.Executa(Sub()
+                                Using f As New frmCadastroUsuarios()
+                                    Assert.Equal(frmCadastroUsuarios.TiposUsuario.Webmaster, f(dt.Rows(0)))
+                                    Assert.Equal(frmCadastroUsuarios.TiposUsuario.Colaborador, f(dt.Rows(1)))
+                                    Assert.Equal(frmCadastroUsuarios.TiposUsuario.ClientePrincipal, f(dt.Rows(2)))
+                                    Assert.Equal(frmCadastroUsuarios.TiposUsuario.UsuarioCliente, f(dt.Rows(3)))
+                                    Assert.Equal(frmCadastroUsuarios.TiposUsuario.UsuarioCliente, f(dt.NewRow()))
+                                End Using
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoginPorCnpjOuUsuarioComSenhaErradaRecusada()
+        PreparaClientes()
+        TelaDeTeste.Executa(Sub()
+                                Using f As New frmCadastroUsuarios()
+                                    f.Show()
+                                    f.doLogin("04.252.011/0001-10", "errada")
+                                    Assert.Equal("Usuário e/ou senha inválido(s).", f.lblMensagemLogin.Text)
+                                    ' Senha guardada com hash
+                                    f.doLogin("04.252.011/0001-10", "Gestor@77")
+                                    Assert.Equal("04252011000110", f.lblUsuarioLogado.Text)
+                                    Assert.True(f.pnlListagemUsuarios.Visible)
+                                    Assert.Equal(2, CType(f.grdUsuarios.DataSource, DataTable).Rows.Count)
+                                End Using
+                                Using f As New frmCadastroUsuarios()
+                                    f.Show()
+                                    ' Senha guardada sem hash; o usuário do cliente vai aos próprios dados
+                                    f.doLogin("00077.rui", "rui12345")
+                                    Assert.Equal("00077.rui", f.lblUsuarioLogado.Text)
+                                    Assert.True(f.pnlCadastroUsuario.Visible)
+                                    Assert.Equal("rui", f.txtLogin.Text)
+                                End Using
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClientePrincipalCriaUsuarioQueAlteraOsPropriosDados()
+        PreparaClientes()
+        Dim emails = Path.Combine(Dados, "emails")
+        Dim antes = If(Directory.Exists(emails), Directory.GetFiles(emails).Length, 0)
+        TelaDeTeste.Executa(Sub()
+                                Using f As New frmCadastroUsuarios()
+                                    f.Show()
+                                    f.doLogin("04252011000110", "Gestor@77")
+                                    Clica(f, "btnNovoUsuario_Click", f.btnNovoUsuario)
+                                    f.txtLogin.Text = "ana"
+                                    f.txtNomeExibicao.Text = "ana lima"
+                                    f.txtEmail.Text = "ana@cliente.example"
+                                    f.txtSenha.Text = "Forte@2026x"
+                                    TelaDeTeste.Mensagens.Clear()
+                                    Clica(f, "btnGravarDadosUsuario_Click", f.btnGravarDadosUsuario)
+                                    Assert.Empty(TelaDeTeste.Mensagens)
+                                    Assert.True(f.pnlListagemUsuarios.Visible)
+                                End Using
+                            End Sub)
+        Dim novo = BancoDados.AbreTabela("usuario", "select * from usuario where Login = '00077.ana'")
+        Assert.Equal(1, novo.Rows.Count)
+        Assert.Equal(clsCriptografia.Criptografa("Forte@2026x"), novo.Rows(0)("Senha").ToString)
+        Assert.Equal("Ana Lima", novo.Rows(0)("NomeFantasia").ToString)
+        Assert.Equal(1, BancoDados.AbreTabela("Log", "select * from Log where Acao = 'Inclusão de novo usuário GE Web: 00077.ana' and Usuario = 9801").Rows.Count)
+        Dim servidor = File.ReadAllText(Path.Combine(Dados, "usuarios.xml"))
+        Assert.Contains("00077.ana", servidor)
+        Assert.True(Directory.GetFiles(emails).Length > antes)
+        Assert.Contains(Directory.GetFiles(emails).Select(Function(a) File.ReadAllText(a)), Function(t) t.Contains("ana@cliente.example"))
+
+        ' O usuário criado entra e altera os próprios dados
+        TelaDeTeste.Executa(Sub()
+                                Using f As New frmCadastroUsuarios()
+                                    f.Show()
+                                    f.doLogin("00077.ana", "Forte@2026x")
+                                    f.txtEmail.Text = "ana.lima@cliente.example"
+                                    Clica(f, "btnGravarDadosUsuario_Click", f.btnGravarDadosUsuario)
+                                    Assert.Equal("Dados alterados com sucesso!", f.lblMensagemEdicao.Text)
+                                End Using
+                            End Sub)
+        Assert.Equal("ana.lima@cliente.example", BancoDados.AbreTabela("usuario", "select * from usuario where Login = '00077.ana'").Rows(0)("Email").ToString)
+    End Sub
+
+End Class
