@@ -14,7 +14,7 @@ Public Class UsuariosTests
 
     Private Shared Sub PreparaClientes()
         BancoDados.ExecutaInstrucaoSQL("delete from usuario where CodigoCliente = 77")
-        BancoDados.ExecutaInstrucaoSQL("delete from Log where Usuario = 9801")
+        BancoDados.ExecutaInstrucaoSQL("delete from Log where Usuario in (9801, 9802)")
         Dim cmd As New MySqlCommand("insert into usuario (Codigo, CodigoGrupo, Login, Senha, CPFCNPJ, RazaoSocial, NomeFantasia, Email, CodigoCliente) values " &
                                     "(9801, 11, '04252011000110', @s1, '04252011000110', 'Cliente 77', 'Cliente 77', 'c77@cliente.example', 77), " &
                                     "(9802, 11, '00077.rui', 'rui12345', null, 'Rui', 'Rui', 'rui@cliente.example', 77)")
@@ -109,6 +109,53 @@ Public Class UsuariosTests
                                 End Using
                             End Sub)
         Assert.Equal("ana.lima@cliente.example", BancoDados.AbreTabela("usuario", "select * from usuario where Login = '00077.ana'").Rows(0)("Email").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub EsqueciASenhaCodigoPorEmailConferidoComValidade()
+        PreparaClientes()
+        Global.DralaLio.My.Settings.CodigoCliente = 77
+        Dim emails = Path.Combine(Dados, "emails")
+        Directory.CreateDirectory(emails)
+        Dim antes = Directory.GetFiles(emails).ToList
+        TelaDeTeste.Executa(Sub()
+                                Using f As New frmCadastroUsuarios()
+                                    f.Show()
+                                    f.GetType.GetMethod("btnAbrePanelEsqueciMinhaSenha_LinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.btnAbrePanelEsqueciMinhaSenha, Nothing})
+                                    f.txtLoginEsqueciSenha.Text = "00077.rui"
+                                    Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
+                                    Assert.True(f.pnlEsqueciSenha2.Visible)
+                                    Assert.Equal("Aguarde 60 segundos para reenviá-lo.", f.lblReenviarCodigoRedefinicaoSenha.Text)
+
+                                    ' O código de seis dígitos chega por e-mail
+                                    Dim mensagem = File.ReadAllText(Directory.GetFiles(emails).Except(antes).Single)
+                                    Dim linhas = mensagem.Split({vbLf}, StringSplitOptions.None).Select(Function(l) l.TrimEnd(vbCr(0))).ToList
+                                    Dim corpo = Text.Encoding.UTF8.GetString(Convert.FromBase64String(String.Join("", linhas.Skip(linhas.IndexOf("") + 1))))
+                                    Assert.Contains("rui@cliente.example", mensagem)
+                                    Dim codigo = Text.RegularExpressions.Regex.Match(corpo, "(\d{6})</strong>").Groups(1).Value
+                                    Assert.Equal(6, codigo.Length)
+
+                                    ' Código errado e código vencido são recusados (com mensagem)
+                                    TelaDeTeste.Mensagens.Clear()
+                                    f.txtCodigoEsqueciSenha.Text = If(codigo = "000001", "000002", "000001")
+                                    Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
+                                    Dim enviado = CType(f.btnEsqueciMinhaSenha.Tag, Object())
+                                    f.btnEsqueciMinhaSenha.Tag = {enviado(0), enviado(1), Now.AddHours(-2)}
+                                    f.txtCodigoEsqueciSenha.Text = codigo
+                                    Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
+                                    Assert.Equal(2, TelaDeTeste.Mensagens.Count)
+                                    Assert.False(f.pnlNovaSenha.Visible)
+
+                                    ' Dentro da hora o código libera a nova senha
+                                    f.btnEsqueciMinhaSenha.Tag = enviado
+                                    Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
+                                    Assert.True(f.pnlNovaSenha.Visible)
+                                    f.txtNovaSenha.Text = "Nova@Senha9"
+                                    Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
+                                End Using
+                            End Sub)
+        Assert.Equal(clsCriptografia.Criptografa("Nova@Senha9"), BancoDados.AbreTabela("usuario", "select * from usuario where Login = '00077.rui'").Rows(0)("Senha").ToString)
+        Assert.Equal(1, BancoDados.AbreTabela("Log", "select * from Log where Acao = 'Redefinição de senha do usuário GE Web: 00077.rui'").Rows.Count)
     End Sub
 
 End Class
