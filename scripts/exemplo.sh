@@ -17,7 +17,7 @@ INSERT INTO usuario (Codigo, CodigoGrupo, Login, Senha, CPFCNPJ, RazaoSocial, No
   VALUES (1, 11, '11222333000181', MD5('senha123'), '11222333000181', 'Cliente Exemplo Ltda', 'Cliente Exemplo', 'contato@cliente.example', 42, NOW());
 DELETE FROM DralaLioPastas WHERE Pasta = '00042';
 INSERT INTO DralaLioPastas (Servidor, Pasta, ForcaDesconexaoUnidade) VALUES ('ts1.servidor-app.example', '00042', 1);
-REPLACE INTO DralaLioClientes (Codigo, MonitoraQualidadeConexao, MonitoramentoTempoReal) VALUES ('00042', 1, 0);
+REPLACE INTO DralaLioClientes (Codigo, MonitoraQualidadeConexao, MonitoramentoTempoReal) VALUES ('00042', 1, 1);
 REPLACE INTO DralaLioServidores (Servidor) VALUES ('ts1.servidor-app.example');
 UPDATE DralaLioAcessos SET DataLogout = NOW(), ModoLogout = 'Normal' WHERE Login = '00042.ana' AND DataLogout IS NULL;
 INSERT INTO DralaLioAcessos (Login, Servidor, DataLogin, ModoLogin, NomeComputador, EnderecoIP, SessionId, DesktopFolder, DocumentsFolder, DownloadsFolder, CodigoCliente)

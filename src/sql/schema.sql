@@ -26,8 +26,8 @@ CREATE TABLE IF NOT EXISTS usuario (
   Latitude DOUBLE NULL,
   Longitude DOUBLE NULL,
   Segmento VARCHAR(50) NULL,
-  AcessoFinanceiroDralaLio TINYINT(1) NOT NULL DEFAULT 0,
-  AdminDralaLio TINYINT(1) NOT NULL DEFAULT 0
+  AcessoFinanceiroDralaLio INT NOT NULL DEFAULT 0,
+  AdminDralaLio INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE IF NOT EXISTS Log (
@@ -42,15 +42,15 @@ CREATE TABLE IF NOT EXISTS DralaLioPastas (
   Codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   Servidor VARCHAR(100) NOT NULL,
   Pasta VARCHAR(20) NOT NULL,
-  ForcaDesconexaoUnidade TINYINT(1) NOT NULL DEFAULT 0,
+  ForcaDesconexaoUnidade INT NOT NULL DEFAULT 0,
   DataParada DATETIME NULL,
   DataExclusao DATETIME NULL
 );
 
 CREATE TABLE IF NOT EXISTS DralaLioClientes (
   Codigo VARCHAR(5) NOT NULL PRIMARY KEY,
-  MonitoraQualidadeConexao TINYINT(1) NOT NULL DEFAULT 0,
-  MonitoramentoTempoReal TINYINT(1) NOT NULL DEFAULT 0
+  MonitoraQualidadeConexao INT NOT NULL DEFAULT 0,
+  MonitoramentoTempoReal INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE IF NOT EXISTS DralaLioQualidadeConexao (

@@ -46,6 +46,7 @@ Module Dralalio
             .NomeServidorTS = r("Servidor").ToString,
             .NomeServidorDados = If(pastas.Rows.Count > 0, pastas.Rows(0)(0).ToString, ""),
             .IP = r("Servidor").ToString,
+            .URL = r("Servidor").ToString,
             .SessionId = CInt(r("SessionId")),
             .NomeUsuario = r("Login").ToString,
             .PortaComunicacao = 9000,
