@@ -2,13 +2,14 @@
 # Dados de exemplo para experimentar o programa: o cliente 00042 (CNPJ 11.222.333/0001-81),
 # seu servidor ts1 com o compartilhamento do cliente (o GE em ge/ge.exe) e uma sessão aberta
 # desta máquina no servidor de terminais, com as pastas da sessão em
-# /var/tmp/dralalio-sessao/00042.ana. Depois de scripts/servidores.sh.
+# /var/tmp/dralalio-sessao/00042.ana. Precisa do banco de scripts/ambiente.sh.
 set -e
 RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
 PASTA=/var/tmp/dralalio-sessao/00042.ana
 # Compartilhamento do cliente no servidor ts1 (o que o "net use" mapeia), com o GE
 COMP="${DRALALIO_DADOS:-/var/tmp/dralalio-servidor}/compartilhamentos/ts1.servidor-app.example"
 mkdir -p "$COMP/00042/ge" "$COMP/00042/GE/JPG" "$COMP/00042/Nfe" "$COMP/00042/Bancos" "$COMP/00042/Documentos" "$COMP/CEP"
+[ -f "$RAIZ/stubs/Programas/bin/Debug/net48/Programas.exe" ] || dotnet build "$RAIZ/stubs/Programas" -nologo -v q -clp:ErrorsOnly
 cp "$RAIZ/stubs/Programas/bin/Debug/net48/Programas.exe" "$COMP/00042/ge/ge.exe"
 mkdir -p "$PASTA/Desktop" "$PASTA/Documentos" "$PASTA/Downloads"
 mysql -uroot lanrinex <<SQL
