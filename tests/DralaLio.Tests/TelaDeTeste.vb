@@ -1,6 +1,9 @@
 Imports System.Threading
 Imports System.Windows.Forms
 
+' Os testes dividem a tela, o banco e os stand-ins: um de cada vez
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Uma só thread de interface (STA, com laço de mensagens) para todos os testes com formulários,
 ' como a thread principal do programa: o Windows Forms do Mono não tolera várias.
 Friend Module TelaDeTeste
@@ -23,7 +26,8 @@ Friend Module TelaDeTeste
 
     Private Sub FechaCaixasDeMensagem(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name.Contains("MessageBox")).ToList
-            Mensagens.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)).Trim)
+            ' O texto fica num campo da janela de mensagem do Mono
+            Mensagens.Add(String.Join(" ", f.GetType.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f)))).Trim)
             f.Close()
         Next
     End Sub
