@@ -15,7 +15,7 @@ mkdir -p "$PASTA/Desktop" "$PASTA/Documentos" "$PASTA/Downloads"
 mysql -uroot lanrinex <<SQL
 DELETE FROM usuario WHERE Codigo = 1;
 INSERT INTO usuario (Codigo, CodigoGrupo, Login, Senha, CPFCNPJ, RazaoSocial, NomeFantasia, Email, CodigoCliente, DataCriacao)
-  VALUES (1, 11, '11222333000181', MD5('senha123'), '11222333000181', 'Cliente Exemplo Ltda', 'Cliente Exemplo', 'contato@cliente.example', 42, NOW());
+  VALUES (1, 11, '11222333000181', 'Gestor@42', '11222333000181', 'Cliente Exemplo Ltda', 'Cliente Exemplo', 'contato@cliente.example', 42, NOW());
 DELETE FROM DralaLioPastas WHERE Pasta = '00042';
 INSERT INTO DralaLioPastas (Servidor, Pasta, ForcaDesconexaoUnidade) VALUES ('ts1.servidor-app.example', '00042', 1);
 REPLACE INTO DralaLioClientes (Codigo, MonitoraQualidadeConexao, MonitoramentoTempoReal) VALUES ('00042', 1, 1);
