@@ -13,9 +13,9 @@ Module Integracao
     Private Historico As New Dictionary(Of MensageiroClient, List(Of String))
 
     Sub Escuta()
-        Dim ouvinte As New TcpListener(IPAddress.Any, PortaServico)
+        Dim ouvinte As New TcpListener(IPAddress.Any, PortaIntegracao)
         ouvinte.Start()
-        Registra("Integração na porta " & PortaServico)
+        Registra("Integração na porta " & PortaIntegracao)
         Dim id As Integer = 0
         Do
             Dim socket = ouvinte.AcceptTcpClient()
@@ -33,12 +33,6 @@ Module Integracao
             Registra("Cliente conectado (" & id & ")")
         Loop
     End Sub
-
-    Private ReadOnly Property PortaServico As Integer
-        Get
-            Return CInt(If(Environment.GetEnvironmentVariable("DRALALIO_PORTA_INTEGRACAO"), "9000"))
-        End Get
-    End Property
 
     Private Sub Remove(cliente As MensageiroClient)
         SyncLock Clientes

@@ -52,7 +52,7 @@ Module Servicos
                     Throw New Exception("Operação não disponível: " & operacao)
             End Select
             ds.WriteXml(Arquivo, XmlWriteMode.WriteSchema)
-            Registra(operacao & ": " & Join(c.Where(Function(x, i) Not (operacao = "CriaUsuario" AndAlso i = 3) AndAlso Not (operacao = "AlteraDadosUsuario" AndAlso i = 3)).ToArray, " | "))
+            Registra(operacao & ": " & Join(c.Where(Function(x, i) i <> 3 OrElse (operacao <> "CriaUsuario" AndAlso operacao <> "AlteraDadosUsuario")).ToArray, " | "))
             Return resultado
         End SyncLock
     End Function

@@ -19,11 +19,12 @@ Module Servidor
     Private Const Tns As String = "http://tempuri.org/"
     Friend PastaDados As String
     Private PortaHttp As Integer = 80, PortaSmtp As Integer = 25
+    Friend PortaIntegracao As Integer = 9000
 
     Sub Main(args As String())
         PastaDados = Path.GetFullPath(If(args.Length > 0, args(0), "."))
         If args.Length > 1 Then PortaHttp = CInt(args(1))
-        If args.Length > 2 Then Environment.SetEnvironmentVariable("DRALALIO_PORTA_INTEGRACAO", args(2))
+        If args.Length > 2 Then PortaIntegracao = CInt(args(2))
         If args.Length > 3 Then PortaSmtp = CInt(args(3))
         Directory.CreateDirectory(Path.Combine(PastaDados, "arquivos"))
         Directory.CreateDirectory(Path.Combine(PastaDados, "emails"))
@@ -84,15 +85,11 @@ Module Servidor
             Registra("Erro: " & ex.Message)
             Try
                 ctx.Response.StatusCode = 500
-                Responde(ctx, "text/xml; charset=utf-8", Encoding.UTF8.GetBytes("<?xml version=""1.0"" encoding=""utf-8""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><soap:Fault><faultcode>soap:Server</faultcode><faultstring>" & SecurityElement(ex.Message) & "</faultstring></soap:Fault></soap:Body></soap:Envelope>"))
+                Responde(ctx, "text/xml; charset=utf-8", Encoding.UTF8.GetBytes("<?xml version=""1.0"" encoding=""utf-8""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><soap:Fault><faultcode>soap:Server</faultcode><faultstring>" & System.Security.SecurityElement.Escape(ex.Message) & "</faultstring></soap:Fault></soap:Body></soap:Envelope>"))
             Catch
             End Try
         End Try
     End Sub
-
-    Private Function SecurityElement(texto As String) As String
-        Return System.Security.SecurityElement.Escape(texto)
-    End Function
 
     Private Sub Responde(ctx As HttpListenerContext, tipo As String, dados As Byte())
         ctx.Response.ContentType = tipo

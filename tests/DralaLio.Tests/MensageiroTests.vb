@@ -8,7 +8,7 @@ Public Class MensageiroTests
 
     Private Const Espera As Integer = 20000
 
-    Private Shared Function Conecta(ByRef servidor As MensageiroClient) As MensageiroClient
+    Friend Shared Function Conecta(ByRef servidor As MensageiroClient) As MensageiroClient
         Dim ouvinte As New TcpListener(IPAddress.Loopback, 0)
         ouvinte.Start()
         Dim cliente As New MensageiroClient("127.0.0.1", CType(ouvinte.LocalEndpoint, IPEndPoint).Port)

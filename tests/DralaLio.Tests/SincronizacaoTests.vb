@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Threading
 
@@ -12,14 +10,8 @@ Public Class SincronizacaoTests
 
     <Fact>
     Public Sub RetDaPastaCnabVaiAoServidorEViraEnviado()
-        Dim ouvinte As New TcpListener(IPAddress.Loopback, 0)
-        ouvinte.Start()
-        Dim cliente As New MensageiroClient("127.0.0.1", CType(ouvinte.LocalEndpoint, IPEndPoint).Port)
-        cliente.DadosConexao.VersaoClient = "2.2.0.0"
-        Assert.True(cliente.Conecta())
-        Dim servidor As New MensageiroClient()
-        servidor.iniciarCliente(ouvinte.AcceptTcpClient(), 1)
-        ouvinte.Stop()
+        Dim servidor As MensageiroClient = Nothing
+        Dim cliente = MensageiroTests.Conecta(servidor)
         Dim origem = Path.Combine(Path.GetTempPath, "dl-cnab-" & Guid.NewGuid.ToString("N")), destino = origem & "-servidor"
         Directory.CreateDirectory(origem)
         servidor.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Bancos, destino, New List(Of String) From {"*"}))
@@ -46,11 +38,8 @@ Public Class SincronizacaoTests
 
     <Fact>
     Public Sub BotoesAdministrativosEStatusPedemAoServicoDeIntegracao()
-        Dim ouvinte As New TcpListener(IPAddress.Loopback, 0)
-        ouvinte.Start()
-        Dim cliente As New MensageiroClient("127.0.0.1", CType(ouvinte.LocalEndpoint, IPEndPoint).Port)
-        Assert.True(cliente.Conecta())
-        Dim servidor As New MensageiroClient()
+        Dim servidor As MensageiroClient = Nothing
+        Dim cliente = MensageiroTests.Conecta(servidor)
         Dim pedidos As New List(Of String)
         Dim chegaram As New CountdownEvent(6)
         AddHandler servidor.MensagemRecebida, Sub(s, h, m)
@@ -59,8 +48,6 @@ Public Class SincronizacaoTests
                                                   End SyncLock
                                                   chegaram.Signal()
                                               End Sub
-        servidor.iniciarCliente(ouvinte.AcceptTcpClient(), 1)
-        ouvinte.Stop()
         Dim f = TelaDeTeste.JanelaPrincipal()
         Module1.Mensageiro = cliente
         Try
