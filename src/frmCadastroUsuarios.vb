@@ -265,7 +265,7 @@ Public Class frmCadastroUsuarios
         End If
     End Sub
 
-    Private Sub grdUsuarios_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdUsuarios.CellDoubleClick, mnuAlterarDados.Click
+    Private Sub grdUsuarios_CellContentDoubleClick(sender As Object, e As EventArgs) Handles grdUsuarios.CellDoubleClick, mnuAlterarDados.Click
         Me.CarregaDadosUsuario(Me.grdUsuarios.SelectedRows.Item(0).DataBoundItem.row)
     End Sub
 
