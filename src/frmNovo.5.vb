@@ -429,6 +429,7 @@ Partial Public Class frmNovo
 
                         AddHandler Mensageiro.StatusTransferencia, AddressOf RecebendoArquivo
                         AddHandler Mensageiro.ArquivoRecebido, AddressOf ArquivoRecebido
+                        AddHandler Mensageiro.TransferenciaCancelada, AddressOf TransferenciaCancelada
 
                         If LocalExe = LocalExecutavel.MaquinaLocalCliente Then
                             ctThreadMonitoraQualidadeConexao = New Thread(AddressOf MonitoraQualidadeConexao)
