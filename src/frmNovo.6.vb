@@ -59,7 +59,7 @@ Partial Public Class frmNovo
                     For Each p As PastaMonitorada In Mensageiro.PastasMonitoradas
                         If p.TipoPasta = PastaMonitorada.TiposPasta.Bancos AndAlso p.PastaServidor.ToLower = My.Settings.PastaBancos.ToLower Then
                             Mensageiro.PastasMonitoradas.Remove(p)
-                            Exit Sub
+                            Exit For
                         End If
                     Next
                 End If
