@@ -35,7 +35,7 @@ Module Dralalio
 
     ''' <summary>
     ''' Sessão aberta (DralaLioAcessos sem logout) do computador do cliente; o serviço de
-    ''' integração fica no servidor da sessão, na porta 9000.
+    ''' integração fica no servidor da sessão, na porta de integração do stand-in.
     ''' </summary>
     Private Function Sessao(codigo As Integer, computador As String) As webservice2.DadosSessao
         Dim dt = Consulta("DralaLioAcessos", "select * from DralaLioAcessos where CodigoCliente = @p0 and NomeComputador = @p1 and DataLogout is null order by DataLogin desc", codigo, computador)
@@ -49,7 +49,7 @@ Module Dralalio
             .URL = r("Servidor").ToString,
             .SessionId = CInt(r("SessionId")),
             .NomeUsuario = r("Login").ToString,
-            .PortaComunicacao = 9000,
+            .PortaComunicacao = PortaIntegracao,
             .DesktopFolder = r("DesktopFolder").ToString,
             .DocumentsFolder = r("DocumentsFolder").ToString,
             .DownloadsFolder = r("DownloadsFolder").ToString}
