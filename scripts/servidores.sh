@@ -1,7 +1,8 @@
 #!/bin/bash
 # Compila e inicia os stand-ins de stubs/: o servidor do fornecedor (HTTP 80, integração 9000,
 # SMTP 25) e os programas do Windows (mstsc.exe, ge.exe, o atalho .connect, o instalador do
-# plugin e o AutoUpdate). Pasta de dados do servidor: $DRALALIO_DADOS (/var/tmp/dralalio-servidor).
+# plugin, o AutoUpdate e as ferramentas administrativas). Pasta de dados do servidor:
+# $DRALALIO_DADOS (/var/tmp/dralalio-servidor).
 # Pode ser executado várias vezes; o servidor já em execução é mantido.
 set -e
 RAIZ="$(cd "$(dirname "$0")/.." && pwd)"
@@ -14,6 +15,14 @@ PROG=stubs/Programas/bin/Debug/net48/Programas.exe
 mkdir -p stubs/bin "$DADOS/arquivos"
 cp "$PROG" stubs/bin/mstsc.exe
 cp "$PROG" stubs/bin/ge.exe
+# Ferramentas dos botões administrativos no servidor de terminais. O Mono acha o programa no PATH
+# mas passa ao runtime só o nome; por isso cada uma é um script que inicia a sua cópia.
+mkdir -p stubs/bin/ferramentas
+for f in explorer.exe cmd.exe certmgr.msc inetcpl.cpl; do
+  cp "$PROG" stubs/bin/ferramentas/$f
+  printf '#!/bin/sh\nexec mono "%s" "$@"\n' "$RAIZ/stubs/bin/ferramentas/$f" > stubs/bin/$f
+  chmod +x stubs/bin/$f
+done
 # Cópias do runtime com o nome do processo que o DralaLio procura (MSTSC, GE)
 cp -u "$(readlink -f "$(command -v mono)")" stubs/bin/mstsc
 cp -u "$(readlink -f "$(command -v mono)")" stubs/bin/ge

@@ -5,7 +5,9 @@
 ' - ge.exe: o GE no servidor de terminais (só a janela "G.Works Enterprise - <cliente>");
 ' - <nome>.connect: o atalho de conexão e seu plugin; inicia o mstsc.exe do PATH e termina;
 ' - Setup-DralaLio.exe: o instalador do plugin; registra .connect = ConnectionClient;
-' - AutoUpdate.exe / AutoUpdateW.exe: copia /origem para /destino e inicia /start.
+' - AutoUpdate.exe / AutoUpdateW.exe: copia /origem para /destino e inicia /start;
+' - explorer.exe, cmd.exe, certmgr.msc, inetcpl.cpl: as ferramentas dos botões administrativos;
+'   só abrem uma janela com o nome da ferramenta.
 Imports System.Drawing
 Imports Microsoft.Win32
 
@@ -20,6 +22,8 @@ Public Module Programas
             Registry.ClassesRoot.CreateSubKey(".connect").SetValue("", "ConnectionClient")
         ElseIf nome.StartsWith("autoupdate") Then
             Atualiza(args)
+        ElseIf {"explorer.exe", "cmd.exe", "certmgr.msc", "inetcpl.cpl"}.Contains(nome) Then
+            Application.Run(New Form With {.Text = nome & " " & Join(args, " ")})
         Else
             Dim papel = Path.GetFileNameWithoutExtension(nome)
             If Not ReiniciaComNome(papel, args) Then Janelas(papel = "mstsc", If(args.Length > 0, Join(args, " "), "Cliente"))
