@@ -10,6 +10,12 @@ Public Class clsProcessosProgramas
     Private Shared Function GetForegroundWindow() As IntPtr
     End Function
 
+    <DllImport("user32.dll")> _
+    Private Shared Function SetForegroundWindow(ByVal hWnd As IntPtr) As Boolean
+    End Function
+
+    Private Const SW_RESTORE As Int32 = 9
+
     ''' <summary>
     ''' True na thread da interface, a principal do programa (STA); as de trabalho são MTA.
     ''' </summary>
@@ -56,6 +62,14 @@ Public Class clsProcessosProgramas
             Return ""
         End Try
     End Function
+
+    ''' <summary>
+    ''' Restaura a janela se estiver minimizada e a traz para a frente.
+    ''' </summary>
+    Public Shared Sub FocaJanela(ByVal hWnd As IntPtr)
+        If getStatusJanela(hWnd) = StatusJanela.Minimizada Then ShowWindowAsync(hWnd, SW_RESTORE)
+        SetForegroundWindow(hWnd)
+    End Sub
 
     ''' <summary>
     ''' Cria um atalho do Windows (.lnk) pelo WScript.Shell.

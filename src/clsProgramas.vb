@@ -5,17 +5,12 @@ Imports System.Runtime.InteropServices
 ''' Module1.
 ''' </summary>
 Public Class clsProgramas
+    Inherits clsProcessosProgramas
 
     Public Enum MetodoFoco
         AppActivate
         GetFirstWindowHandle
     End Enum
-
-    <DllImport("user32.dll")> _
-    Private Shared Function SetForegroundWindow(ByVal hWnd As IntPtr) As Boolean
-    End Function
-
-    Private Const SW_RESTORE As Int32 = 9
 
     ''' <summary>
     ''' Janelas de primeiro nível do processo. EnumThreadWindows não serve porque nem toda
@@ -51,14 +46,6 @@ Public Class clsProgramas
         GetWindowRect(hWnd, Posicao)
         Return Rectangle.FromLTRB(Posicao.Left, Posicao.Top, Posicao.Right, Posicao.Bottom)
     End Function
-
-    ''' <summary>
-    ''' Restaura a janela se estiver minimizada e a traz para a frente.
-    ''' </summary>
-    Public Shared Sub FocaJanela(ByVal hWnd As IntPtr)
-        If getStatusJanela(hWnd) = StatusJanela.Minimizada Then ShowWindowAsync(hWnd, SW_RESTORE)
-        SetForegroundWindow(hWnd)
-    End Sub
 
     ''' <summary>
     ''' Foca a janela de um programa pelo título. AppActivate procura o título exato e, sem ele,

@@ -10,7 +10,7 @@ Partial Public Class frmNovo
 
 #Region "Variáveis auxiliares"
 
-    Private WithEvents Download As clsDownload = New clsDownload
+    Private Download As clsDownload = New clsDownload
     Private PrecisaReiniciarAplicacao As Boolean = False
     Private parametros As List(Of String) = New List(Of String)
     Private PastaArquivosDralaLio As String = Path.GetDirectoryName(Application.ExecutablePath)
@@ -271,7 +271,7 @@ Partial Public Class frmNovo
             If Me.WindowState = FormWindowState.Minimized Then Me.WindowState = FormWindowState.Normal
             MyBase.Show()
             Me.Focus()
-            If FocaApp Then clsProgramas.FocaJanela(Me.Handle)
+            If FocaApp Then FocaJanela(Me.Handle)
             If PanelFoco IsNot Nothing Then ExibePanel(PanelFoco)
             If pnlNotificacoes.Visible AndAlso pnlNotificacoes.Controls.Count > 0 Then
                 Dim notificacao As frmNotificacoes = DirectCast(pnlNotificacoes.Controls.Item(0), frmNotificacoes)

@@ -108,7 +108,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class UsuarioExisteResponse
@@ -126,7 +126,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public UsuarioExisteResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class CriaUsuarioRequest
@@ -144,7 +144,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class CriaUsuarioResponse
@@ -162,7 +162,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public CriaUsuarioResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class GrupoExisteRequest
@@ -180,7 +180,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class GrupoExisteResponse
@@ -198,7 +198,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public GrupoExisteResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class CriaGrupoRequest
@@ -216,7 +216,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class CriaGrupoResponse
@@ -234,7 +234,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public CriaGrupoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaGrupoRequest
@@ -252,7 +252,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaGrupoResponse
@@ -270,7 +270,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ApagaGrupoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class IncluiUsuarioNoGrupoRequest
@@ -288,7 +288,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class IncluiUsuarioNoGrupoResponse
@@ -306,7 +306,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public IncluiUsuarioNoGrupoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ExcluiUsuarioDoGrupoRequest
@@ -324,7 +324,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ExcluiUsuarioDoGrupoResponse
@@ -342,7 +342,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ExcluiUsuarioDoGrupoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class GruposDoUsuarioRequest
@@ -360,7 +360,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class GruposDoUsuarioResponse
@@ -378,7 +378,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public GruposDoUsuarioResult As Object
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class UsuarioEstaNoGrupoRequest
@@ -396,7 +396,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class UsuarioEstaNoGrupoResponse
@@ -414,7 +414,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public UsuarioEstaNoGrupoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AlteraDadosUsuarioRequest
@@ -432,7 +432,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AlteraDadosUsuarioResponse
@@ -450,7 +450,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public AlteraDadosUsuarioResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AlteraSenhaUsuarioRequest
@@ -468,7 +468,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AlteraSenhaUsuarioResponse
@@ -486,7 +486,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public AlteraSenhaUsuarioResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaUsuarioRequest
@@ -504,7 +504,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaUsuarioResponse
@@ -522,7 +522,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ApagaUsuarioResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaUsuariosVinculadosRequest
@@ -540,7 +540,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaUsuariosVinculadosResponse
@@ -558,7 +558,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ApagaUsuariosVinculadosResult As Object
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class CriaEstruturaPastasRequest
@@ -576,7 +576,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class CriaEstruturaPastasResponse
@@ -594,7 +594,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public CriaEstruturaPastasResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaEstruturaPastasRequest
@@ -612,7 +612,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaEstruturaPastasResponse
@@ -630,7 +630,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ApagaEstruturaPastasResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaArquivoRequest
@@ -648,7 +648,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ApagaArquivoResponse
@@ -666,7 +666,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ApagaArquivoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class EncerraGERequest
@@ -684,7 +684,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class EncerraGEResponse
@@ -702,7 +702,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public EncerraGEResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaStatusGeRequest
@@ -720,7 +720,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaStatusGeResponse
@@ -738,7 +738,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaStatusGeResult As StatusDralaLio
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ExecutandoGERequest
@@ -756,7 +756,7 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ExecutandoGEResponse
@@ -774,6 +774,6 @@ Namespace dralalio
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ExecutandoGEResult As Boolean
-            End Class
+    End Class
     
 End Namespace

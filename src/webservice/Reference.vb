@@ -519,7 +519,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaVersaoExecutavelResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PrecisaAtualizarRequest
@@ -537,7 +537,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public VersaoCliente As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PrecisaAtualizarResponse
@@ -555,7 +555,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PrecisaAtualizarResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaNomeAtalhoRequest
@@ -575,7 +575,7 @@ Namespace webservice
         Public Cnpj As String
                 <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
         Public NomeComputador As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaNomeAtalhoResponse
@@ -593,7 +593,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaNomeAtalhoResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaCodigoClienteRequest
@@ -611,7 +611,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public Cnpj As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaCodigoClienteResponse
@@ -629,7 +629,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public PegaCodigoClienteResult As Integer
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDPRequest
@@ -649,7 +649,7 @@ Namespace webservice
         Public CodigoCliente As Integer
                 <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
         Public ComputerName As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDPResponse
@@ -667,7 +667,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaSessaoRDPResult As DadosSessao
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDP2Request
@@ -687,7 +687,7 @@ Namespace webservice
         Public CodigoCliente As Integer
                 <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
         Public ComputerName As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDP2Response
@@ -705,7 +705,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaSessaoRDP2Result As DadosSessao
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosAcessoRequest
@@ -723,7 +723,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosAcessoResponse
@@ -741,7 +741,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public AtualizaDadosAcessoResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosServidorRequest
@@ -759,7 +759,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosServidorResponse
@@ -777,7 +777,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public AtualizaDadosServidorResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class IncluiAlertaRequest
@@ -795,7 +795,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class IncluiAlertaResponse
@@ -813,7 +813,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public IncluiAlertaResult As resultAlerta
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaRecursosServidorRequest
@@ -831,7 +831,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaRecursosServidorResponse
@@ -849,7 +849,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public AtualizaRecursosServidorResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaGesEmExecucaoRequest
@@ -867,7 +867,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaGesEmExecucaoResponse
@@ -885,7 +885,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public AtualizaGesEmExecucaoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaVersoesGeRequest
@@ -903,7 +903,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaVersoesGeResponse
@@ -921,7 +921,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public AtualizaVersoesGeResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ConfiguraParadaParaManutencaoRequest
@@ -939,7 +939,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ConfiguraParadaParaManutencaoResponse
@@ -957,7 +957,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ConfiguraParadaParaManutencaoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class SistemaClienteRequest
@@ -975,7 +975,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public CodigoCliente As Integer
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class SistemaClienteResponse
@@ -993,7 +993,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public SistemaClienteResult As clsSistemaCliente
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class RegistraLoginLogoutRequest
@@ -1011,7 +1011,7 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class RegistraLoginLogoutResponse
@@ -1029,6 +1029,6 @@ Namespace webservice
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public RegistraLoginLogoutResult As Boolean
-            End Class
+    End Class
     
 End Namespace

@@ -528,7 +528,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaVersaoExecutavelResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PrecisaAtualizarRequest
@@ -546,7 +546,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public VersaoCliente As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PrecisaAtualizarResponse
@@ -564,7 +564,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PrecisaAtualizarResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaNomeAtalhoRequest
@@ -584,7 +584,7 @@ Namespace webservice2
         Public Cnpj As String
                 <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
         Public NomeComputador As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaNomeAtalhoResponse
@@ -602,7 +602,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaNomeAtalhoResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaCodigoClienteRequest
@@ -620,7 +620,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public Cnpj As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaCodigoClienteResponse
@@ -638,7 +638,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public PegaCodigoClienteResult As Integer
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDPRequest
@@ -658,7 +658,7 @@ Namespace webservice2
         Public CodigoCliente As Integer
                 <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
         Public ComputerName As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDPResponse
@@ -676,7 +676,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaSessaoRDPResult As DadosSessao
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDP2Request
@@ -696,7 +696,7 @@ Namespace webservice2
         Public CodigoCliente As Integer
                 <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
         Public ComputerName As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class PegaSessaoRDP2Response
@@ -714,7 +714,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public PegaSessaoRDP2Result As DadosSessao
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosAcessoRequest
@@ -732,7 +732,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosAcessoResponse
@@ -750,7 +750,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public AtualizaDadosAcessoResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosServidorRequest
@@ -768,7 +768,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaDadosServidorResponse
@@ -786,7 +786,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public AtualizaDadosServidorResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class IncluiAlertaRequest
@@ -804,7 +804,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class IncluiAlertaResponse
@@ -822,7 +822,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public IncluiAlertaResult As resultAlerta
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaRecursosServidorRequest
@@ -840,7 +840,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaRecursosServidorResponse
@@ -858,7 +858,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public AtualizaRecursosServidorResult As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaGesEmExecucaoRequest
@@ -876,7 +876,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaGesEmExecucaoResponse
@@ -894,7 +894,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public AtualizaGesEmExecucaoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaVersoesGeRequest
@@ -912,7 +912,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class AtualizaVersoesGeResponse
@@ -930,7 +930,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public AtualizaVersoesGeResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ConfiguraParadaParaManutencaoRequest
@@ -948,7 +948,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class ConfiguraParadaParaManutencaoResponse
@@ -966,7 +966,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public ConfiguraParadaParaManutencaoResult As Boolean
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class SistemaClienteRequest
@@ -984,7 +984,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public CodigoCliente As Integer
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class SistemaClienteResponse
@@ -1002,7 +1002,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public SistemaClienteResult As clsSistemaCliente
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class RegistraLoginLogoutRequest
@@ -1020,7 +1020,7 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
         Public chave As String
-            End Class
+    End Class
     
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class RegistraLoginLogoutResponse
@@ -1038,6 +1038,6 @@ Namespace webservice2
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
         Public RegistraLoginLogoutResult As Boolean
-            End Class
+    End Class
     
 End Namespace
