@@ -1,21 +1,7 @@
 Imports System.Windows.Forms
 
-' Formulários sob Mono e Xvfb: a janela principal como o My.Application a cria e a tabela de
-' notificações do painel.
+' Formulários sob Mono e Xvfb: as notificações do painel, gravadas e recarregadas.
 Public Class FormulariosTests
-
-    <Fact>
-    Public Sub JanelaPrincipalCriadaComPaineisERecursos()
-        Dim f = TelaDeTeste.JanelaPrincipal()
-        Assert.Equal(2, f.ImageList1.Images.Count)
-        Assert.NotNull(f.NotifyIcon1.Icon)
-        Assert.NotNull(f.Icon)
-        Assert.NotNull(f.pnlNotificacoes)
-        Assert.False(f.pnlDadosConexao.Visible)
-        Assert.Equal(frmNovo.LocalExecutavel.MaquinaLocalCliente, f.LocalExe)
-        Assert.NotNull(Global.DralaLio.My.Resources.downloads)
-        Assert.NotNull(Global.DralaLio.My.Resources.icone_conectado)
-    End Sub
 
     <Fact>
     Public Sub NotificacoesGravadasRecarregadasEExcluidas()

@@ -1,5 +1,4 @@
 Imports System.Threading
-Imports MySql.Data.MySqlClient
 
 ' Jobs do servidor de terminais (T1–T4) pelo código do programa, sobre o serviço web do
 ' stand-in e o MariaDB.
@@ -13,15 +12,13 @@ Public Class ServidorTsTests
     End Sub
 
     Private Shared Sub DataParada(valor As Object)
-        Dim cmd As New MySqlCommand("update DralaLioPastas set DataParada = @d where Pasta = '00088'")
-        cmd.Parameters.AddWithValue("@d", valor)
-        BancoDados.ExecutaInstrucaoSQL(cmd)
+        ExecutaSQL("update DralaLioPastas set DataParada = @p0 where Pasta = @p1", valor, "00088")
     End Sub
 
     <Fact>
     Public Sub ParadaParaManutencaoIniciaEncerraEAgenda()
-        BancoDados.ExecutaInstrucaoSQL("delete from DralaLioPastas where Pasta = '00088'")
-        BancoDados.ExecutaInstrucaoSQL("insert into DralaLioPastas (Servidor, Pasta, DataParada) values ('ts2.servidor-app.example', '00088', now() - interval 1 hour)")
+        ExecutaSQL("delete from DralaLioPastas where Pasta = @p0", "00088")
+        ExecutaSQL("insert into DralaLioPastas (Servidor, Pasta, DataParada) values (@p0, @p1, @p2)", "ts2.servidor-app.example", "00088", Now.AddHours(-1))
         Dim iniciada As New ManualResetEvent(False), encerrada As New ManualResetEvent(False), agendada As New ManualResetEvent(False)
         Dim parada As New clsParadaParaManutencao(88)
         AddHandler parada.ParadaParaManutencaoIniciada, Sub(d) iniciada.Set()
@@ -46,14 +43,12 @@ Public Class ServidorTsTests
     <Fact>
     Public Sub TesteDeConexaoCarimbaOServidor()
         Dim servidor = Environment.MachineName
-        Dim cmd As New MySqlCommand("replace into DralaLioServidores (Servidor, UltimoTesteAcesso) values (@s, null)")
-        cmd.Parameters.AddWithValue("@s", servidor)
-        BancoDados.ExecutaInstrucaoSQL(cmd)
+        ExecutaSQL("replace into DralaLioServidores (Servidor, UltimoTesteAcesso) values (@p0, null)", servidor)
         Dim exe = Path.Combine(Path.GetDirectoryName(GetType(frmNovo).Assembly.Location), "DralaLio.exe")
         Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """ /servidorts /testeconexao") With {.UseShellExecute = False})
         Dim carimbo As Object = DBNull.Value
         For i = 1 To 120
-            carimbo = BancoDados.AbreTabela("DralaLioServidores", "select * from DralaLioServidores where Servidor = '" & servidor & "'").Rows(0)("UltimoTesteAcesso")
+            carimbo = Linhas("DralaLioServidores", Function(r) r("Servidor").ToString = servidor)(0)("UltimoTesteAcesso")
             If Not IsDBNull(carimbo) Then Exit For
             Thread.Sleep(500)
         Next

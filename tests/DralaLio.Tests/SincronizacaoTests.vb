@@ -37,6 +37,31 @@ Public Class SincronizacaoTests
     End Sub
 
     <Fact>
+    Public Sub DesligarCnabELigarNfeNaMesmaGravacaoMonitoraANfe()
+        Dim servidor As MensageiroClient = Nothing
+        Dim cliente = MensageiroTests.Conecta(servidor)
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Dim configuracao = Global.DralaLio.My.Settings
+        Dim antes = {configuracao.SincronizarBancos, configuracao.SincronizarNfe}
+        configuracao.PastaBancos = "/tmp/dl-bancos"
+        configuracao.PastaNfe = "/tmp/dl-nfe"
+        configuracao.SincronizarBancos = False
+        configuracao.SincronizarNfe = True
+        cliente.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Bancos, "/tmp/dl-bancos", New List(Of String) From {".RET"}))
+        Module1.Mensageiro = cliente
+        Try
+            TelaDeTeste.Executa(Sub() f.GetType.GetMethod("AtualizaPastasSincronizadas", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing))
+            Assert.Equal({"Xml"}, cliente.PastasMonitoradas.Select(Function(p) p.TipoPasta.ToString))
+            Assert.Equal("/tmp/dl-nfe", cliente.PastasMonitoradas(0).PastaServidor)
+        Finally
+            configuracao.SincronizarBancos = antes(0)
+            configuracao.SincronizarNfe = antes(1)
+            Module1.Mensageiro = Nothing
+            cliente.Desconecta()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BotoesAdministrativosEStatusPedemAoServicoDeIntegracao()
         Dim servidor As MensageiroClient = Nothing
         Dim cliente = MensageiroTests.Conecta(servidor)

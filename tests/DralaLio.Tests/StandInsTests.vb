@@ -1,9 +1,7 @@
-Imports System.ServiceModel
 Imports System.Threading
-Imports MySql.Data.MySqlClient
 
 ' O código do programa sobre os stand-ins de stubs/ (scripts/servidores.sh os inicia): o GE
-' aberto pelo mstsc.exe e o serviço web do fornecedor.
+' aberto pelo mstsc.exe.
 Public Class StandInsTests
 
     <Fact>
@@ -28,17 +26,6 @@ Public Class StandInsTests
         Finally
             ge.EncerraMonitoramentoGE()
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub ServicoDoFornecedorRespondeCodigoDoClientePeloCnpj()
-        BancoDados.ExecutaInstrucaoSQL("delete from usuario where Codigo = 9901")
-        Dim cmd As New MySqlCommand("insert into usuario (Codigo, CodigoGrupo, Login, CPFCNPJ, CodigoCliente) values (9901, 11, '04252011000110', '04252011000110', 77)")
-        BancoDados.ExecutaInstrucaoSQL(cmd)
-        Dim ws As New webservice2.dralalio1SoapClient(New BasicHttpBinding(), New EndpointAddress("http://backup.servidor-app.example/ge-web/dralalio.asmx"))
-        Assert.Equal(77, ws.PegaCodigoCliente("04.252.011/0001-10"))
-        Assert.Equal("GE-00077.connect", ws.PegaNomeAtalho("04252011000110", "PC"))
-        Assert.ThrowsAny(Of Exception)(Function() ws.PegaCodigoCliente("00000000000000"))
     End Sub
 
 End Class

@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports System.Windows.Forms
-Imports MySql.Data.MySqlClient
 
 ' Jobs da tela "Usuários" (U1–U3) pelo código do frmCadastroUsuarios, sobre o MariaDB, o serviço
 ' de usuários do stand-in e o receptor SMTP.
@@ -13,13 +12,11 @@ Public Class UsuariosTests
     End Sub
 
     Private Shared Sub PreparaClientes()
-        BancoDados.ExecutaInstrucaoSQL("delete from usuario where CodigoCliente = 77")
-        BancoDados.ExecutaInstrucaoSQL("delete from Log where Usuario in (9801, 9802)")
-        Dim cmd As New MySqlCommand("insert into usuario (Codigo, CodigoGrupo, Login, Senha, CPFCNPJ, RazaoSocial, NomeFantasia, Email, CodigoCliente) values " &
-                                    "(9801, 11, '04252011000110', @s1, '04252011000110', 'Cliente 77', 'Cliente 77', 'c77@cliente.example', 77), " &
-                                    "(9802, 11, '00077.rui', 'rui12345', null, 'Rui', 'Rui', 'rui@cliente.example', 77)")
-        cmd.Parameters.AddWithValue("@s1", clsCriptografia.Criptografa("Gestor@77"))
-        BancoDados.ExecutaInstrucaoSQL(cmd)
+        ExecutaSQL("delete from usuario where CodigoCliente = @p0", 77)
+        ExecutaSQL("delete from Log where Usuario in (@p0, @p1)", 9801, 9802)
+        Dim insere = "insert into usuario (Codigo, CodigoGrupo, Login, Senha, CPFCNPJ, RazaoSocial, NomeFantasia, Email, CodigoCliente) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)"
+        ExecutaSQL(insere, 9801, 11, "04252011000110", clsCriptografia.Criptografa("Gestor@77"), "04252011000110", "Cliente 77", "Cliente 77", "c77@cliente.example", 77)
+        ExecutaSQL(insere, 9802, 11, "00077.rui", "rui12345", DBNull.Value, "Rui", "Rui", "rui@cliente.example", 77)
     End Sub
 
     <Fact>
@@ -69,6 +66,22 @@ Public Class UsuariosTests
     End Sub
 
     <Fact>
+    Public Sub MenuAlterarDadosAbreOUsuarioSelecionado()
+        PreparaClientes()
+        TelaDeTeste.Executa(Sub()
+                                Using f As New frmCadastroUsuarios()
+                                    f.Show()
+                                    f.doLogin("04252011000110", "Gestor@77")
+                                    f.grdUsuarios.ClearSelection()
+                                    f.grdUsuarios.Rows.Cast(Of DataGridViewRow).First(Function(r) r.DataBoundItem.row("Login") = "00077.rui").Selected = True
+                                    f.mnuAlterarDados.PerformClick()
+                                    Assert.True(f.pnlCadastroUsuario.Visible)
+                                    Assert.Equal("rui", f.txtLogin.Text)
+                                End Using
+                            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ClientePrincipalCriaUsuarioQueAlteraOsPropriosDados()
         PreparaClientes()
         Dim emails = Path.Combine(Dados, "emails")
@@ -88,11 +101,10 @@ Public Class UsuariosTests
                                     Assert.True(f.pnlListagemUsuarios.Visible)
                                 End Using
                             End Sub)
-        Dim novo = BancoDados.AbreTabela("usuario", "select * from usuario where Login = '00077.ana'")
-        Assert.Equal(1, novo.Rows.Count)
-        Assert.Equal(clsCriptografia.Criptografa("Forte@2026x"), novo.Rows(0)("Senha").ToString)
-        Assert.Equal("Ana Lima", novo.Rows(0)("NomeFantasia").ToString)
-        Assert.Equal(1, BancoDados.AbreTabela("Log", "select * from Log where Acao = 'Inclusão de novo usuário GE Web: 00077.ana' and Usuario = 9801").Rows.Count)
+        Dim novo = Assert.Single(Linhas("usuario", Function(r) r("Login").ToString = "00077.ana"))
+        Assert.Equal(clsCriptografia.Criptografa("Forte@2026x"), novo("Senha").ToString)
+        Assert.Equal("Ana Lima", novo("NomeFantasia").ToString)
+        Assert.Single(Linhas("Log", Function(r) r("Acao").ToString = "Inclusão de novo usuário GE Web: 00077.ana" AndAlso r("Usuario").ToString = "9801"))
         Dim servidor = File.ReadAllText(Path.Combine(Dados, "usuarios.xml"))
         Assert.Contains("00077.ana", servidor)
         Assert.True(Directory.GetFiles(emails).Length > antes)
@@ -108,7 +120,7 @@ Public Class UsuariosTests
                                     Assert.Equal("Dados alterados com sucesso!", f.lblMensagemEdicao.Text)
                                 End Using
                             End Sub)
-        Assert.Equal("ana.lima@cliente.example", BancoDados.AbreTabela("usuario", "select * from usuario where Login = '00077.ana'").Rows(0)("Email").ToString)
+        Assert.Equal("ana.lima@cliente.example", Linhas("usuario", Function(r) r("Login").ToString = "00077.ana")(0)("Email").ToString)
     End Sub
 
     <Fact>
@@ -154,8 +166,8 @@ Public Class UsuariosTests
                                     Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
                                 End Using
                             End Sub)
-        Assert.Equal(clsCriptografia.Criptografa("Nova@Senha9"), BancoDados.AbreTabela("usuario", "select * from usuario where Login = '00077.rui'").Rows(0)("Senha").ToString)
-        Assert.Equal(1, BancoDados.AbreTabela("Log", "select * from Log where Acao = 'Redefinição de senha do usuário GE Web: 00077.rui'").Rows.Count)
+        Assert.Equal(clsCriptografia.Criptografa("Nova@Senha9"), Linhas("usuario", Function(r) r("Login").ToString = "00077.rui")(0)("Senha").ToString)
+        Assert.Single(Linhas("Log", Function(r) r("Acao").ToString = "Redefinição de senha do usuário GE Web: 00077.rui"))
     End Sub
 
 End Class
