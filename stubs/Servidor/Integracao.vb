@@ -65,21 +65,20 @@ Module Integracao
         Dim partes = mensagem.Split("|"c)
         Select Case partes(0)
             Case clsMensageiro.Mensagens.MonitoraPasta.ToString
+                ' Destinos dos arquivos que o cliente envia (CNAB e NFe): o programa só avisa das
+                ' pastas da sessão e da CNAB, mas envia também os .XML da pasta NFe
+                For Each destino In {PastaMonitorada.TiposPasta.Bancos, PastaMonitorada.TiposPasta.Xml}
+                    Dim pasta = Path.Combine(PastaDados, "sessoes", Format(cliente.DadosConexao.CodigoCliente, "00000"), If(destino = PastaMonitorada.TiposPasta.Bancos, "Bancos", "Nfe"))
+                    Directory.CreateDirectory(pasta)
+                    SyncLock cliente.PastasMonitoradas
+                        If Not cliente.PastasMonitoradas.Any(Function(p) p.TipoPasta = destino) Then cliente.PastasMonitoradas.Add(New PastaMonitorada(destino, pasta, New List(Of String) From {"*"}))
+                    End SyncLock
+                Next
                 Dim tipo As PastaMonitorada.TiposPasta = [Enum].Parse(GetType(PastaMonitorada.TiposPasta), partes(1))
-                If partes(2).ToLower <> "true" Then Exit Sub
-                Select Case tipo
-                    Case PastaMonitorada.TiposPasta.Bancos, PastaMonitorada.TiposPasta.Xml
-                        ' Destino dos arquivos que o cliente envia
-                        Dim pasta = Path.Combine(PastaDados, "sessoes", Format(cliente.DadosConexao.CodigoCliente, "00000"), If(tipo = PastaMonitorada.TiposPasta.Bancos, "Bancos", "Nfe"))
-                        Directory.CreateDirectory(pasta)
-                        SyncLock cliente.PastasMonitoradas
-                            If Not cliente.PastasMonitoradas.Any(Function(p) p.TipoPasta = tipo) Then cliente.PastasMonitoradas.Add(New PastaMonitorada(tipo, pasta, New List(Of String) From {"*"}))
-                        End SyncLock
-                    Case Else
-                        Dim pasta = If(tipo = PastaMonitorada.TiposPasta.Desktop, cliente.DadosConexao.DesktopFolder, If(tipo = PastaMonitorada.TiposPasta.Documentos, cliente.DadosConexao.DocumentsFolder, cliente.DadosConexao.DownloadsFolder))
-                        Dim t As New Thread(Sub() MonitoraPasta(cliente, tipo, pasta)) With {.IsBackground = True}
-                        t.Start()
-                End Select
+                If partes(2).ToLower <> "true" OrElse tipo = PastaMonitorada.TiposPasta.Bancos OrElse tipo = PastaMonitorada.TiposPasta.Xml Then Exit Sub
+                Dim sessao = If(tipo = PastaMonitorada.TiposPasta.Desktop, cliente.DadosConexao.DesktopFolder, If(tipo = PastaMonitorada.TiposPasta.Documentos, cliente.DadosConexao.DocumentsFolder, cliente.DadosConexao.DownloadsFolder))
+                Dim t As New Thread(Sub() MonitoraPasta(cliente, tipo, sessao)) With {.IsBackground = True}
+                t.Start()
             Case clsMensageiro.Mensagens.PegaStatusPastasMonitoradas.ToString
                 Envia(cliente, "Pastas monitoradas: " & String.Join(", ", cliente.PastasMonitoradas.Select(Function(p) p.TipoPasta.ToString & " (" & p.PastaServidor & ")").Concat(Monitoradas(cliente))))
             Case clsMensageiro.Mensagens.PegaHistoricoMensagens.ToString
