@@ -36,6 +36,10 @@ Friend Module TelaDeTeste
         SyncLock Pronta
             If Marshal Is Nothing Then
                 Dim t As New Thread(Sub()
+                                        ' Sem o contexto de sincronização do Windows Forms: sob o Mono,
+                                        ' uma chamada síncrona a serviço web feita numa thread com esse
+                                        ' contexto às vezes só volta no tempo limite (60 s)
+                                        WindowsFormsSynchronizationContext.AutoInstall = False
                                         Marshal = New Control()
                                         Marshal.CreateControl()
                                         ' Um teste nunca espera por uma caixa de mensagem: ela é
