@@ -51,6 +51,7 @@ Public Class BancoDados
             If myTransaction IsNot Nothing Then
                 myTransaction.Rollback()
             End If
+            myConnection.Close()
             Throw New Exception(ex.Message & " - " & Servidor & "/" & BD)
         End Try
 
@@ -251,6 +252,7 @@ Public Class BancoDados
             Next
         Catch ex As Exception
             myTransaction.Rollback()
+            MyConnection.Close()
             Throw New Exception(ex.Message, ex.InnerException)
         End Try
 
@@ -283,6 +285,7 @@ Public Class BancoDados
 
         Catch ex As Exception
             myTransaction.Rollback()
+            MyConnection.Close()
             Throw New Exception(ex.Message)
         End Try
 

@@ -3,7 +3,6 @@ Imports System.Text
 Imports System.Security.Cryptography
 
 Public Class clsCriptografia
-  Shared hash As Byte()
   Public aChave() As Byte ' chave secreta
 
   '' Vetor de Inicialização usado no processo de criptografia
@@ -25,7 +24,7 @@ Public Class clsCriptografia
 
     ' Compute the hash value from the source.
     Dim tmp As New SHA1CryptoServiceProvider
-    hash = tmp.ComputeHash(dataToHash)
+    Dim hash As Byte() = tmp.ComputeHash(dataToHash)
 
     ' And convert it to String format for return
     Return Convert.ToBase64String(hash)
@@ -40,6 +39,7 @@ Public Class clsCriptografia
     Dim i As Integer
     Dim dataHash1() As Byte = ByteConverter.GetBytes(Hash1)
     Dim dataHash2() As Byte = ByteConverter.GetBytes(Hash2)
+    If dataHash1.Length <> dataHash2.Length Then Return False
 
     For i = 0 To dataHash1.Length - 1
       If dataHash1(i) <> dataHash2(i) Then
@@ -54,29 +54,30 @@ Public Class clsCriptografia
   Public Function CriptografaArquivo(ByVal ArquivoOrigem As String, ByVal ArquivoDestino As String) As Boolean
     Try
       Dim bufferCriptografado(4096) As Byte
-      Dim totalBytes As Long = 8
+      Dim totalBytes As Long = 0
       Dim bytesLidos As Integer
 
       ' criptografando arquivos
-      Dim streamArquivoAberto As New FileStream(ArquivoOrigem, FileMode.Open, FileAccess.Read)
       ' stream que cria um novo arquivo criptografado.
-      Dim streamArquivoCriptografado As New FileStream(ArquivoDestino, FileMode.OpenOrCreate, FileAccess.Write)
+      Using streamArquivoAberto As New FileStream(ArquivoOrigem, FileMode.Open, FileAccess.Read),
+            streamArquivoCriptografado As New FileStream(ArquivoDestino, FileMode.OpenOrCreate, FileAccess.Write)
 
-      streamArquivoCriptografado.SetLength(0)
-      Dim tamanhoBytes As Long
-      tamanhoBytes = streamArquivoAberto.Length
-      Dim algoritimoDesCripto As DESCryptoServiceProvider
-      algoritimoDesCripto = New DESCryptoServiceProvider
+        streamArquivoCriptografado.SetLength(0)
+        Dim tamanhoBytes As Long
+        tamanhoBytes = streamArquivoAberto.Length
+        Dim algoritimoDesCripto As DESCryptoServiceProvider
+        algoritimoDesCripto = New DESCryptoServiceProvider
 
-      'Cria uma criptsteam com acesso de gravação no arquivo destino.
-      Dim criptoStream As New CryptoStream(streamArquivoCriptografado, algoritimoDesCripto.CreateEncryptor(aChave, Vector), CryptoStreamMode.Write)
+        'Cria uma criptsteam com acesso de gravação no arquivo destino.
+        Dim criptoStream As New CryptoStream(streamArquivoCriptografado, algoritimoDesCripto.CreateEncryptor(aChave, Vector), CryptoStreamMode.Write)
 
-      Do While totalBytes < tamanhoBytes
-        bytesLidos = streamArquivoAberto.Read(bufferCriptografado, 0, 4096)
-        criptoStream.Write(bufferCriptografado, 0, bytesLidos)
-        totalBytes = Convert.ToInt32(totalBytes + bytesLidos / algoritimoDesCripto.BlockSize * algoritimoDesCripto.BlockSize)
-      Loop
-      criptoStream.Close()
+        Do While totalBytes < tamanhoBytes
+          bytesLidos = streamArquivoAberto.Read(bufferCriptografado, 0, 4096)
+          criptoStream.Write(bufferCriptografado, 0, bytesLidos)
+          totalBytes = Convert.ToInt32(totalBytes + bytesLidos / algoritimoDesCripto.BlockSize * algoritimoDesCripto.BlockSize)
+        Loop
+        criptoStream.Close()
+      End Using
 
       Return True
 
@@ -89,33 +90,34 @@ Public Class clsCriptografia
   Public Function DescriptografaArquivo(ByVal ArquivoOrigem As String, ByVal ArquivoDestino As String) As Boolean
     ' arquivo de destino sempre sera txt
 
-    Dim totalBytes As Long = 8
+    Dim totalBytes As Long = 0
     Dim bytesLidos As Integer
 
     Try
       ' DesCriptografando o arquivos
       Dim bufferCrip(4096) As Byte
-      Dim streamArquivoCrip As New FileStream(ArquivoOrigem, FileMode.Open, FileAccess.Read)
       ' descriptográfica o arquivo gerado
-      Dim streamArquivoOriginal As New FileStream(ArquivoDestino, FileMode.OpenOrCreate, FileAccess.Write)
-      streamArquivoOriginal.SetLength(0)
-      Dim tamanhoBytes As Long
-      tamanhoBytes = streamArquivoCrip.Length
+      Using streamArquivoCrip As New FileStream(ArquivoOrigem, FileMode.Open, FileAccess.Read),
+            streamArquivoOriginal As New FileStream(ArquivoDestino, FileMode.OpenOrCreate, FileAccess.Write)
+        streamArquivoOriginal.SetLength(0)
+        Dim tamanhoBytes As Long
+        tamanhoBytes = streamArquivoCrip.Length
 
-      Dim algoritmoCriptoDecryptSimetrico As DESCryptoServiceProvider
-      algoritmoCriptoDecryptSimetrico = New DESCryptoServiceProvider
+        Dim algoritmoCriptoDecryptSimetrico As DESCryptoServiceProvider
+        algoritmoCriptoDecryptSimetrico = New DESCryptoServiceProvider
 
 
-      Dim streamCripto As New CryptoStream(streamArquivoOriginal, algoritmoCriptoDecryptSimetrico.CreateDecryptor(aChave, Vector), CryptoStreamMode.Write)
+        Dim streamCripto As New CryptoStream(streamArquivoOriginal, algoritmoCriptoDecryptSimetrico.CreateDecryptor(aChave, Vector), CryptoStreamMode.Write)
 
-      Do While totalBytes < tamanhoBytes
-        bytesLidos = streamArquivoCrip.Read(bufferCrip, 0, 4096)
-        streamCripto.Write(bufferCrip, 0, bytesLidos)
-        totalBytes = Convert.ToInt32(totalBytes + bytesLidos / algoritmoCriptoDecryptSimetrico.BlockSize * algoritmoCriptoDecryptSimetrico.BlockSize)
-        Console.WriteLine("Processed {0} bytes, {1} bytes total", bytesLidos, totalBytes)
-      Loop
+        Do While totalBytes < tamanhoBytes
+          bytesLidos = streamArquivoCrip.Read(bufferCrip, 0, 4096)
+          streamCripto.Write(bufferCrip, 0, bytesLidos)
+          totalBytes = Convert.ToInt32(totalBytes + bytesLidos / algoritmoCriptoDecryptSimetrico.BlockSize * algoritmoCriptoDecryptSimetrico.BlockSize)
+          Console.WriteLine("Processed {0} bytes, {1} bytes total", bytesLidos, totalBytes)
+        Loop
 
-      streamCripto.Close()
+        streamCripto.Close()
+      End Using
 
       Return True
 
@@ -131,7 +133,7 @@ Public Class clsCriptografia
     Dim chave(7) As Byte
     Dim dataBytes As New ASCIIEncoding
     Dim lastindex As Integer = 0
-    dataBytes.GetBytes(strKey, lastindex, strKey.Length, chave, lastindex)
+    dataBytes.GetBytes(strKey, lastindex, Math.Min(strKey.Length, 8), chave, lastindex)
     Dim csp_FromKey_SHA1 As New SHA1CryptoServiceProvider
     Dim csp_FromKey As Byte() = csp_FromKey_SHA1.ComputeHash(chave)
 

@@ -5,8 +5,9 @@ Public Class clsEmail
 
   Private _hwnd As IntPtr
   Dim ma As New Mapi
-  Private Shared Usuario As String = "dev@mail.example"
-  Private Shared Senha As String = "SMTP_PASSWORD_PLACEHOLDER"
+  ' Conta e senha do SMTP vêm da configuração do programa (appSettings do DralaLio.exe.config)
+  Private Shared Usuario As String = System.Configuration.ConfigurationManager.AppSettings("UsuarioEmail")
+  Private Shared Senha As String = System.Configuration.ConfigurationManager.AppSettings("SenhaEmail")
   ' O servidor SMTP pode ser trocado pelo ambiente (DRALALIO_SMTP_SERVIDOR, _PORTA e _SSL);
   ' sem essas variáveis valem os valores do produto.
   Private Shared Servidor As String = If(Environment.GetEnvironmentVariable("DRALALIO_SMTP_SERVIDOR"), "smtp.office365.com")
@@ -34,43 +35,44 @@ Optional ByVal RespostaPara As String = "", Optional ByVal teste As Boolean = Fa
     Try
       If teste = True Or from = "info@mail.example" Then
         Usuario = "info@mail.example"
-        Senha = "INFO_PASSWORD_PLACEHOLDER"
+        Senha = System.Configuration.ConfigurationManager.AppSettings("SenhaEmailInfo")
         from = Usuario
       End If
 
       Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.Tls12
 
-      Dim mail As New MailMessage
-      mail.From = New MailAddress(from)
-      mail.To.Add(New MailAddress(recepient))
+      Using mail As New MailMessage
+        mail.From = New MailAddress(from)
+        mail.To.Add(New MailAddress(recepient))
 
-    If RespostaPara.Length > 0 Then
-      mail.ReplyToList.Add(RespostaPara)
-    End If
-
-      If CC.Length > 0 Then
-        mail.CC.Add(New MailAddress(CC))
+      If RespostaPara.Length > 0 Then
+        mail.ReplyToList.Add(RespostaPara)
       End If
 
-      If (Not Anexos Is Nothing) Then
-        For i As Integer = 0 To Anexos.Length - 1
-          Dim attachment = New Attachment(Anexos(i))
-          mail.Attachments.Add(attachment)
-        Next
-      End If
+        If CC.Length > 0 Then
+          mail.CC.Add(New MailAddress(CC))
+        End If
 
-      mail.Subject = subject
-      mail.Body = body
-      mail.IsBodyHtml = True
-      mail.Priority = MailPriority.Normal
+        If (Not Anexos Is Nothing) Then
+          For i As Integer = 0 To Anexos.Length - 1
+            Dim attachment = New Attachment(Anexos(i))
+            mail.Attachments.Add(attachment)
+          Next
+        End If
 
-      Dim smtp As SmtpClient
-      smtp = New SmtpClient(Servidor)
-      smtp.Credentials = New NetworkCredential(Usuario, Senha)
-      smtp.EnableSsl = UsarSSL
-      smtp.Port = Porta
+        mail.Subject = subject
+        mail.Body = body
+        mail.IsBodyHtml = True
+        mail.Priority = MailPriority.Normal
 
-      smtp.Send(mail)
+        Using smtp As New SmtpClient(Servidor)
+          smtp.Credentials = New NetworkCredential(Usuario, Senha)
+          smtp.EnableSsl = UsarSSL
+          smtp.Port = Porta
+
+          smtp.Send(mail)
+        End Using
+      End Using
       Return True
     Catch ex As Exception
       Throw New Exception(ex.Message, ex.InnerException)
@@ -123,12 +125,13 @@ ByVal ExibeJanelaNovaMensagem As Boolean) As Boolean
         End If
       End If
 
-      ' reiniciando ...
-      ma.Reset()
       Return True
 
     Catch ex As Exception
       Throw New Exception(ex.Message)
+    Finally
+      ' reiniciando ...
+      ma.Reset()
     End Try
 
   End Function
@@ -140,29 +143,31 @@ ByVal ExibeJanelaNovaMensagem As Boolean) As Boolean
 ByVal ListaArquivos As List(Of String), _
 ByVal ExibeJanelaNovaMensagem As Boolean) As Boolean
 
-    'marcando os endereços de email
-    For Each Endereco In ListaDestinatarios
-      ma.AddRecip(Endereco, Nothing, False)
-    Next
+    Try
+      'marcando os endereços de email
+      For Each Endereco In ListaDestinatarios
+        ma.AddRecip(Endereco, Nothing, False)
+      Next
 
-    For Each EnderecoCC In ListaCC
-      ma.AddRecip(EnderecoCC, Nothing, True)
-    Next
+      For Each EnderecoCC In ListaCC
+        ma.AddRecip(EnderecoCC, Nothing, True)
+      Next
 
-    ' marcando os arquivos na mensagem
-    For Each Arquivo In ListaArquivos
-      ma.Attach(Arquivo)
-    Next
+      ' marcando os arquivos na mensagem
+      For Each Arquivo In ListaArquivos
+        ma.Attach(Arquivo)
+      Next
 
-    ' executando o envio
-    If ma.Send(Assunto, Corpo, ExibeJanelaNovaMensagem) = False Then
-      If Not ma.Error() = "User abort [1]" Then
-        Throw New Exception(ma.Error())
+      ' executando o envio
+      If ma.Send(Assunto, Corpo, ExibeJanelaNovaMensagem) = False Then
+        If Not ma.Error() = "User abort [1]" Then
+          Throw New Exception(ma.Error())
+        End If
       End If
-    End If
-
-    ' reiniciando ...
-    ma.Reset()
+    Finally
+      ' reiniciando ...
+      ma.Reset()
+    End Try
     Return True
 
   End Function
@@ -175,29 +180,31 @@ ByVal ListaArquivos As List(Of String), _
 ByVal ExibeJanelaNovaMensagem As Boolean)
 
 
-    'marcando os endereços de email
-    For Each Endereco In ListaDestinatarios
-      ma.AddRecip(Endereco, Nothing, False)
-    Next
+    Try
+      'marcando os endereços de email
+      For Each Endereco In ListaDestinatarios
+        ma.AddRecip(Endereco, Nothing, False)
+      Next
 
-    For Each EnderecoCC In ListaCC
-      ma.AddRecip(EnderecoCC, Nothing, True)
-    Next
+      For Each EnderecoCC In ListaCC
+        ma.AddRecip(EnderecoCC, Nothing, True)
+      Next
 
-    ' marcando os arquivos na mensagem
-    For Each Arquivo In ListaArquivos
-      ma.Attach(Arquivo)
-    Next
+      ' marcando os arquivos na mensagem
+      For Each Arquivo In ListaArquivos
+        ma.Attach(Arquivo)
+      Next
 
-    ' executando o envio
-    If ma.Send(Assunto, Corpo, ExibeJanelaNovaMensagem) = False Then
-      If Not ma.Error() = "User abort [1]" Then
-        Throw New Exception(ma.Error())
+      ' executando o envio
+      If ma.Send(Assunto, Corpo, ExibeJanelaNovaMensagem) = False Then
+        If Not ma.Error() = "User abort [1]" Then
+          Throw New Exception(ma.Error())
+        End If
       End If
-    End If
-
-    ' reiniciando ...
-    ma.Reset()
+    Finally
+      ' reiniciando ...
+      ma.Reset()
+    End Try
 
   End Sub
 

@@ -132,7 +132,8 @@ Public Class clsLog
                     If Debugger.IsAttached Then
                         MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                     Else
-                        Add(ex.Message, TiposLog.Erro)
+                        ' Só o evento: gravar no arquivo que acabou de falhar repetiria o erro sem fim
+                        Add(ex.Message, TiposLog.Erro, False, False)
                     End If
 
                 End Try

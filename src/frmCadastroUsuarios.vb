@@ -100,7 +100,7 @@ Public Class frmCadastroUsuarios
         doLogin(txtUsuarioLogin.Text, txtSenhaLogin.Text)
     End Sub
 
-    Friend Sub doLogin(usuario As String, senha As String)
+    Friend Sub doLogin(usuario As String, senha As String, Optional SenhaSalva As Boolean = False)
         'carrega lista com usuários
         Me.Invoke(Sub()
                       Try
@@ -110,10 +110,11 @@ Public Class frmCadastroUsuarios
                               Me.dtUsuarios = BancoDados.AbreTabela("usuario", "")
                           End If
                           If Me.dtUsuarios Is Nothing Then Me.dtUsuarios = BancoDados.AbreTabela("usuario", "select * from usuario where CodigoGrupo = " & 11 & " order by CodigoCliente, CpfCnpj desc")
-                          Dim Usuarios() As DataRow = Me.dtUsuarios.Select("login = '" & usuario & "' or login = '" & usuario.Replace(".", "").Replace(",", "").Replace("-", "").Replace("/", "").Replace("\", "") & "'")
+                          Dim Usuarios() As DataRow = Me.dtUsuarios.Select("login = '" & usuario.Replace("'", "''") & "' or login = '" & usuario.Replace(".", "").Replace(",", "").Replace("-", "").Replace("/", "").Replace("\", "").Replace("'", "''") & "'")
                           If Usuarios.Length = 1 Then
                               Me.drUsuarioLogado = Usuarios(0)
-                              If (senha = Me.drUsuarioLogado.Item("Senha").ToString()) OrElse (clsCriptografia.Criptografa(senha) = Me.drUsuarioLogado.Item("Senha").ToString()) Then
+                              ' A senha gravada com hash (SHA-1 em Base64: 28 caracteres terminados em "=") só vale como a senha salva do "permanecer conectado", nunca digitada
+                              If (senha = Me.drUsuarioLogado.Item("Senha").ToString() AndAlso (SenhaSalva OrElse Not (senha.Length = 28 AndAlso senha.EndsWith("=")))) OrElse (clsCriptografia.Criptografa(senha) = Me.drUsuarioLogado.Item("Senha").ToString()) Then
                                   Me.lblMensagemLogin.Text = ""
                                   Me.lblUsuarioLogado.Text = Usuarios(0).Item("Login")
                                   If Me.chkPermanecerConectado.Checked() Then
@@ -319,7 +320,7 @@ Public Class frmCadastroUsuarios
         Me.tmrLoad.Enabled = False
         pnlConteudo.Visible = True
         If My.Settings.Usuario.Length > 0 Then
-            Dim th As New Threading.Thread(Sub() doLogin(My.Settings.Usuario, My.Settings.Senha))
+            Dim th As New Threading.Thread(Sub() doLogin(My.Settings.Usuario, My.Settings.Senha, True))
             th.Start()
         Else
             Me.pnlLoading.Visible = False
@@ -391,8 +392,9 @@ Public Class frmCadastroUsuarios
         End If
         Try
             If BancoDados.ExecutaInstrucaoSQL(SQL) Then
+                Me.dtUsuarios = Nothing 'a próxima entrada lê do banco os dados gravados (senha nova)
+                Dim gc As New dralalio.servicesSoapClient
                 Try
-                    Dim gc As New dralalio.servicesSoapClient
                     If Me.drUsuarioEdicao.RowState = DataRowState.Detached Then
                         'inclui
                         Module1.IncluiLog(drUsuarioLogado.Item("Codigo"), "Inclusão de novo " & If(Login.Length = 14 AndAlso IsNumeric(Login), "cliente  GE Web: " & CodigoCliente, "usuário GE Web: " & Login))
@@ -435,6 +437,8 @@ Public Class frmCadastroUsuarios
                     Dim sqlOri As String = "update usuario set AcessoFinanceiroDralaLio = " & If(Me.chkAcessoFinanceiro.Checked, 1, 0) & "  where Login = '" & MySqlHelper.EscapeString(Login) & "'"
                     BancoDados.ExecutaInstrucaoSQL(sqlOri)
                     Me.MsgBoxEx("Ocorreu um erro ao configurar as permissões para o usuário. Tente novamente mais tarde." & vbNewLine & "Se o problema persistir, entre em contato com o suporte.", MsgBoxStyle.Exclamation)
+                Finally
+                    If gc.State = ServiceModel.CommunicationState.Faulted Then gc.Abort() Else gc.Close()
                 End Try
                 Me.btnFechar_Click(Me.btnGravarDadosUsuario, Nothing)
             Else
@@ -448,8 +452,8 @@ Public Class frmCadastroUsuarios
     End Sub
 
     Private Function AlteraPermissoesPastasFinanceiro(NomeUsuario As String, PermitirAcessoFinanceiro As Boolean) As Boolean
+        Dim gc As New dralalio.servicesSoapClient
         Try
-            Dim gc As New dralalio.servicesSoapClient
             Dim SemAcessoFinanceiro As Boolean = Not gc.UsuarioEstaNoGrupo(GeraChave({NomeUsuario, "SemAcessoPastaBancos"}))
             If PermitirAcessoFinanceiro AndAlso Not SemAcessoFinanceiro Then
                 Return gc.ExcluiUsuarioDoGrupo(GeraChave({NomeUsuario, "SemAcessoPastaBancos"})) AndAlso gc.ExcluiUsuarioDoGrupo(GeraChave({NomeUsuario, "SemAcessoPastaNfe"}))
@@ -460,6 +464,8 @@ Public Class frmCadastroUsuarios
             End If
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
+        Finally
+            If gc.State = ServiceModel.CommunicationState.Faulted Then gc.Abort() Else gc.Close()
         End Try
 
     End Function
@@ -668,7 +674,7 @@ Public Class frmCadastroUsuarios
                     Me.txtLoginEsqueciSenha.Focus()
                     Exit Sub
                 End If
-                Where = "login = '" & Me.txtLoginEsqueciSenha.Text & "'"
+                Where = "login = '" & Me.txtLoginEsqueciSenha.Text.Replace("'", "''") & "'"
             ElseIf Module1.SomenteNumeros(Me.txtLoginEsqueciSenha.Text).Length = 14 Then
                 If Not (Module1.SomenteNumeros(Me.txtLoginEsqueciSenha.Text.Trim) = Module1.SomenteNumeros(My.Settings.Cnpj)) Then
                     Me.MsgBoxEx("Nome de usuário inválido para este CNPJ.", MsgBoxStyle.Exclamation)
@@ -749,7 +755,7 @@ Public Class frmCadastroUsuarios
             If Not regexpSenha.IsMatch(Me.txtNovaSenha.Text) Then
                 Me.MsgBoxEx("A senha não atende aos requisitos mínimos de segurança.", MsgBoxStyle.Exclamation)
                 Me.txtNovaSenha.Focus()
-            ElseIf Me.txtLogin.Text.Length > 0 AndAlso Me.txtSenha.Text.ToLower.Contains(Me.txtLogin.Text.ToLower) Then
+            ElseIf Me.txtNovaSenha.Tag.ToString.Length > 0 AndAlso Me.txtNovaSenha.Text.ToLower.Contains(Me.dtUsuarios.Select(Me.txtNovaSenha.Tag)(0)("Login").ToString.ToLower.Split("."c).Last) Then
                 Me.MsgBoxEx("A senha não pode conter o nome de usuário (login).", MsgBoxStyle.Exclamation)
                 Me.txtNovaSenha.Focus()
             ElseIf Me.txtNovaSenha.Tag.ToString.Length = 0 Then
@@ -765,10 +771,15 @@ Public Class frmCadastroUsuarios
                     Try
                         If BancoDados.ExecutaInstrucaoSQL(SQL) Then
                             Module1.IncluiLog(If(Me.drUsuarioLogado IsNot Nothing, Me.drUsuarioLogado.Item("Codigo"), Usuarios(0).Item("Codigo")), "Redefinição de senha do " & If(Usuarios(0).Item("login").Length = 14 AndAlso IsNumeric(Usuarios(0).Item("login")), "cliente GE Web: " & Usuarios(0).Item("CodigoCliente"), "usuário GE Web: " & Usuarios(0).Item("login")))
+                            Me.dtUsuarios = Nothing 'a próxima entrada lê a senha nova do banco
                             Dim gc As New dralalio.servicesSoapClient
-                            If gc.UsuarioExiste(GeraChave({Usuarios(0).Item("login")})) Then
-                                gc.AlteraDadosUsuario(GeraChave({Usuarios(0).Item("NomeFantasia"), Usuarios(0).Item("login"), Me.txtEmail.Text, If(Me.txtNovaSenha.Text = SenhaInalterada, "", Me.txtNovaSenha.Text)}))
-                            End If
+                            Try
+                                If gc.UsuarioExiste(GeraChave({Usuarios(0).Item("login")})) Then
+                                    gc.AlteraDadosUsuario(GeraChave({Usuarios(0).Item("NomeFantasia"), Usuarios(0).Item("login"), Usuarios(0).Item("Email").ToString, If(Me.txtNovaSenha.Text = SenhaInalterada, "", Me.txtNovaSenha.Text)}))
+                                End If
+                            Finally
+                                If gc.State = ServiceModel.CommunicationState.Faulted Then gc.Abort() Else gc.Close()
+                            End Try
 
                             Me.MsgBoxEx("Senha alterada com sucesso!", MsgBoxStyle.Information)
                             Me.btnFechar.PerformClick()

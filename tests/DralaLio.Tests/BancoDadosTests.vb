@@ -45,4 +45,24 @@ Public Class BancoDadosTests
         Assert.Empty(Linhas("Log", Function(r) CLng(r("Codigo")) = codigo + 1))
     End Sub
 
+    <Fact>
+    Public Sub GravacaoQueFalhaDevolveAConexao()
+        Dim conexoes = Function() CInt(BancoDados.AbreTabela("processlist", "select count(*) as n from information_schema.processlist where user = 'usuario_app'").Rows(0)("n"))
+        Dim codigo = BancoDados.NovoCodigo("Log", "Codigo")
+        ExecutaSQL("insert into Log (Codigo, Acao) values (@p0, @p1)", codigo, "existente")
+        Dim antes = conexoes()
+        For i = 1 To 3
+            ' Chave repetida em cada forma de gravar
+            Assert.ThrowsAny(Of Exception)(Function() BancoDados.ExecutaInstrucaoSQL(New List(Of String) From {"insert into Log (Codigo, Acao) select Codigo, Acao from Log order by Codigo desc limit 1"}))
+            Dim dt = BancoDados.AbreTabela("Log", "select * from Log where Codigo = -1")
+            dt.Rows.Add(codigo, DBNull.Value, "repetido")
+            Assert.ThrowsAny(Of Exception)(Function() BancoDados.Grava(dt))
+            Dim ds As New DataSet
+            ds.Tables.Add(dt)
+            Assert.ThrowsAny(Of Exception)(Function() BancoDados.Grava(ds))
+        Next
+        ' Sem devolver, cada falha prenderia uma conexão (9)
+        Assert.InRange(conexoes() - antes, -9, 2)
+    End Sub
+
 End Class

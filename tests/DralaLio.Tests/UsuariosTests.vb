@@ -48,11 +48,25 @@ Public Class UsuariosTests
                                     f.Show()
                                     f.doLogin("04.252.011/0001-10", "errada")
                                     Assert.Equal("Usuário e/ou senha inválido(s).", f.lblMensagemLogin.Text)
+                                    ' O hash gravado não vale como senha digitada; aspas no login não quebram a busca
+                                    For Each tentativa In {({"04252011000110", clsCriptografia.Criptografa("Gestor@77")}), ({"0425'2011000110", "Gestor@77"})}
+                                        f.lblMensagemLogin.Text = ""
+                                        TelaDeTeste.Mensagens.Clear()
+                                        f.doLogin(tentativa(0), tentativa(1))
+                                        Assert.Equal("Usuário e/ou senha inválido(s).", f.lblMensagemLogin.Text)
+                                        Assert.Empty(TelaDeTeste.Mensagens)
+                                    Next
                                     ' Senha guardada com hash
                                     f.doLogin("04.252.011/0001-10", "Gestor@77")
                                     Assert.Equal("04252011000110", f.lblUsuarioLogado.Text)
                                     Assert.True(f.pnlListagemUsuarios.Visible)
                                     Assert.Equal(2, CType(f.grdUsuarios.DataSource, DataTable).Rows.Count)
+                                End Using
+                                Using f As New frmCadastroUsuarios()
+                                    f.Show()
+                                    ' A senha salva pelo "permanecer conectado" é o próprio hash
+                                    f.doLogin("04252011000110", clsCriptografia.Criptografa("Gestor@77"), True)
+                                    Assert.Equal("04252011000110", f.lblUsuarioLogado.Text)
                                 End Using
                                 Using f As New frmCadastroUsuarios()
                                     f.Show()
@@ -116,8 +130,13 @@ Public Class UsuariosTests
                                     f.Show()
                                     f.doLogin("00077.ana", "Forte@2026x")
                                     f.txtEmail.Text = "ana.lima@cliente.example"
+                                    f.txtSenha.Text = "Outra@2026y"
                                     Clica(f, "btnGravarDadosUsuario_Click", f.btnGravarDadosUsuario)
                                     Assert.Equal("Dados alterados com sucesso!", f.lblMensagemEdicao.Text)
+                                    ' Sai e entra de novo com a senha nova
+                                    Clica(f, "btnLogoff_Click", f.btnLogoff)
+                                    f.doLogin("00077.ana", "Outra@2026y")
+                                    Assert.Equal("", f.lblMensagemLogin.Text)
                                 End Using
                             End Sub)
         Assert.Equal("ana.lima@cliente.example", Linhas("usuario", Function(r) r("Login").ToString = "00077.ana")(0)("Email").ToString)
@@ -132,6 +151,11 @@ Public Class UsuariosTests
         Dim antes = Directory.GetFiles(emails).ToList
         TelaDeTeste.Executa(Sub()
                                 Using f As New frmCadastroUsuarios()
+                                    ' O usuário também existe no servidor de arquivos, com o seu e-mail
+                                    Dim gc As New Global.DralaLio.dralalio.servicesSoapClient
+                                    If Not gc.UsuarioExiste(f.GeraChave({"00077.rui"})) Then gc.CriaUsuario(f.GeraChave({"00077.Rui", "00077.rui", "rui@cliente.example", "rui12345", "00077", "Clientes"}))
+                                    gc.AlteraDadosUsuario(f.GeraChave({"00077.Rui", "00077.rui", "rui@cliente.example", ""}))
+                                    gc.Close()
                                     f.Show()
                                     f.GetType.GetMethod("btnAbrePanelEsqueciMinhaSenha_LinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.btnAbrePanelEsqueciMinhaSenha, Nothing})
                                     f.txtLoginEsqueciSenha.Text = "00077.rui"
@@ -162,11 +186,21 @@ Public Class UsuariosTests
                                     f.btnEsqueciMinhaSenha.Tag = enviado
                                     Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
                                     Assert.True(f.pnlNovaSenha.Visible)
+                                    ' A nova senha não pode conter o login
+                                    TelaDeTeste.Mensagens.Clear()
+                                    f.txtNovaSenha.Text = "Rui@Senha9"
+                                    Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
+                                    Assert.Equal({"A senha não pode conter o nome de usuário (login)."}, TelaDeTeste.Mensagens)
                                     f.txtNovaSenha.Text = "Nova@Senha9"
                                     Clica(f, "btnEsqueciMinhaSenha_Click", f.btnEsqueciMinhaSenha)
+                                    ' Entra em seguida com a senha nova
+                                    f.doLogin("00077.rui", "Nova@Senha9")
+                                    Assert.Equal("00077.rui", f.lblUsuarioLogado.Text)
                                 End Using
                             End Sub)
         Assert.Equal(clsCriptografia.Criptografa("Nova@Senha9"), Linhas("usuario", Function(r) r("Login").ToString = "00077.rui")(0)("Senha").ToString)
+        ' O e-mail do usuário no servidor de arquivos continua o dele
+        Assert.Contains("<Email>rui@cliente.example</Email>", File.ReadAllText(Path.Combine(Dados, "usuarios.xml")).Split({"<Usuarios>"}, StringSplitOptions.None).Single(Function(u) u.Contains("<Login>00077.rui</Login>")))
         Assert.Single(Linhas("Log", Function(r) r("Acao").ToString = "Redefinição de senha do usuário GE Web: 00077.rui"))
     End Sub
 

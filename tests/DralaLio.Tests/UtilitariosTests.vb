@@ -1,4 +1,4 @@
-' Regras de clsCriptografia, clsCompactacao e clsLog.
+' Regras de clsCriptografia, clsCompactacao, clsLog e clsEmail.
 Public Class UtilitariosTests
 
     <Fact>
@@ -9,6 +9,32 @@ Public Class UtilitariosTests
         Assert.ThrowsAny(Of Exception)(Function() clsCriptografia.DescriptografaString(cifrado, "outro"))
 
         Assert.Equal("900150983CD24FB0D6963F7D28E17F72", clsCriptografia.MD5Hash("abc"))
+    End Sub
+
+    <Fact>
+    Public Sub CriptografiaDeArquivoIdaEVoltaSemPrenderOsArquivos()
+        Dim pasta = Path.Combine(Path.GetTempPath, "dl-cripto-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(pasta)
+        Dim cripto As New clsCriptografia
+        ' Senha com mais de 8 caracteres
+        Assert.True(cripto.criaChave("senha-longa-123"))
+        ' Na thread de interface: uma falha aparece em caixa de mensagem
+        TelaDeTeste.Executa(Sub()
+                                For Each tamanho In {5, 4100}
+                                    Dim origem = Path.Combine(pasta, "dados" & tamanho), cifrado = origem & ".cripto", volta = origem & ".volta"
+                                    Dim dados = Enumerable.Range(0, tamanho).Select(Function(i) CByte(i Mod 251)).ToArray
+                                    File.WriteAllBytes(origem, dados)
+                                    Assert.True(cripto.CriptografaArquivo(origem, cifrado))
+                                    Assert.True(cripto.DescriptografaArquivo(cifrado, volta))
+                                    Assert.Equal(dados, File.ReadAllBytes(volta))
+                                    File.Open(origem, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+                                    File.Open(cifrado, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+                                Next
+                            End Sub)
+
+        ' Hashes de tamanhos diferentes nunca são iguais
+        Assert.False(clsCriptografia.Compara("abc", "abcd"))
+        Assert.False(clsCriptografia.Compara("abcd", "abc"))
     End Sub
 
     <Fact>
@@ -35,7 +61,7 @@ Public Class UtilitariosTests
     End Sub
 
     <Fact>
-    Public Sub LogApagaLinhasAntigas()
+    Public Sub LogApagaLinhasAntigasEAvisaQuandoNaoGrava()
         Dim arquivo = Path.GetTempFileName()
         File.WriteAllLines(arquivo, {
             Format(Now.AddDays(-30), "dd/MM/yyyy") & " antiga",
@@ -45,6 +71,26 @@ Public Class UtilitariosTests
         Dim log As New clsLog(arquivo)
         Dim linhas = File.ReadAllLines(arquivo)
         Assert.Equal({Format(Now.AddDays(-1), "dd/MM/yyyy") & " recente"}, linhas)
+
+        ' Arquivo numa pasta que não existe: o erro vai só ao evento, uma vez
+        Dim semPasta As New clsLog(Path.Combine(Path.GetTempPath, "nao-existe-" & Guid.NewGuid.ToString("N"), "log.txt"))
+        Dim itens As New List(Of clsLog.ItemLog)
+        AddHandler semPasta.NovoItemLog, Sub(i) itens.Add(i)
+        semPasta.Add("teste", clsLog.TiposLog.Erro)
+        Assert.Equal(2, itens.Count)
+        Assert.False(itens(0).GravaEmArquivo)
+        Assert.Equal(clsLog.TiposLog.Erro, itens(0).Tipo)
+    End Sub
+
+    <Fact>
+    Public Sub EmailQueFalhaNaoPassaDestinatariosParaOProximo()
+        ' MAPI: destinatários e anexos de um envio que falhou não vão no seguinte
+        Dim saida = Path.Combine(Path.GetTempPath, "dl-mapi-" & Guid.NewGuid.ToString("N"))
+        Environment.SetEnvironmentVariable("DRALALIO_MAPI_SAIDA", saida)
+        Dim email As New clsEmail(IntPtr.Zero)
+        Assert.ThrowsAny(Of Exception)(Function() email.enviaEmail("Primeiro", "x", New List(Of String) From {"a@cliente.example"}, New List(Of String), New List(Of String) From {Path.Combine(saida, "nao-existe.txt")}, False))
+        Assert.True(email.enviaEmail("Segundo", "y", New List(Of String) From {"b@cliente.example"}, New List(Of String), New List(Of String), False))
+        Assert.DoesNotContain("a@cliente.example", File.ReadAllText(Assert.Single(Directory.GetFiles(saida))))
     End Sub
 
 End Class
