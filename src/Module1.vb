@@ -145,6 +145,7 @@ Module Module1
 
     Public Function getStatusJanela(ByVal hwnd As IntPtr) As StatusJanela
         Dim wPos As WINDOWPLACEMENT = New WINDOWPLACEMENT
+        wPos.length = Marshal.SizeOf(wPos)
         GetWindowPlacement(hwnd, wPos)
         ' showCmd is cast straight to the enum. This lines up only for 1 (shown normal), 2 (shown
         ' minimized) and 3 (shown maximized); any other show command comes back as a number
@@ -276,11 +277,11 @@ Module Module1
     End Sub
 
     Sub AceitaSomenteValores(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If Char.IsNumber(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> "," Then
+        If Char.IsNumber(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             e.Handled = True
-        ElseIf sender.text.contains(",") And e.KeyChar = "," Then
+        ElseIf sender.text.contains(",") And (e.KeyChar = "," Or e.KeyChar = ".") Then
             e.Handled = True
-        ElseIf sender.SelectionStart = 0 And e.KeyChar = "," Then
+        ElseIf sender.SelectionStart = 0 And (e.KeyChar = "," Or e.KeyChar = ".") Then
             e.Handled = True
         ElseIf Not sender.text.contains(",") And e.KeyChar = "." Then
             e.KeyChar = ","
@@ -715,37 +716,36 @@ Module Module1
         End If
 
         ' Response with the GET request stream
-        Dim wrs As HttpWebResponse = wr.GetResponse
-        Dim webStream As Stream = wrs.GetResponseStream()
-
         ' FileMode.Create overwrites any existing file at ArquivoDestino.
-        Dim downloadto = New FileStream(ArquivoDestino, FileMode.Create)
-        ' A VB array bound of 4096 gives 4097 bytes.
-        Dim buffer As Byte() = New [Byte](4096) {}
-        Dim total = 0
+        Using wrs As HttpWebResponse = wr.GetResponse, webStream As Stream = wrs.GetResponseStream(),
+              downloadto = New FileStream(ArquivoDestino, FileMode.Create)
+            ' A VB array bound of 4096 gives 4097 bytes.
+            Dim buffer As Byte() = New [Byte](4096) {}
+            Dim total = 0
 
-        ' Set the current buffer count
-        Dim current As Integer = webStream.Read(buffer, 0, buffer.Length)
-        Dim filesize As Long = wrs.ContentLength
-        ' While the counter is greater than 0
-        While current > 0
-
-
-            ' Add to the total of bytes currently read
-            total += current
-
-            ' Write to stream
-            downloadto.Write(buffer, 0, current)
-
-            ' Re-read the buffer
-            current = webStream.Read(buffer, 0, buffer.Length)
-
-        End While
-        webStream.Close()
+            ' Set the current buffer count
+            Dim current As Integer = webStream.Read(buffer, 0, buffer.Length)
+            Dim filesize As Long = wrs.ContentLength
+            ' While the counter is greater than 0
+            While current > 0
 
 
-        ' Close the fileStream
-        downloadto.Close()
+                ' Add to the total of bytes currently read
+                total += current
+
+                ' Write to stream
+                downloadto.Write(buffer, 0, current)
+
+                ' Re-read the buffer
+                current = webStream.Read(buffer, 0, buffer.Length)
+
+            End While
+            webStream.Close()
+
+
+            ' Close the fileStream
+            downloadto.Close()
+        End Using
 
         ' Always True when it returns. Network and file errors surface as exceptions instead of
         ' False.
@@ -805,6 +805,8 @@ Module Module1
         End If
         FormACentralizar.StartPosition = FormStartPosition.Manual
         FormACentralizar.Location = New Point((FormBase.Bounds.Width - 20 - FormACentralizar.Width) / 2, (FormBase.Bounds.Height - 110 - FormACentralizar.Height) / 2)
+        ' Fora de um MDI a posição é na tela: soma a do formulário base
+        If Not FormBase.IsMdiContainer Then FormACentralizar.Location += New Size(FormBase.Location)
     End Sub
 
     '09/08/11

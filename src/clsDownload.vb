@@ -26,6 +26,7 @@ Public Class clsDownload
       _CancelaDownload = False
       _TerminouDownload = False
       _Progresso = 0
+      _TentaUrlAlternativa = True
 
       Debug.WriteLine("Tentando download do link principal")
       obj.DownloadFileAsync(uri, LocalFileName)
@@ -41,8 +42,10 @@ Public Class clsDownload
         Debug.WriteLine("timeout")
       End If
 
-      'cancela o download
+      'cancela o download (sem os eventos: o cancelamento não pode interromper o link alternativo)
       Try
+        RemoveHandler obj.DownloadProgressChanged, AddressOf _DownloadProgressChanged
+        RemoveHandler obj.DownloadFileCompleted, AddressOf _DownloadFileCompleted
         obj.CancelAsync()
         System.Threading.Thread.Sleep(1000)
 
@@ -159,5 +162,6 @@ Public Class clsDownload
 
   Public Sub CancelaDownload()
     _CancelaDownload = True
+    _TentaUrlAlternativa = False
   End Sub
 End Class

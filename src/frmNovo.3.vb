@@ -60,6 +60,7 @@ Partial Public Class frmNovo
             Log = New clsLog(New clsLog.ArquivoLog(LogFileName, {clsLog.ArquivoLog.TipoCampo.DataHora, clsLog.ArquivoLog.TipoCampo.IdProcesso, clsLog.ArquivoLog.TipoCampo.TextoLog}))
         Catch ex As Exception
             MsgBox("Erro na criação do log: " & ex.Message)
+            Log = New clsLog() 'sem arquivo: os itens só vão para a janela
         End Try
 
         Log.Add(Application.ExecutablePath, clsLog.TiposLog.BaixaRelevancia)
@@ -91,16 +92,15 @@ Partial Public Class frmNovo
                     MsgBox("Erro ao verificar instâncias da aplicação: " & ex.Message)
                 End If
             End Try
-        Else
+        End If
 
-            Dim IsFirstInstance As Boolean = False
-            'Impede a execução de mais de uma instância da aplicação
-            appMutex = New Mutex(True, Application.ProductName, IsFirstInstance)
-            If Not IsFirstInstance Then
-                Log.Add("Finalizando a instância atual pois outra instância em execução foi detectada.", clsLog.TiposLog.BaixaRelevancia, True, False)
-                Me.Close()
-                End
-            End If
+        Dim IsFirstInstance As Boolean = False
+        'Impede a execução de mais de uma instância da aplicação (também depois de reiniciar)
+        appMutex = New Mutex(True, Application.ProductName, IsFirstInstance)
+        If Not IsFirstInstance Then
+            Log.Add("Finalizando a instância atual pois outra instância em execução foi detectada.", clsLog.TiposLog.BaixaRelevancia, True, False)
+            Me.Close()
+            End
         End If
 
         If My.Computer.Name.ToUpper.Contains("ESTACAODEV") AndAlso Path.GetDirectoryName(Application.ExecutablePath).ToLower.Contains("debug") OrElse Debugger.IsAttached Then
@@ -521,12 +521,11 @@ Partial Public Class frmNovo
     ''' </summary>
     ''' <returns></returns>
     Private Function PluginInstalado() As Boolean
-        Dim regKey As Microsoft.Win32.RegistryKey
-
-        regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(".connect")
-        If regKey IsNot Nothing AndAlso regKey.GetValue("") IsNot Nothing AndAlso regKey.GetValue("").ToString.ToLower = "ConnectionClient".ToLower Then
-            Return True
-        End If
+        Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(".connect")
+            If regKey IsNot Nothing AndAlso regKey.GetValue("") IsNot Nothing AndAlso regKey.GetValue("").ToString.ToLower = "ConnectionClient".ToLower Then
+                Return True
+            End If
+        End Using
     End Function
 
     ''' <summary>
@@ -538,7 +537,7 @@ Partial Public Class frmNovo
             Log.Add("Fazendo o download do instalador...", clsLog.TiposLog.AltaRelevancia)
             Me.Cursor = Cursors.AppStarting
             Application.DoEvents()
-            Download.FazDownload(UrlArquivoSetup, ArquivoInstalador, 240000, UrlAlternativaArquivoSetup)
+            If Not Download.FazDownload(UrlArquivoSetup, ArquivoInstalador, 240000, UrlAlternativaArquivoSetup) Then Return False
         End If
 
         Log.Add("Aguardando a instalação do plugin...", clsLog.TiposLog.AltaRelevancia)

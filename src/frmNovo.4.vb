@@ -189,7 +189,7 @@ Partial Public Class frmNovo
             Log.Add(ex.Message, clsLog.TiposLog.Erro)
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
-            Me.Cursor = Cursors.WaitCursor
+            Me.Cursor = Cursors.Default
             Application.DoEvents()
         End Try
         Return enviado
@@ -416,8 +416,10 @@ Partial Public Class frmNovo
                 Linha.Item("Data") = Now
                 Linha.Item("Endereco") = endereco
                 Try
-                    Dim p As New Ping
-                    Dim r As PingReply = p.Send(endereco, 3000)
+                    Dim r As PingReply
+                    Using p As New Ping
+                        r = p.Send(endereco, 3000)
+                    End Using
                     If r.Status = IPStatus.Success Then
                         Linha.Item("Tempo") = r.RoundtripTime
                         If endereco = UrlTS Then

@@ -201,20 +201,20 @@ Partial Public Class frmNovo
         Try
             Dim ArquivoTemp As String = Path.Combine(Path.GetDirectoryName(Arquivo), Path.GetFileNameWithoutExtension(Arquivo) & ".tmp")
             'Abrindo o arquivo
-            Dim sr As New StreamReader(Arquivo)
-            Dim sw As New StreamWriter(ArquivoTemp)
-            Dim ConteudoArquivo As String = sr.ReadToEnd
-            'Eliminando possíveis caracteres estranhos que impedem a leitura do arquivo (fim da linha)
-            ConteudoArquivo = ConteudoArquivo.Substring(0, ConteudoArquivo.LastIndexOf("</ping>") + 8)
-            'Adicionando a tag de fim do arquivo
-            ConteudoArquivo &= "</DocumentElement>"
-            sw.Write(ConteudoArquivo)
-            sw.Close()
-            sw.Dispose()
-            ' Both streams must be closed before File.Copy overwrites the file the reader had
-            ' open.
-            sr.Close()
-            sr.Dispose()
+            Using sr As New StreamReader(Arquivo), sw As New StreamWriter(ArquivoTemp)
+                Dim ConteudoArquivo As String = sr.ReadToEnd
+                'Eliminando possíveis caracteres estranhos que impedem a leitura do arquivo (fim da linha)
+                ConteudoArquivo = ConteudoArquivo.Substring(0, ConteudoArquivo.LastIndexOf("</ping>") + "</ping>".Length)
+                'Adicionando a tag de fim do arquivo
+                ConteudoArquivo &= "</DocumentElement>"
+                sw.Write(ConteudoArquivo)
+                sw.Close()
+                sw.Dispose()
+                ' Both streams must be closed before File.Copy overwrites the file the reader had
+                ' open.
+                sr.Close()
+                sr.Dispose()
+            End Using
             ' The repaired text replaces the original so the caller can read the same path again.
             File.Copy(ArquivoTemp, Arquivo, True)
             File.Delete(ArquivoTemp)

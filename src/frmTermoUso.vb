@@ -10,7 +10,7 @@ Public Class frmTermoUso
     End Sub
 
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
-        If WebBrowser1.Document.Body.InnerText.Contains("HTTP Error 503. The service is unavailable.") Then
+        If WebBrowser1.Document.Body.InnerText.Contains("HTTP Error 503. The service is unavailable.") AndAlso Not e.Url.Host.StartsWith("backup.") Then
             WebBrowser1.Navigate("http://backup.termos.exemplo.example/ge-web/termos_uso_integrador_dralalio.html")
             Exit Sub
         End If

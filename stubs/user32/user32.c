@@ -134,6 +134,7 @@ int GetWindowPlacement(void *hwnd, WINDOWPLACEMENT *wp) {
     XWindowAttributes a;
     RECT r = {0, 0, 0, 0};
     int ok = 0;
+    if (wp->length != sizeof(WINDOWPLACEMENT)) return 0; /* como no Windows: length é obrigatório */
     pthread_mutex_lock(&trava);
     if (abre()) {
         Window t = topo((Window)(uintptr_t)hwnd);

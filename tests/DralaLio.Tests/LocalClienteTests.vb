@@ -43,9 +43,56 @@ Public Class LocalClienteTests
         Dim f = TelaDeTeste.JanelaPrincipal()
         TelaDeTeste.Executa(Sub()
                                 Assert.False(CBool(Chama(f, "PluginInstalado")))
+                                ' Instalador que não se consegue baixar: a instalação falha, sem erro
+                                Dim campo = Function(nome As String) f.GetType.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic)
+                                Dim urls = {campo("UrlArquivoSetup").GetValue(f), campo("UrlAlternativaArquivoSetup").GetValue(f)}
+                                File.Delete(CStr(campo("ArquivoInstalador").GetValue(f)))
+                                campo("UrlArquivoSetup").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                campo("UrlAlternativaArquivoSetup").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                Try
+                                    Assert.False(CBool(Chama(f, "InstalaPlugin")))
+                                Finally
+                                    campo("UrlArquivoSetup").SetValue(f, urls(0))
+                                    campo("UrlAlternativaArquivoSetup").SetValue(f, urls(1))
+                                End Try
                                 Assert.True(CBool(Chama(f, "InstalaPlugin")))
                                 Assert.True(CBool(Chama(f, "PluginInstalado")))
                             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadUsaOLinkAlternativoSalvoSeOUsuarioCancela()
+        ' Link principal que aceita a conexão e nunca responde
+        Dim mudo As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        mudo.Start()
+        Dim principal = "http://127.0.0.1:" & CType(mudo.LocalEndpoint, Net.IPEndPoint).Port & "/arquivo"
+        Dim destino = Path.Combine(Path.GetTempPath, "dl-download-" & Guid.NewGuid.ToString("N"))
+        Try
+            TelaDeTeste.Executa(Sub()
+                                    ' Como na janela do programa: os eventos do download chegam pela fila de mensagens
+                                    SynchronizationContext.SetSynchronizationContext(New System.Windows.Forms.WindowsFormsSynchronizationContext())
+                                    Try
+                                        Dim d As New clsDownload
+                                        Assert.True(d.FazDownload(principal, destino, 1000, "http://localhost/arquivos/termos.html"))
+                                        Assert.Contains("Termos de uso", File.ReadAllText(destino))
+                                        File.Delete(destino)
+
+                                        ' Cancelado pelo usuário: o link alternativo não é tentado
+                                        Dim cancela As New System.Windows.Forms.Timer With {.Interval = 500}
+                                        AddHandler cancela.Tick, Sub()
+                                                                     cancela.Stop()
+                                                                     d.CancelaDownload()
+                                                                 End Sub
+                                        cancela.Start()
+                                        Assert.False(d.FazDownload(principal, destino, 30000, "http://localhost/arquivos/termos.html"))
+                                        Assert.False(File.Exists(destino))
+                                    Finally
+                                        SynchronizationContext.SetSynchronizationContext(Nothing)
+                                    End Try
+                                End Sub)
+        Finally
+            mudo.Stop()
+        End Try
     End Sub
 
     <Fact>

@@ -16,6 +16,7 @@ Public Class ProgramasTests
             Assert.Contains("G.Works Enterprise - Teste", clsProgramas.PegaProgramasEmExecucao())
             ' O título da janela cliente (Form.Handle) é o da janela que a contém
             Assert.Equal("G.Works Enterprise - Teste", clsProgramas.PegaTituloJanela(f.Handle))
+            Assert.Equal(StatusJanela.Normal, getStatusJanela(f.Handle))
             Assert.InRange(clsProgramas.PegaPosicaoPrograma(janelas.First(Function(h) clsProgramas.PegaTituloJanela(h) = "G.Works Enterprise - Teste")).Width, f.ClientSize.Width, f.Width)
 
             ' AppActivate: título exato ou início; GetFirstWindowHandle: parte do título

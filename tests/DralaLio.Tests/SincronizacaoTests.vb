@@ -119,4 +119,26 @@ Public Class SincronizacaoTests
                             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ArquivoDePingCortadoERecuperado()
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Dim pasta = Path.Combine(Path.GetTempPath, "dl-ping-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(pasta)
+        Dim cortado = Path.Combine(pasta, "cortado.xml"), vazio = Path.Combine(pasta, "vazio.xml")
+        ' Gravação interrompida logo depois de um ping
+        File.WriteAllText(cortado, "<?xml version=""1.0"" standalone=""yes""?><DocumentElement><ping><Endereco>ts1.servidor-app.example</Endereco><Tempo>20</Tempo></ping>")
+        File.WriteAllText(vazio, "")
+        TelaDeTeste.Executa(Sub()
+                                Dim recupera = f.GetType.GetMethod("RecuperaArquivoPing", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                Assert.True(CBool(recupera.Invoke(f, {cortado})))
+                                Assert.False(CBool(recupera.Invoke(f, {vazio})))
+                            End Sub)
+        Dim lido As New DataSet
+        lido.ReadXml(cortado)
+        Assert.Equal("20", lido.Tables("ping").Rows(0)("Tempo"))
+        ' O que não se recuperou fica livre para ser excluído
+        File.Open(vazio, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+        File.Open(Path.Combine(pasta, "vazio.tmp"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+    End Sub
+
 End Class

@@ -91,6 +91,36 @@ Public Class UtilitariosTests
         Assert.ThrowsAny(Of Exception)(Function() email.enviaEmail("Primeiro", "x", New List(Of String) From {"a@cliente.example"}, New List(Of String), New List(Of String) From {Path.Combine(saida, "nao-existe.txt")}, False))
         Assert.True(email.enviaEmail("Segundo", "y", New List(Of String) From {"b@cliente.example"}, New List(Of String), New List(Of String), False))
         Assert.DoesNotContain("a@cliente.example", File.ReadAllText(Assert.Single(Directory.GetFiles(saida))))
+
+        ' O envio de um arquivo de e-mail pela janela devolve o cursor normal, mesmo com erro
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        TelaDeTeste.Executa(Sub()
+                                Assert.False(CBool(f.GetType.GetMethod("EnviaEmail", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Path.Combine(saida, "nao-existe.zip")})))
+                                Assert.Equal(System.Windows.Forms.Cursors.Default, f.Cursor)
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CampoDeValorEFormularioCentralizado()
+        TelaDeTeste.Executa(Sub()
+                                ' O ponto vira vírgula, uma vez
+                                Using caixa As New System.Windows.Forms.TextBox With {.Text = "12", .SelectionStart = 2}
+                                    Dim tecla As New System.Windows.Forms.KeyPressEventArgs("."c)
+                                    AceitaSomenteValores(caixa, tecla)
+                                    Assert.False(tecla.Handled)
+                                    Assert.Equal(","c, tecla.KeyChar)
+                                    caixa.Text = "12,5"
+                                    tecla = New System.Windows.Forms.KeyPressEventArgs("."c)
+                                    AceitaSomenteValores(caixa, tecla)
+                                    Assert.True(tecla.Handled)
+                                End Using
+                                ' Centralizado sobre o formulário base, onde ele estiver na tela
+                                Using base As New System.Windows.Forms.Form With {.StartPosition = System.Windows.Forms.FormStartPosition.Manual, .Bounds = New System.Drawing.Rectangle(300, 200, 600, 500)},
+                                      janela As New System.Windows.Forms.Form With {.Size = New System.Drawing.Size(200, 100)}
+                                    CentralizaForm(janela, base)
+                                    Assert.Equal(New System.Drawing.Point(300 + (600 - 20 - 200) \ 2, 200 + (500 - 110 - 100) \ 2), janela.Location)
+                                End Using
+                            End Sub)
     End Sub
 
 End Class
