@@ -223,28 +223,32 @@ Public Class MensageiroClient
 
         If File.Exists(Arquivo) Then
 
-            ' Somente entra na fila se não estiver
-            For Each TmpFile As ArquivoTransferencia In FilaArquivos
-                ' The match is on exact, case-sensitive path, while RemoveArquivoFila compares
-                ' without case.
-                If TmpFile.Nome = Arquivo Then
-                    Exit Sub
+            ' Sob a trava da fila, a mesma em que EnviaArquivosFila decide sair: um arquivo
+            ' posto na fila enquanto a thread de envio termina não fica sem envio
+            SyncLock FilaArquivos
+                ' Somente entra na fila se não estiver
+                For Each TmpFile As ArquivoTransferencia In FilaArquivos
+                    ' The match is on exact, case-sensitive path, while RemoveArquivoFila compares
+                    ' without case.
+                    If TmpFile.Nome = Arquivo Then
+                        Exit Sub
+                    End If
+                Next
+
+                RaiseEvent StatusAlterado("Arquivo " & Path.GetFileName(Arquivo) & " adicionado à fila de transferência.")
+
+                FilaArquivos.Add(New ArquivoTransferencia(Arquivo, Pasta, ApagaArquivoAposTransferencia, subPasta))
+
+                If lDonaThread OrElse ctEnviaArquivos Is Nothing OrElse Not ctEnviaArquivos.IsAlive Then
+                    ' A new sender thread starts only when none is running; a live one picks up
+                    ' the new item on its next pass.
+                    If ctEnviaArquivos Is Nothing OrElse Not ctEnviaArquivos.IsAlive Then
+                        ctEnviaArquivos = New Thread(AddressOf EnviaArquivosFila)
+                        ctEnviaArquivos.Name = "EnviaArquivosFila"
+                        ctEnviaArquivos.Start()
+                    End If
                 End If
-            Next
-
-            RaiseEvent StatusAlterado("Arquivo " & Path.GetFileName(Arquivo) & " adicionado à fila de transferência.")
-
-            FilaArquivos.Add(New ArquivoTransferencia(Arquivo, Pasta, ApagaArquivoAposTransferencia, subPasta))
-
-            If lDonaThread OrElse ctEnviaArquivos Is Nothing OrElse Not ctEnviaArquivos.IsAlive Then
-                ' A new sender thread starts only when none is running; a live one picks up
-                ' the new item on its next pass.
-                If ctEnviaArquivos Is Nothing OrElse Not ctEnviaArquivos.IsAlive Then
-                    ctEnviaArquivos = New Thread(AddressOf EnviaArquivosFila)
-                    ctEnviaArquivos.Name = "EnviaArquivosFila"
-                    ctEnviaArquivos.Start()
-                End If
-            End If
+            End SyncLock
 
         Else
             Throw New FileNotFoundException("Arquivo não encontrado.", Arquivo)
@@ -262,15 +266,23 @@ Public Class MensageiroClient
             Dim iFile As Integer = 0
 
             ' Enquanto estiver conectado e existir arquivos na pasta
-            While Conectado AndAlso FilaArquivos.Count > 0
+            Do
+                Dim tmpFile As ArquivoTransferencia
+                SyncLock FilaArquivos
+                    If Not (Conectado AndAlso FilaArquivos.Count > 0) Then
+                        ' Sai sob a trava: EnviaArquivo inicia outra thread para o que chegar depois
+                        ctEnviaArquivos = Nothing
+                        Exit Do
+                    End If
 
-                If iFile >= FilaArquivos.Count Then
-                    iFile = 0
-                End If
+                    If iFile >= FilaArquivos.Count Then
+                        iFile = 0
+                    End If
 
-                ' Entries go round-robin, so a file that is busy or locked does not block the
-                ' files after it.
-                Dim tmpFile As ArquivoTransferencia = FilaArquivos.Item(iFile)
+                    ' Entries go round-robin, so a file that is busy or locked does not block the
+                    ' files after it.
+                    tmpFile = FilaArquivos.Item(iFile)
+                End SyncLock
 
                 If Not tmpFile.Enviado AndAlso Not FileInUse(tmpFile.Nome) Then
                     RaiseEvent StatusAlterado("Preparando transferência do arquivo " & Path.GetFileName(tmpFile.Nome) & ".")
@@ -312,7 +324,9 @@ Public Class MensageiroClient
                             File.Delete(tmpFile.Nome)
 
                             'Remove item da lista
-                            FilaArquivos.RemoveAt(iFile)
+                            SyncLock FilaArquivos
+                                FilaArquivos.Remove(tmpFile)
+                            End SyncLock
 
                         Else
                             'Renomeia para não reprocessar os arquivos enviados
@@ -323,7 +337,9 @@ Public Class MensageiroClient
                             File.Delete(tmpFile.Nome)
 
                             'Remove item da lista
-                            FilaArquivos.RemoveAt(iFile)
+                            SyncLock FilaArquivos
+                                FilaArquivos.Remove(tmpFile)
+                            End SyncLock
 
                         End If
 
@@ -332,13 +348,18 @@ Public Class MensageiroClient
                             arquivo.Close()
                         End If
 
-                        'Remove item da lista
-                        FilaArquivos.RemoveAt(iFile)
+                        'Remove item da lista (o erro vai a quem ouve o StatusAlterado)
+                        SyncLock FilaArquivos
+                            FilaArquivos.Remove(tmpFile)
+                        End SyncLock
+                        Erro(Me, New Exception("Erro na transferência do arquivo " & tmpFile.Nome & vbNewLine & ex.Message, ex.InnerException))
                     End Try
 
                 ElseIf tmpFile.Enviado AndAlso Not File.Exists(tmpFile.Nome) Then
                     'Remove item da lista
-                    FilaArquivos.RemoveAt(iFile)
+                    SyncLock FilaArquivos
+                        FilaArquivos.Remove(tmpFile)
+                    End SyncLock
 
                 Else
                     ' Moves to the next entry, wrapping to the start after the last one.
@@ -349,7 +370,7 @@ Public Class MensageiroClient
                     End If
                 End If
 
-            End While
+            Loop
         End With
     End Sub
 
@@ -393,7 +414,9 @@ Public Class MensageiroClient
     Friend Overrides Sub RemoveArquivoFila(ByVal sender As MensageiroClient, ByVal Arquivo As String, ByVal ApagaArquivo As Boolean)
         Try
             ' Matches every entry for the path, ignoring case.
-            FilaArquivos.RemoveAll(Function(lArquivo) lArquivo.Nome.ToLower = Arquivo.ToLower)
+            SyncLock FilaArquivos
+                FilaArquivos.RemoveAll(Function(lArquivo) lArquivo.Nome.ToLower = Arquivo.ToLower)
+            End SyncLock
 
             ' Se arquivo existe, não havia sido transferido (inviavel)
             If File.Exists(Arquivo) AndAlso ApagaArquivo Then
@@ -401,7 +424,7 @@ Public Class MensageiroClient
             End If
 
         Catch ex As Exception
-            ' Erro is empty in this class, so failures here produce no visible result.
+            ' Erro reports the failure through StatusAlterado.
             Erro(Me, New Exception("Erro no método 'RemoveArquivoFila'" & vbNewLine & ex.Message, ex.InnerException))
         End Try
     End Sub
@@ -419,6 +442,7 @@ Public Class MensageiroClient
     End Sub
 
     Friend Overrides Sub Erro(ByVal sender As MensageiroClient, ByVal ex As Exception)
+        RaiseEvent StatusAlterado(ex.Message)
     End Sub
 
 End Class

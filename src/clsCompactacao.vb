@@ -26,6 +26,8 @@ Public Class clsCompactacao
             Catch ex As Exception
                 'Se ocorrer uma exceção mostra a mensagem e retorna os arquivos lidos até então
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
+                ZIPStream.Close()
+                FS.Close()
                 Return lstArquivos
             End Try
         Loop Until ArquivoZIP_Arq Is Nothing
@@ -49,26 +51,28 @@ Public Class clsCompactacao
             ArquivoZip = Path.Combine(Path.GetDirectoryName(Arquivo), Path.GetFileNameWithoutExtension(Arquivo) & ".zip")
         End If
 
-        Dim s As New ZipOutputStream(File.Create(ArquivoZip))
-        s.SetLevel(9)
-        Dim Buff(4096) As Byte
+        Using s As New ZipOutputStream(File.Create(ArquivoZip))
+            s.SetLevel(9)
+            Dim Buff(4096) As Byte
 
-        Dim entry As ZipEntry = New ZipEntry(Path.GetFileName(Arquivo))
-        entry.DateTime = DateTime.Now
-        s.PutNextEntry(entry)
-        Dim FilStream = File.OpenRead(Arquivo)
+            Dim entry As ZipEntry = New ZipEntry(Path.GetFileName(Arquivo))
+            entry.DateTime = DateTime.Now
+            s.PutNextEntry(entry)
+            Using FilStream = File.OpenRead(Arquivo)
 
-        Dim sResultado As Integer = 1
-        ' Read returns 0 at end of file. The final zero-byte Write adds nothing, and then the loop
-        ' ends.
-        Do Until sResultado <= 0
-            sResultado = FilStream.Read(Buff, 0, Buff.Length)
-            s.Write(Buff, 0, sResultado)
-        Loop
+                Dim sResultado As Integer = 1
+                ' Read returns 0 at end of file. The final zero-byte Write adds nothing, and then the loop
+                ' ends.
+                Do Until sResultado <= 0
+                    sResultado = FilStream.Read(Buff, 0, Buff.Length)
+                    s.Write(Buff, 0, sResultado)
+                Loop
 
-        FilStream.Close()
-        s.Finish()
-        s.Close()
+                FilStream.Close()
+            End Using
+            s.Finish()
+            s.Close()
+        End Using
     End Sub
 
     Public Shared Function Descompacta(ArquivoZip As String, PastaDestino As String, Optional Filtro As String = "*.*") As List(Of String)
@@ -85,53 +89,58 @@ Public Class clsCompactacao
             PastaBase &= Path.DirectorySeparatorChar
         End If
 
-        Dim SourceStream As ZipInputStream = New ZipInputStream(IO.File.OpenRead(ArquivoZip))
+        Using SourceStream As ZipInputStream = New ZipInputStream(IO.File.OpenRead(ArquivoZip))
 
-        Dim ArquivoZIP_Arq As ZipEntry
-        Dim StreamExtracao As FileStream
-        Dim bDados(2047) As Byte
-        Dim Extraindo As Integer
+            Dim ArquivoZIP_Arq As ZipEntry
+            Dim bDados(2047) As Byte
+            Dim Extraindo As Integer
 
-        Do
-            ArquivoZIP_Arq = SourceStream.GetNextEntry()
-            If ArquivoZIP_Arq Is Nothing Then Exit Do
+            Do
+                ArquivoZIP_Arq = SourceStream.GetNextEntry()
+                If ArquivoZIP_Arq Is Nothing Then Exit Do
 
-            Dim ExcluiArquivo As Boolean = False
+                Dim ExcluiArquivo As Boolean = False
 
-            Dim ArquivoDestino As String = Path.Combine(PastaDestino, ArquivoZIP_Arq.Name)
+                Dim ArquivoDestino As String = Path.Combine(PastaDestino, ArquivoZIP_Arq.Name)
 
-            ' Rejects any entry whose full path leaves the destination, such as "..\x.txt". The
-            ' trailing separator on PastaBase stops a sibling folder like "destino2" from matching
-            ' "destino".
-            If Not Path.GetFullPath(ArquivoDestino).StartsWith(PastaBase, StringComparison.OrdinalIgnoreCase) Then
-                Throw New IOException("Entrada fora da pasta de destino: " & ArquivoZIP_Arq.Name)
-            End If
-
-            If Filtro.Length > 0 AndAlso Filtro <> "*.*" Then
-                ' Only "*.ext" filters are applied, compared without regard to case. Any other
-                ' pattern shows a message and extracts every entry.
-                If Filtro.Substring(0, 2) = "*." Then
-                    If Path.GetExtension(ArquivoDestino).ToUpper() <> Filtro.Substring(1).ToUpper() Then ExcluiArquivo = True
-                Else
-                    MsgBox("Filtro não implementado.", MsgBoxStyle.Critical)
+                ' Rejects any entry whose full path leaves the destination, such as "..\x.txt". The
+                ' trailing separator on PastaBase stops a sibling folder like "destino2" from matching
+                ' "destino".
+                If Not Path.GetFullPath(ArquivoDestino).StartsWith(PastaBase, StringComparison.OrdinalIgnoreCase) Then
+                    Throw New IOException("Entrada fora da pasta de destino: " & ArquivoZIP_Arq.Name)
                 End If
-            End If
 
-            If Not ExcluiArquivo Then
-                lista.Add(ArquivoDestino)
-                StreamExtracao = File.Create(ArquivoDestino, 2048)
-                ' Ciclo para escrever o arquivo gerado
-                Do
-                    ' Read returns only the current entry's data, and 0 at the end of that entry.
-                    Extraindo = SourceStream.Read(bDados, 0, 2048)
-                    If Extraindo = 0 Then Exit Do
-                    StreamExtracao.Write(bDados, 0, Extraindo)
-                Loop
-                StreamExtracao.Close()
-            End If
-        Loop
+                If Filtro.Length > 0 AndAlso Filtro <> "*.*" Then
+                    ' Only "*.ext" filters are applied, compared without regard to case. Any other
+                    ' pattern shows a message and extracts every entry.
+                    If Filtro.StartsWith("*.") Then
+                        If Path.GetExtension(ArquivoDestino).ToUpper() <> Filtro.Substring(1).ToUpper() Then ExcluiArquivo = True
+                    Else
+                        MsgBox("Filtro não implementado.", MsgBoxStyle.Critical)
+                    End If
+                End If
 
-        SourceStream.Close()
+                ' Entradas de pasta viram pastas; os arquivos vão para a sua subpasta
+                If ArquivoZIP_Arq.IsDirectory Then
+                    Directory.CreateDirectory(ArquivoDestino)
+                ElseIf Not ExcluiArquivo Then
+                    Directory.CreateDirectory(Path.GetDirectoryName(ArquivoDestino))
+                    lista.Add(ArquivoDestino)
+                    Using StreamExtracao As FileStream = File.Create(ArquivoDestino, 2048)
+                        ' Ciclo para escrever o arquivo gerado
+                        Do
+                            ' Read returns only the current entry's data, and 0 at the end of that entry.
+                            Extraindo = SourceStream.Read(bDados, 0, 2048)
+                            If Extraindo = 0 Then Exit Do
+                            StreamExtracao.Write(bDados, 0, Extraindo)
+                        Loop
+                        StreamExtracao.Close()
+                    End Using
+                End If
+            Loop
+
+            SourceStream.Close()
+        End Using
         Return lista
     End Function
 

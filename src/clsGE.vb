@@ -190,9 +190,11 @@ Public Class clsGE
                 While TentativaLocalizacaoGe = 0 AndAlso Math.Abs(DateDiff(DateInterval.Second, Now, InicioLoop)) <= 2
                     System.Threading.Thread.Sleep(IntervaloParaVerificarFinalizacaoGe)
                 End While
-                ' A process with no main window handle yet counts as not running.
-                Return _ProcessoGE IsNot Nothing _
-                AndAlso _ProcessoGE.Processo IsNot Nothing AndAlso Not _ProcessoGE.Processo.HasExited AndAlso _ProcessoGE.hwnd <> IntPtr.Zero
+                ' A process with no main window handle yet counts as not running. The field is read
+                ' once: the monitor thread may clear it at any moment.
+                Dim ProcessoAtual As ProcessoGE = _ProcessoGE
+                Return ProcessoAtual IsNot Nothing _
+                AndAlso ProcessoAtual.Processo IsNot Nothing AndAlso Not ProcessoAtual.Processo.HasExited AndAlso ProcessoAtual.hwnd <> IntPtr.Zero
             Else
                 Throw New Exception("Monitoramento não está ativo.")
             End If
@@ -300,7 +302,9 @@ Public Class clsGE
     Public Sub Foca()
         ' Throws when monitoring is not active and may block for about 2 seconds.
         If EmExecucao Then
-            _ProcessoGE.Foca()
+            ' Lido uma vez: a thread de monitoramento pode limpá-lo a qualquer momento
+            Dim ProcessoAtual As ProcessoGE = _ProcessoGE
+            If ProcessoAtual IsNot Nothing Then ProcessoAtual.Foca()
         End If
     End Sub
 

@@ -115,6 +115,8 @@ Public Class clsParadaParaManutencao
     Private Sub ReiniciaMonitoramentoParadaParaManutencao(Optional IniciaSeEstiverParado As Boolean = False)
         If MonitoramentoParadaParaManutencaoAtivo OrElse IniciaSeEstiverParado Then
             EncerraMonitoramentoParadaParaManutencao()
+            ' Espera a thread abortada terminar: viva, ela impediria que a nova fosse iniciada
+            If ThreadMonitoraParadaParaManutencao IsNot Nothing Then ThreadMonitoraParadaParaManutencao.Join()
             IniciaMonitoramentoParadaParaManutencao()
         End If
     End Sub
@@ -136,12 +138,16 @@ Public Class clsParadaParaManutencao
                         ' Falls back to the second service; only these four fields are copied into
                         ' the primary type.
                         Dim WebService2 As New webservice2.dralalio1SoapClient
-                        Dim Sistema2 As webservice2.clsSistemaCliente = WebService2.SistemaCliente(CInt(CodigoCliente))
-                        Sistema = New webservice.clsSistemaCliente
-                        Sistema.CodigoCliente = Sistema2.CodigoCliente
-                        Sistema.DataParada = Sistema2.DataParada
-                        Sistema.SistemaEmExecucao = Sistema2.SistemaEmExecucao
-                        Sistema.teste2 = Sistema2.teste2
+                        Try
+                            Dim Sistema2 As webservice2.clsSistemaCliente = WebService2.SistemaCliente(CInt(CodigoCliente))
+                            Sistema = New webservice.clsSistemaCliente
+                            Sistema.CodigoCliente = Sistema2.CodigoCliente
+                            Sistema.DataParada = Sistema2.DataParada
+                            Sistema.SistemaEmExecucao = Sistema2.SistemaEmExecucao
+                            Sistema.teste2 = Sistema2.teste2
+                        Finally
+                            If WebService2.State = ServiceModel.CommunicationState.Faulted Then WebService2.Abort() Else WebService2.Close()
+                        End Try
                     End Try
                     ' SistemaServer is set before DataParada so the getters read inside the
                     ' DataParada setter do not wait.

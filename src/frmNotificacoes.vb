@@ -106,8 +106,11 @@ Public Class frmNotificacoes
             End If
         Next
 
-        ' The logo shows only while no notification is on screen.
-        If pnlNotificacoes.Controls.Count >= 1 AndAlso TypeOf pnlNotificacoes.Controls.Item(0) Is PictureBox Then pnlNotificacoes.Controls.Item(0).Visible = False
+        ' The logo shows only while no notification is on screen. A notification brought to the
+        ' front may sit before it in the list, so it is found by type.
+        For Each Logo As PictureBox In pnlNotificacoes.Controls.OfType(Of PictureBox)()
+            Logo.Visible = False
+        Next
 
         SelecionaUltimaNotificacao()
     End Sub
@@ -161,6 +164,7 @@ Public Class frmNotificacoes
             dtNotificacoes.WriteXml(ArquivoNotificacoes)
         End If
         pnlNotificacoes.Controls.Remove(uclNoti)
+        uclNoti.Dispose()
 
         If pnlNotificacoes.Controls.Count >= 1 AndAlso TypeOf pnlNotificacoes.Controls.Item(0) Is PictureBox Then
             ' The logo comes back only when it is the last control left.

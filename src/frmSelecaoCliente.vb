@@ -4,7 +4,7 @@ Public Class frmSelecaoCliente
     Public Event BotaoConectarClicado()
 
     Private Sub btnConectar_Click(sender As Object, e As EventArgs) Handles btnConectar.Click
-        If IsNumeric(Me.txtCodigo.Text) = False Then
+        If Not Integer.TryParse(Me.txtCodigo.Text, Nothing) Then
             MsgBox("Código do cliente inválido.", MsgBoxStyle.Exclamation)
             txtCodigo.Focus()
             Exit Sub

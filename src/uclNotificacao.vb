@@ -116,9 +116,10 @@ Public Class uclNotificacao
 
         If sender Is btnAbrirArquivo Then
             If IO.File.Exists(Arquivo) Then
-                Dim Processo As New Process
-                Processo.StartInfo = New ProcessStartInfo(Arquivo)
-                Processo.Start()
+                Using Processo As New Process
+                    Processo.StartInfo = New ProcessStartInfo(Arquivo)
+                    Processo.Start()
+                End Using
             Else
                 MsgBox("O arquivo não foi localizado.", MsgBoxStyle.Exclamation)
             End If
@@ -127,9 +128,10 @@ Public Class uclNotificacao
 
         If sender Is btnAbrirPasta Then
             If IO.Directory.Exists(IO.Path.GetDirectoryName(Arquivo)) Then
-                Dim Processo As New Process
-                Processo.StartInfo = New ProcessStartInfo(IO.Path.GetDirectoryName(Arquivo))
-                Processo.Start()
+                Using Processo As New Process
+                    Processo.StartInfo = New ProcessStartInfo(IO.Path.GetDirectoryName(Arquivo))
+                    Processo.Start()
+                End Using
             Else
                 MsgBox("A pasta não foi localizada.", MsgBoxStyle.Exclamation)
             End If

@@ -22,12 +22,24 @@ Public Class FormulariosTests
             Dim cards = painel.pnlNotificacoes.Controls.OfType(Of uclNotificacao).ToList
             Assert.Equal(2, cards.Count)
             Assert.DoesNotContain(cards, Function(c) c.Tipo = uclNotificacao.TipoNotificacao.ConectandoMensageiro)
-            ' O fechar exclui de vez
-            painel.ExcluiNotificacao(cards.First(Function(c) c.Tipo = uclNotificacao.TipoNotificacao.Mensagem), True)
+            ' O fechar exclui de vez (e libera o cartão)
+            Dim fechado = cards.First(Function(c) c.Tipo = uclNotificacao.TipoNotificacao.Mensagem)
+            painel.ExcluiNotificacao(fechado, True)
+            Assert.True(fechado.IsDisposed)
         End Using
         Using painel As New frmNotificacoes()
             Dim cards = painel.pnlNotificacoes.Controls.OfType(Of uclNotificacao).ToList
             Assert.Equal({"Arquivo recebido: a.pdf"}, cards.Select(Function(c) c.Titulo))
+        End Using
+
+        ' Com o logo da janela principal: uma notificação de ordem acima de 5 também o esconde
+        File.Delete(arquivo)
+        Using painel As New frmNotificacoes(TelaDeTeste.JanelaPrincipal())
+            painel.Show()
+            Dim logo = painel.pnlNotificacoes.Controls.OfType(Of PictureBox).Single
+            Assert.True(logo.Visible)
+            painel.AdicionaNotificacao(uclNotificacao.TipoNotificacao.Mensagem, "Depois", "", "", Nothing, 6)
+            Assert.False(logo.Visible)
         End Using
     End Sub
 

@@ -78,6 +78,24 @@ Public Class MensageiroTests
         Next
         Assert.False(File.Exists(arquivo))
         Assert.True(File.Exists(arquivo & ".enviado"))
+
+        ' Um erro no envio (aqui, ao renomear: a cópia .enviado anterior está aberta) é informado
+        Dim erro As String = Nothing
+        Dim errou As New ManualResetEvent(False)
+        AddHandler cliente.StatusAlterado, Sub(st)
+                                               If st.StartsWith("Erro") Then
+                                                   erro = st
+                                                   errou.Set()
+                                               End If
+                                           End Sub
+        Dim outro = Path.Combine(origem, "CB0102.RET")
+        File.WriteAllBytes(outro, conteudo)
+        File.WriteAllText(outro & ".enviado", "anterior")
+        Using aberto = File.Open(outro & ".enviado", FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            cliente.EnviaArquivo(outro, PastaMonitorada.TiposPasta.Bancos.ToString)
+            Assert.True(errou.WaitOne(Espera))
+        End Using
+        Assert.Contains("CB0102.RET", erro)
         cliente.Desconecta()
     End Sub
 

@@ -9,6 +9,17 @@ Public Class ServidorTsTests
         Assert.False(frmSelecaoCliente.ValidaSenha("123", 42))
         Assert.False(frmSelecaoCliente.ValidaSenha("abc", 42))
         Assert.False(frmSelecaoCliente.ValidaSenha(Nothing, 42))
+        ' Código que não é um número inteiro: recusado com mensagem
+        TelaDeTeste.Executa(Sub()
+                                Using frm As New frmSelecaoCliente
+                                    frm.Show()
+                                    TelaDeTeste.Mensagens.Clear()
+                                    frm.txtCodigo.Text = "1,5"
+                                    frm.btnConectar.PerformClick()
+                                    Assert.Equal({"Código do cliente inválido."}, TelaDeTeste.Mensagens)
+                                    Assert.Equal(-1, frm.Result)
+                                End Using
+                            End Sub)
     End Sub
 
     Private Shared Sub DataParada(valor As Object)

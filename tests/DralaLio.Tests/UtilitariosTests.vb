@@ -58,6 +58,23 @@ Public Class UtilitariosTests
         End Using
         Assert.Throws(Of IOException)(Function() clsCompactacao.Descompacta(zipMau, destino))
         Assert.False(File.Exists(Path.Combine(pasta, "fora.txt")))
+        File.Open(zipMau, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+
+        ' Pastas dentro do zip; filtro de um caractere (mostra a mensagem e extrai tudo)
+        Dim zipPastas = Path.Combine(pasta, "pastas.zip")
+        Using s As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(zipPastas))
+            s.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("sub/"))
+            s.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("sub/dentro.txt"))
+            s.Write(New Byte() {65, 66}, 0, 2)
+        End Using
+        TelaDeTeste.Executa(Sub() clsCompactacao.Descompacta(zipPastas, Path.Combine(pasta, "saida2"), "*"))
+        Assert.Equal("AB", File.ReadAllText(Path.Combine(pasta, "saida2", "sub", "dentro.txt")))
+
+        ' Zip corrompido: a listagem devolve o que leu e solta o arquivo
+        Dim zipRuim = Path.Combine(pasta, "ruim.zip")
+        File.WriteAllBytes(zipRuim, New Byte() {&H50, &H4B, 3, 4, 20, 0})
+        TelaDeTeste.Executa(Sub() Assert.Empty(clsCompactacao.LeConteudoZip(zipRuim)))
+        File.Open(zipRuim, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
     End Sub
 
     <Fact>
