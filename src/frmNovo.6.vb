@@ -51,31 +51,34 @@ Partial Public Class frmNovo
                 Mensageiro.EnviaMensagem(clsMensageiro.Mensagens.MonitoraPasta.ToString & "|" & PastaMonitorada.TiposPasta.Downloads.ToString & "|" & My.Settings.SincronizarDesktop)
                 Mensageiro.EnviaMensagem(clsMensageiro.Mensagens.MonitoraPasta.ToString & "|" & PastaMonitorada.TiposPasta.Bancos.ToString & "|" & My.Settings.SincronizarBancos)
 
-                If My.Settings.SincronizarBancos Then
-                    Dim bccExtensoes As New List(Of String)
-                    bccExtensoes.Add(".RET")
-                    Mensageiro.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Bancos, My.Settings.PastaBancos, bccExtensoes))
-                Else
-                    For Each p As PastaMonitorada In Mensageiro.PastasMonitoradas
-                        If p.TipoPasta = PastaMonitorada.TiposPasta.Bancos AndAlso p.PastaServidor.ToLower = My.Settings.PastaBancos.ToLower Then
-                            Mensageiro.PastasMonitoradas.Remove(p)
-                            Exit For
-                        End If
-                    Next
-                End If
+                ' A lista é percorrida pela thread de monitoramento: alterada sob a sua trava
+                SyncLock Mensageiro.PastasMonitoradas
+                    If My.Settings.SincronizarBancos Then
+                        Dim bccExtensoes As New List(Of String)
+                        bccExtensoes.Add(".RET")
+                        Mensageiro.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Bancos, My.Settings.PastaBancos, bccExtensoes))
+                    Else
+                        For Each p As PastaMonitorada In Mensageiro.PastasMonitoradas
+                            If p.TipoPasta = PastaMonitorada.TiposPasta.Bancos AndAlso p.PastaServidor.ToLower = My.Settings.PastaBancos.ToLower Then
+                                Mensageiro.PastasMonitoradas.Remove(p)
+                                Exit For
+                            End If
+                        Next
+                    End If
 
-                If My.Settings.SincronizarNfe Then
-                    Dim nfeExtensoes As New List(Of String)
-                    nfeExtensoes.Add(".XML")
-                    Mensageiro.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Xml, My.Settings.PastaNfe, nfeExtensoes))
-                Else
-                    For Each p As PastaMonitorada In Mensageiro.PastasMonitoradas
-                        If p.TipoPasta = PastaMonitorada.TiposPasta.Xml AndAlso p.PastaServidor.ToLower = My.Settings.PastaNfe.ToLower Then
-                            Mensageiro.PastasMonitoradas.Remove(p)
-                            Exit Sub
-                        End If
-                    Next
-                End If
+                    If My.Settings.SincronizarNfe Then
+                        Dim nfeExtensoes As New List(Of String)
+                        nfeExtensoes.Add(".XML")
+                        Mensageiro.PastasMonitoradas.Add(New PastaMonitorada(PastaMonitorada.TiposPasta.Xml, My.Settings.PastaNfe, nfeExtensoes))
+                    Else
+                        For Each p As PastaMonitorada In Mensageiro.PastasMonitoradas
+                            If p.TipoPasta = PastaMonitorada.TiposPasta.Xml AndAlso p.PastaServidor.ToLower = My.Settings.PastaNfe.ToLower Then
+                                Mensageiro.PastasMonitoradas.Remove(p)
+                                Exit Sub
+                            End If
+                        Next
+                    End If
+                End SyncLock
             End If
         End If
 
@@ -107,7 +110,12 @@ Partial Public Class frmNovo
             If Mensageiro IsNot Nothing Then
                 If Mensageiro.Conectado Then
                     Try
-                        For Each p As PastaMonitorada In Mensageiro.PastasMonitoradas
+                        ' Percorre uma cópia tirada sob a trava: as configurações podem alterar a lista
+                        Dim Pastas As PastaMonitorada()
+                        SyncLock Mensageiro.PastasMonitoradas
+                            Pastas = Mensageiro.PastasMonitoradas.ToArray
+                        End SyncLock
+                        For Each p As PastaMonitorada In Pastas
                             MonitoraArquivos(p, Mensageiro)
                         Next
                     Catch ex As Exception
@@ -133,9 +141,10 @@ Partial Public Class frmNovo
                         setIcon("downloading")
                         Cliente.EnviaArquivo(Arquivo, Pasta.TipoPasta.ToString, Pasta.ApagaArquivosAposTransferencia, subPasta)
                         Thread.Sleep(1000)
-                        removeIcon()
                     Catch ex As Exception
-
+                        Log.Add("Erro ao enviar o arquivo " & Arquivo & ": " & ex.Message, clsLog.TiposLog.Erro)
+                    Finally
+                        removeIcon()
                     End Try
                 End If
             Next
@@ -206,7 +215,9 @@ Partial Public Class frmNovo
                         Directory.CreateDirectory(Path.GetDirectoryName(ArquivoUpdate))
                     End If
                     Log.Add("Baixando " & UrlArquivoExe & " para " & ArquivoUpdate, clsLog.TiposLog.AltaRelevancia)
-                    Download.FazDownload(UrlArquivoExe, ArquivoUpdate, 10000, UrlAlternativaArquivoExe)
+                    If Not Download.FazDownload(UrlArquivoExe, ArquivoUpdate, 10000, UrlAlternativaArquivoExe) Then
+                        Throw New Exception("Não foi possível fazer o download de " & UrlArquivoExe)
+                    End If
                     Log.Add(ArquivoUpdate & " baixado", clsLog.TiposLog.BaixaRelevancia)
                 End If
                 If AtualizacaoLocal AndAlso LocalExe = LocalExecutavel.MaquinaLocalCliente Then
@@ -287,12 +298,13 @@ Partial Public Class frmNovo
     End Function
     Private Function PegaVersaoSite(ByVal URL As String) As String
         Try
-            Dim cliente As New Net.WebClient
-            Dim sys As String = cliente.DownloadString(URL)
-            If sys.Length <= 15 AndAlso IsNumeric(sys.Replace(".", "")) Then
-                Return sys.Replace(vbNewLine, "")
-            End If
-            Return ""
+            Using cliente As New Net.WebClient
+                Dim sys As String = cliente.DownloadString(URL)
+                If sys.Length <= 15 AndAlso IsNumeric(sys.Replace(".", "")) Then
+                    Return sys.Replace(vbNewLine, "")
+                End If
+                Return ""
+            End Using
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
         End Try
@@ -464,9 +476,11 @@ Partial Public Class frmNovo
                     dr("Tag1") = MetodoAcesso.ToString
                     dr("Tag2") = VersaoAtalhoConnect
                     dr("Tag3") = Path.GetFileNameWithoutExtension(System.Windows.Forms.Application.ExecutablePath) & " " & System.Windows.Forms.Application.ProductVersion
-                    dr("NomeComputador") = dadosSessao.ClientName
-                    dr("EnderecoIP") = dadosSessao.ClientIPAddress
-                    dr("SessionId") = dadosSessao.SessionId
+                    If dadosSessao IsNot Nothing Then 'sem os dados da sessão o login é registrado sem eles
+                        dr("NomeComputador") = dadosSessao.ClientName
+                        dr("EnderecoIP") = dadosSessao.ClientIPAddress
+                        dr("SessionId") = dadosSessao.SessionId
+                    End If
                     dr("DesktopFolder") = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
                     dr("DocumentsFolder") = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
                     dr("DownloadsFolder") = APIFuncs.GetDownloadsPath()

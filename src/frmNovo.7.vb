@@ -34,9 +34,9 @@ Partial Public Class frmNovo
                 MetodoAcesso.ToString,
                 VersaoAtalhoConnect,
                 IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath) & " " & Application.ProductVersion,
-                Dados.ClientName,
-                Dados.ClientIPAddress.ToString,
-                Dados.SessionId,
+                If(Dados IsNot Nothing, Dados.ClientName, ""),
+                If(Dados IsNot Nothing, Dados.ClientIPAddress.ToString, ""),
+                If(Dados IsNot Nothing, Dados.SessionId, -1),
                 Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory),
                 Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments),
                 APIFuncs.GetDownloadsPath(),
@@ -97,9 +97,11 @@ Partial Public Class frmNovo
                 row("Tag1") = MetodoAcesso.ToString
                 row("Tag2") = VersaoAtalhoConnect
                 row("Tag3") = IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath) & " " & Application.ProductVersion
-                row("NomeComputador") = Dados.ClientName
-                row("EnderecoIP") = Dados.ClientIPAddress
-                row("SessionId") = Dados.SessionId
+                If Dados IsNot Nothing Then 'sem os dados da sessão o login é registrado sem eles
+                    row("NomeComputador") = Dados.ClientName
+                    row("EnderecoIP") = Dados.ClientIPAddress
+                    row("SessionId") = Dados.SessionId
+                End If
                 row("DesktopFolder") = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
                 row("DocumentsFolder") = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
                 row("DownloadsFolder") = APIFuncs.GetDownloadsPath()
@@ -546,11 +548,11 @@ Partial Public Class frmNovo
     End Sub
 
     Private Sub pnlCabecalho_Paint(sender As Object, e As PaintEventArgs) Handles pnlCabecalho.Paint
-        e.Graphics.DrawLine(New Pen(Color.LightGray), New Point(0, pnlCabecalho.Height - 1), New Point(pnlCabecalho.Width, pnlCabecalho.Height - 1))
+        e.Graphics.DrawLine(Pens.LightGray, New Point(0, pnlCabecalho.Height - 1), New Point(pnlCabecalho.Width, pnlCabecalho.Height - 1))
     End Sub
 
     Private Sub StatusStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
-        e.Graphics.DrawLine(New Pen(Color.LightGray), New Point(0, 1), New Point(StatusStrip1.Width, 1))
+        e.Graphics.DrawLine(Pens.LightGray, New Point(0, 1), New Point(StatusStrip1.Width, 1))
     End Sub
 
     Private Sub btnExpandirDadosConexao_Click(sender As Object, e As EventArgs) Handles btnExpandirDadosConexao.Click, lblStatus.Click, pctStatus.Click
@@ -569,9 +571,9 @@ Partial Public Class frmNovo
 
     Private Sub pnlFerramentas_Paint(sender As Object, e As PaintEventArgs) Handles pnlFerramentas.Paint
         If pnlFerramentas.Dock = DockStyle.Top Then
-            e.Graphics.DrawLine(New Pen(Color.LightGray), New Point(0, pnlFerramentas.Height - 1), New Point(pnlFerramentas.Width, pnlFerramentas.Height - 1))
+            e.Graphics.DrawLine(Pens.LightGray, New Point(0, pnlFerramentas.Height - 1), New Point(pnlFerramentas.Width, pnlFerramentas.Height - 1))
         ElseIf pnlFerramentas.Dock = DockStyle.Bottom Then
-            e.Graphics.DrawLine(New Pen(Color.LightGray), New Point(0, 1), New Point(pnlFerramentas.Width, 1))
+            e.Graphics.DrawLine(Pens.LightGray, New Point(0, 1), New Point(pnlFerramentas.Width, 1))
         End If
     End Sub
 

@@ -423,7 +423,7 @@ Partial Public Class frmNovo
 
             Catch ex As Exception
 
-                Throw New Exception(ex.Message, ex.InnerException)
+                Log.Add(ex.Message, clsLog.TiposLog.Erro)
 
             Finally
 
@@ -554,7 +554,7 @@ Partial Public Class frmNovo
 
                 If MsgBox("Fechar o " & Application.ProductName & " irá causar o encerramento do GE." & vbNewLine &
                           "Tem certeza que deseja continuar?",
-                          MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                          MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then
 
                     Exit Sub
 
@@ -574,7 +574,7 @@ Partial Public Class frmNovo
             If Ge IsNot Nothing AndAlso Ge.MonitoramentoGeAtivo AndAlso Ge.EmExecucao Then
 
                 If MsgBox("Tem certeza que deseja fechar o " & Application.ProductName & "?",
-                          MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                          MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then
 
                     Exit Sub
 
@@ -615,10 +615,11 @@ Partial Public Class frmNovo
 
             ' The web service is queried only when the CNPJ changed or no client code is stored
             ' yet. The second client is a fallback if the first one throws. If both throw,
-            ' CodigoCliente keeps its previous value.
+            ' CodigoCliente stays 0 and nothing is saved.
             If My.Settings.Cnpj <> txtCnpj.Text OrElse My.Settings.CodigoCliente <= 0 Then
 
                 Dim webserviceCliente As New webservice.dralalio1SoapClient
+                CodigoCliente = 0 'o código do CNPJ anterior não vale para o novo
 
                 ' Salvando o novo CNPJ e obtendo o código do cliente, para ser gravado nas configurações do usuário
                 Try
@@ -660,6 +661,7 @@ Partial Public Class frmNovo
             MsgBox("Erro ao tentar obter o código do cliente." & vbNewLine &
                    ex.Message,
                    MsgBoxStyle.Exclamation)
+            Exit Sub
 
         End Try
 
@@ -733,26 +735,28 @@ Partial Public Class frmNovo
     Private Sub btnProcurarPasta_Click(sender As Object, e As EventArgs) Handles btnProcurarPastaBancos.Click, btnProcurarPastaNfe.Click
 
         ' Verificando o caminho da pasta onde serão gravados os arquivos
-        Dim fb As New FolderBrowserDialog()
+        Using fb As New FolderBrowserDialog()
 
-        ' The dialog opens at the folder currently typed for the button that was clicked.
-        fb.SelectedPath = If(sender Is btnProcurarPastaBancos, txtPastaBancos.Text, txtPastaNfe.Text)
-        fb.ShowNewFolderButton = True
-        fb.Description = "Selecione a pasta onde serão gravados os arquivos de " & If(sender Is btnProcurarPastaBancos, "CNAB", "NFe")
+            ' The dialog opens at the folder currently typed for the button that was clicked.
+            fb.SelectedPath = If(sender Is btnProcurarPastaBancos, txtPastaBancos.Text, txtPastaNfe.Text)
+            fb.ShowNewFolderButton = True
+            fb.Description = "Selecione a pasta onde serão gravados os arquivos de " & If(sender Is btnProcurarPastaBancos, "CNAB", "NFe")
 
-        If fb.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If fb.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            If sender Is btnProcurarPastaBancos Then
+                If sender Is btnProcurarPastaBancos Then
 
-                txtPastaBancos.Text = fb.SelectedPath
+                    txtPastaBancos.Text = fb.SelectedPath
 
-            ElseIf sender Is btnProcurarPastaNfe Then
+                ElseIf sender Is btnProcurarPastaNfe Then
 
-                txtPastaNfe.Text = fb.SelectedPath
+                    txtPastaNfe.Text = fb.SelectedPath
+
+                End If
 
             End If
 
-        End If
+        End Using
 
     End Sub
 

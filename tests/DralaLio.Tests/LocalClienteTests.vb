@@ -19,6 +19,54 @@ Public Class LocalClienteTests
     End Sub
 
     <Fact>
+    Public Sub CnpjNaoCadastradoNaoLevaOCodigoDoAnterior()
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Dim cnpj = Global.DralaLio.My.Settings.Cnpj, codigo = Global.DralaLio.My.Settings.CodigoCliente
+        Try
+            Global.DralaLio.My.Settings.Cnpj = "11.222.333/0001-81"
+            TelaDeTeste.Executa(Sub()
+                                    ' O cliente 42 estava configurado; o novo CNPJ é válido mas o serviço não o conhece
+                                    f.GetType.GetProperty("CodigoCliente", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, "42")
+                                    f.txtCnpj.Text = "33.444.555/0001-81"
+                                    TelaDeTeste.Mensagens.Clear()
+                                    Chama(f, "btnGravarConfiguracoes_Click", f.btnGravarConfiguracoes, EventArgs.Empty)
+                                    Assert.Equal({"Não foi possível validar o CNPJ."}, TelaDeTeste.Mensagens)
+                                End Sub)
+            Assert.Equal("11.222.333/0001-81", Global.DralaLio.My.Settings.Cnpj)
+        Finally
+            Global.DralaLio.My.Settings.Cnpj = cnpj
+            Global.DralaLio.My.Settings.CodigoCliente = codigo
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AtualizacaoSemONovoExecutavelNaoFechaOPrograma()
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Dim info = Path.Combine(If(Environment.GetEnvironmentVariable("DRALALIO_DADOS"), "/var/tmp/dralalio-servidor"), "arquivos", "Dralalio.exe.info")
+        Dim versao = File.ReadAllText(info)
+        Dim campo = Function(nome As String) f.GetType.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim originais = {"UrlArquivoExe", "UrlAlternativaArquivoExe", "ArquivoAutoUpdate"}.Select(Function(n) campo(n).GetValue(f)).ToArray
+        Try
+            ' Há versão nova no site, o atualizador existe, mas o novo executável não se consegue baixar
+            File.WriteAllText(info, "9.9.9.9")
+            Dim erros = TelaDeTeste.ErrosNoLog(Sub() TelaDeTeste.Executa(Sub()
+                                                                              campo("UrlArquivoExe").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                                                              campo("UrlAlternativaArquivoExe").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                                                              campo("ArquivoAutoUpdate").SetValue(f, "/bin/true")
+                                                                              Chama(f, "VerificaAtualizacoes", False)
+                                                                          End Sub))
+            Assert.Contains(erros, Function(t) t.Contains("nao-existe.exe"))
+        Finally
+            File.WriteAllText(info, versao)
+            TelaDeTeste.Executa(Sub()
+                                    For i = 0 To 2
+                                        campo({"UrlArquivoExe", "UrlAlternativaArquivoExe", "ArquivoAutoUpdate"}(i)).SetValue(f, originais(i))
+                                    Next
+                                End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TermosSoContinuamComACaixaMarcada()
         TelaDeTeste.Executa(Sub()
                                 Using termos As New frmTermoUso()

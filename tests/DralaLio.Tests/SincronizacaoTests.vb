@@ -119,6 +119,23 @@ Public Class SincronizacaoTests
                             End Sub)
     End Sub
 
+    Private Class MensageiroSemRede
+        Inherits MensageiroClient
+        Public Overrides Sub EnviaArquivo(Arquivo As String, Optional Pasta As String = "", Optional ApagaArquivoAposTransferencia As Boolean = False, Optional subPasta As String = "")
+            Throw New IOException("Falha de rede")
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub FalhaAoEnviarArquivoDaPastaEInformada()
+        Dim f = TelaDeTeste.JanelaPrincipal()
+        Dim pasta = Path.Combine(Path.GetTempPath, "dl-cnab-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(pasta)
+        File.WriteAllText(Path.Combine(pasta, "CB0303.RET"), "retorno")
+        Dim erros = TelaDeTeste.ErrosNoLog(Sub() TelaDeTeste.Executa(Sub() f.MonitoraArquivos(New PastaMonitorada(PastaMonitorada.TiposPasta.Bancos, pasta, New List(Of String) From {".RET"}), New MensageiroSemRede())))
+        Assert.Contains(erros, Function(t) t.Contains("CB0303.RET") AndAlso t.Contains("Falha de rede"))
+    End Sub
+
     <Fact>
     Public Sub ArquivoDePingCortadoERecuperado()
         Dim f = TelaDeTeste.JanelaPrincipal()

@@ -24,6 +24,19 @@ Friend Module TelaDeTeste
 
     Friend Mensagens As New List(Of String)
 
+    ' Os textos de erro que o log da janela principal registra durante a ação
+    Friend Function ErrosNoLog(acao As Action) As List(Of String)
+        Dim erros As New List(Of String)
+        Dim registra As clsLog.NovoItemLogEventHandler = Sub(i) If i.Tipo = clsLog.TiposLog.Erro Then erros.Add(i.Texto)
+        AddHandler JanelaPrincipal().Log.NovoItemLog, registra
+        Try
+            acao()
+        Finally
+            RemoveHandler JanelaPrincipal().Log.NovoItemLog, registra
+        End Try
+        Return erros
+    End Function
+
     Private Sub FechaCaixasDeMensagem(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name.Contains("MessageBox")).ToList
             ' O texto fica num campo da janela de mensagem do Mono
