@@ -9,6 +9,10 @@ Public Class LocalClienteTests
         Return f.GetType.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
     End Function
 
+    Private Shared Function Campo(f As Object, nome As String) As FieldInfo
+        Return f.GetType.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic)
+    End Function
+
     <Fact>
     Public Sub CnpjValidoInvalidoEZerado()
         Assert.True(ValidaCNPJ("11.222.333/0001-81"))
@@ -44,15 +48,15 @@ Public Class LocalClienteTests
         Dim f = TelaDeTeste.JanelaPrincipal()
         Dim info = Path.Combine(If(Environment.GetEnvironmentVariable("DRALALIO_DADOS"), "/var/tmp/dralalio-servidor"), "arquivos", "Dralalio.exe.info")
         Dim versao = File.ReadAllText(info)
-        Dim campo = Function(nome As String) f.GetType.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic)
-        Dim originais = {"UrlArquivoExe", "UrlAlternativaArquivoExe", "ArquivoAutoUpdate"}.Select(Function(n) campo(n).GetValue(f)).ToArray
+        Dim nomes = {"UrlArquivoExe", "UrlAlternativaArquivoExe", "ArquivoAutoUpdate"}
+        Dim originais = nomes.Select(Function(n) Campo(f, n).GetValue(f)).ToArray
         Try
             ' Há versão nova no site, o atualizador existe, mas o novo executável não se consegue baixar
             File.WriteAllText(info, "9.9.9.9")
             Dim erros = TelaDeTeste.ErrosNoLog(Sub() TelaDeTeste.Executa(Sub()
-                                                                              campo("UrlArquivoExe").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
-                                                                              campo("UrlAlternativaArquivoExe").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
-                                                                              campo("ArquivoAutoUpdate").SetValue(f, "/bin/true")
+                                                                              Campo(f, "UrlArquivoExe").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                                                              Campo(f, "UrlAlternativaArquivoExe").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                                                              Campo(f, "ArquivoAutoUpdate").SetValue(f, "/bin/true")
                                                                               Chama(f, "VerificaAtualizacoes", False)
                                                                           End Sub))
             Assert.Contains(erros, Function(t) t.Contains("nao-existe.exe"))
@@ -60,7 +64,7 @@ Public Class LocalClienteTests
             File.WriteAllText(info, versao)
             TelaDeTeste.Executa(Sub()
                                     For i = 0 To 2
-                                        campo({"UrlArquivoExe", "UrlAlternativaArquivoExe", "ArquivoAutoUpdate"}(i)).SetValue(f, originais(i))
+                                        Campo(f, nomes(i)).SetValue(f, originais(i))
                                     Next
                                 End Sub)
         End Try
@@ -92,16 +96,15 @@ Public Class LocalClienteTests
         TelaDeTeste.Executa(Sub()
                                 Assert.False(CBool(Chama(f, "PluginInstalado")))
                                 ' Instalador que não se consegue baixar: a instalação falha, sem erro
-                                Dim campo = Function(nome As String) f.GetType.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic)
-                                Dim urls = {campo("UrlArquivoSetup").GetValue(f), campo("UrlAlternativaArquivoSetup").GetValue(f)}
-                                File.Delete(CStr(campo("ArquivoInstalador").GetValue(f)))
-                                campo("UrlArquivoSetup").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
-                                campo("UrlAlternativaArquivoSetup").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                Dim urls = {Campo(f, "UrlArquivoSetup").GetValue(f), Campo(f, "UrlAlternativaArquivoSetup").GetValue(f)}
+                                File.Delete(CStr(Campo(f, "ArquivoInstalador").GetValue(f)))
+                                Campo(f, "UrlArquivoSetup").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
+                                Campo(f, "UrlAlternativaArquivoSetup").SetValue(f, "http://localhost/arquivos/nao-existe.exe")
                                 Try
                                     Assert.False(CBool(Chama(f, "InstalaPlugin")))
                                 Finally
-                                    campo("UrlArquivoSetup").SetValue(f, urls(0))
-                                    campo("UrlAlternativaArquivoSetup").SetValue(f, urls(1))
+                                    Campo(f, "UrlArquivoSetup").SetValue(f, urls(0))
+                                    Campo(f, "UrlAlternativaArquivoSetup").SetValue(f, urls(1))
                                 End Try
                                 Assert.True(CBool(Chama(f, "InstalaPlugin")))
                                 Assert.True(CBool(Chama(f, "PluginInstalado")))
