@@ -326,79 +326,79 @@ Module Module1
                           Optional ByVal ValueMember As String = "",
                           Optional ByVal Mascara As String = "")
         If TipoCampo Is GetType(String) Then
-            Dim As1 As New DataGridViewTextBoxColumn()
-            As1.HeaderText = NomeCabecalho
-            As1.DataPropertyName = NomeCampo
-            As1.MaxInputLength = TamanhoCampo
-            As1.ReadOnly = SomenteLeitura
-            As1.Name = NomeCampo
-            Grid.Columns.Add(As1)
+            Dim Coluna As New DataGridViewTextBoxColumn()
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
+            Coluna.MaxInputLength = TamanhoCampo
+            Coluna.ReadOnly = SomenteLeitura
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
         ElseIf TipoCampo.Name = "DateTime" Then
-            Dim As1 As New DataGridViewTextBoxColumn()
-            As1.HeaderText = NomeCabecalho
-            As1.DataPropertyName = NomeCampo
-            As1.MaxInputLength = TamanhoCampo
-            As1.ReadOnly = SomenteLeitura
-            As1.Name = NomeCampo
-            Grid.Columns.Add(As1)
+            Dim Coluna As New DataGridViewTextBoxColumn()
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
+            Coluna.MaxInputLength = TamanhoCampo
+            Coluna.ReadOnly = SomenteLeitura
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
             Grid.Columns(NomeCampo).DefaultCellStyle.Format = "dd/MM/yyyy HH:mm"
             Grid.Columns(NomeCampo).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         ElseIf TipoCampo Is GetType(Date) Then
-            Dim As1 As New DataGridViewTextBoxColumn()
-            As1.HeaderText = NomeCabecalho
-            As1.DataPropertyName = NomeCampo
-            As1.MaxInputLength = TamanhoCampo
-            As1.ReadOnly = SomenteLeitura
-            As1.Name = NomeCampo
-            Grid.Columns.Add(As1)
+            Dim Coluna As New DataGridViewTextBoxColumn()
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
+            Coluna.MaxInputLength = TamanhoCampo
+            Coluna.ReadOnly = SomenteLeitura
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
             Grid.Columns(NomeCampo).DefaultCellStyle.Format = "dd/MM/yyyy"
             Grid.Columns(NomeCampo).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         ElseIf TipoCampo Is GetType(Integer) OrElse _
                TipoCampo Is GetType(Long) Then
-            Dim As1 As New DataGridViewTextBoxColumn()
-            As1.HeaderText = NomeCabecalho
-            As1.DataPropertyName = NomeCampo
+            Dim Coluna As New DataGridViewTextBoxColumn()
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
             ' Integer and Long columns ignore TamanhoCampo and always allow 8 characters.
-            As1.MaxInputLength = 8
-            As1.ReadOnly = SomenteLeitura
-            As1.Name = NomeCampo
-            Grid.Columns.Add(As1)
+            Coluna.MaxInputLength = 8
+            Coluna.ReadOnly = SomenteLeitura
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
         ElseIf TipoCampo Is GetType(Double) Then
-            Dim As1 As New DataGridViewTextBoxColumn()
-            As1.HeaderText = NomeCabecalho
-            As1.DataPropertyName = NomeCampo
-            As1.MaxInputLength = 8
-            As1.ReadOnly = SomenteLeitura
-            As1.Name = NomeCampo
-            Grid.Columns.Add(As1)
+            Dim Coluna As New DataGridViewTextBoxColumn()
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
+            Coluna.MaxInputLength = 8
+            Coluna.ReadOnly = SomenteLeitura
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
             ' CasasDecimais 2 gives "0.00", and 0 gives "0." with no decimals.
             Grid.Columns(NomeCampo).DefaultCellStyle.Format = _
                 "0." & StrDup(CasasDecimais, "0")
             Grid.Columns(NomeCampo).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         ElseIf TipoCampo Is GetType(CheckBox) OrElse _
                TipoCampo Is GetType(Boolean) Then
-            Dim As1 As New DataGridViewCheckBoxColumn()
-            As1.HeaderText = NomeCabecalho
-            As1.DataPropertyName = NomeCampo
-            As1.ReadOnly = SomenteLeitura
-            As1.Name = NomeCampo
-            Grid.Columns.Add(As1)
+            Dim Coluna As New DataGridViewCheckBoxColumn()
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
+            Coluna.ReadOnly = SomenteLeitura
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
         ElseIf TipoCampo Is GetType(ComboBox) Then
-            Dim As1 As New DataGridViewComboBoxColumn()
-            As1.DataSource = dtOpcoes
-            As1.DisplayMember = DisplayName
-            As1.ValueMember = ValueMember
-            As1.HeaderText = NomeCabecalho
-            As1.DataPropertyName = NomeCampo
-            As1.ReadOnly = SomenteLeitura
-            As1.Name = NomeCampo
-            Grid.Columns.Add(As1)
+            Dim Coluna As New DataGridViewComboBoxColumn()
+            Coluna.DataSource = dtOpcoes
+            Coluna.DisplayMember = DisplayName
+            Coluna.ValueMember = ValueMember
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
+            Coluna.ReadOnly = SomenteLeitura
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
         ElseIf TipoCampo Is GetType(Bitmap) OrElse TipoCampo Is GetType(Image) Then
-            Dim das1 As New DataGridViewImageColumn()
-            das1.HeaderText = NomeCabecalho
-            das1.DataPropertyName = NomeCampo
-            das1.Name = NomeCampo
-            Grid.Columns.Add(das1)
+            Dim Coluna As New DataGridViewImageColumn()
+            Coluna.HeaderText = NomeCabecalho
+            Coluna.DataPropertyName = NomeCampo
+            Coluna.Name = NomeCampo
+            Grid.Columns.Add(Coluna)
             Grid.Columns(NomeCampo).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         Else
             ' An unknown type shows an error and adds no column, so later lookups by NomeCampo
@@ -473,9 +473,9 @@ Module Module1
         End If
         ' Precondition: Tempo must contain ":". Without it InStr returns 0 and Mid gets a length
         ' of -1, which throws; check with ConsisteTempo first. "3:15h" gives 3 * 60 + 15 = 195.
-        Dim As1 As Integer = CInt(Mid(Tempo, 1, InStr(Tempo, ":") - 1))
-        Dim As2 As Integer = CInt(Mid(Tempo, InStr(Tempo, ":") + 1))
-        ConverteTempoMinutos = (As1 * 60) + As2
+        Dim Horas As Integer = CInt(Mid(Tempo, 1, InStr(Tempo, ":") - 1))
+        Dim Minutos As Integer = CInt(Mid(Tempo, InStr(Tempo, ":") + 1))
+        ConverteTempoMinutos = (Horas * 60) + Minutos
     End Function
 
     Public Function ConsisteTempo(ByVal Tempo As String) As Boolean
@@ -566,14 +566,14 @@ Module Module1
     End Function
 
     Public Function Inverte(ByVal Texto As String) As String
-        Dim As1 As New System.Text.StringBuilder("")
+        Dim TextoInvertido As New System.Text.StringBuilder("")
         Dim Cont As Integer
         ' Input is trimmed before it is reversed, so "abc " gives "cba".
         Texto = Trim(Texto)
         For Cont = Texto.Length To 1 Step -1
-            As1.Append(Mid(Texto, Cont, 1))
+            TextoInvertido.Append(Mid(Texto, Cont, 1))
         Next
-        Inverte = As1.ToString
+        Inverte = TextoInvertido.ToString
     End Function
 
     Public Function ValidaCNPJ(ByVal CNPJ As String) As Boolean

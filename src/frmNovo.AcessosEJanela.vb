@@ -16,7 +16,7 @@ Partial Public Class frmNovo
     Private Function RegistraLoginLogout(Opcao As OpcaoLoginLogout, Modo As ModoLoginLogout) As Boolean
         Try
             Dim Dados = SessionInfo.DadosSessao()
-            If Dados Is Nothing OrElse Dados.ClientName.ToString().Trim().Length = 0 Then
+            If Dados Is Nothing OrElse Dados.ClientName.Trim().Length = 0 Then
                 Log.Add("Erro ao obter dados da sessão do usuário " & Environment.UserName, clsLog.TiposLog.Erro)
             End If
 
@@ -80,7 +80,7 @@ Partial Public Class frmNovo
                 Log.Add("Registrando o login...", clsLog.TiposLog.BaixaRelevancia)
 
                 Dim Dados = SessionInfo.DadosSessao()
-                If Dados Is Nothing OrElse Dados.ClientName.ToString().Trim().Length = 0 Then
+                If Dados Is Nothing OrElse Dados.ClientName.Trim().Length = 0 Then
                     Log.Add("Erro ao obter dados da sessão do usuário " & Environment.UserName, clsLog.TiposLog.Erro)
                 End If
 

@@ -463,7 +463,7 @@ Partial Public Class frmNovo
                 Try
                     Log.Add("Registrando o login...", clsLog.TiposLog.BaixaRelevancia)
                     Dim dadosSessao As ITerminalServicesSession = SessionInfo.DadosSessao
-                    If dadosSessao Is Nothing OrElse dadosSessao.ClientName.ToString.Trim.Length = 0 Then
+                    If dadosSessao Is Nothing OrElse dadosSessao.ClientName.Trim.Length = 0 Then
                         Log.Add("Erro ao obter dados da sessão do usuário " & Environment.UserName, clsLog.TiposLog.Erro)
                     End If
                     Dim SQL As String = "select * from DralaLioAcessos where Login = '" & Environment.UserName.Replace("'", "''") & "' and DataLogout is null"

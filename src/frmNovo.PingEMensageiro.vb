@@ -8,7 +8,6 @@ Imports System.Security.Cryptography
 Imports Cassia
 Imports System.Runtime.Caching
 Imports MySql.Data.MySqlClient
-Imports DralaLio.configClient
 
 Partial Public Class frmNovo
     Inherits System.Windows.Forms.Form
